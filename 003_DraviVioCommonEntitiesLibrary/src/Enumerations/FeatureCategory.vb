@@ -1,0 +1,20 @@
+Namespace Enumerations
+''' <summary>
+''' Numbers are explicit, so reordering lines keeps each value; changing a number changes it for
+''' every consumer.
+''' </summary>
+Public Enum FeatureCategory
+    Premium = 1
+    Installation = 2
+    Software = 3
+    HDUpgrade = 4
+    DataEquipment = 5
+    DataFeature = 6
+    VoiceEquipment = 7
+    VoiceFeature = 8
+    VideoEquipment = 9
+    VideoFeature = 10
+    Deposit = 11
+    Other = 12
+End Enum
+End Namespace

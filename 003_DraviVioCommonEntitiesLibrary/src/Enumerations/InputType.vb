@@ -1,0 +1,12 @@
+Namespace Enumerations
+''' <summary>
+''' Powers of two, so Text Or Number is 6; Selection and Number are swapped relative to
+''' WELRAVIOFeatureType.
+''' </summary>
+Public Enum InputType
+    Selection = 1
+    Number = 2
+    Text = 4
+    Other = 8
+End Enum
+End Namespace

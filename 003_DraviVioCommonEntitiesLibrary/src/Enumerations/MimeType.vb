@@ -1,0 +1,13 @@
+Namespace Enumerations
+''' <summary>
+''' PDF is 0, so an unassigned MimeType field reads as PDF rather than as no type.
+''' </summary>
+Public Enum MimeType
+    PDF = 0
+    TXT = 1
+    DOC = 2
+    SUPPORT_ARTICLE_FROM_DB = 3
+    CONTENT_ARTICLE_FROM_DB = 4
+End Enum
+
+End Namespace

@@ -1,0 +1,14 @@
+Namespace Enumerations
+''' <summary>
+''' Like GWYOwnerType plus ZipCode 6; Other is 3, so values are single choices, not combinable
+''' flags.
+''' </summary>
+Public Enum OwnerType
+    Bundle = 1
+    ServicePlan = 2
+    Feature = 4
+    Other = 3
+    RennotorMessages = 5
+    ZipCode = 6
+End Enum
+End Namespace

@@ -1,0 +1,6 @@
+Option Strict On
+
+Public MustInherit Class IErrorMappingProvider
+    Inherits GatewayProvider
+
+End Class

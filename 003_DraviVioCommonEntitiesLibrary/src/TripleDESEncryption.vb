@@ -1,0 +1,71 @@
+Imports System.Text
+Imports System.Security.Cryptography
+Imports System.IO
+Public Class TripleDESEncryption
+  Public Shared Function Encrypt(ByVal strData As String, ByVal key As Byte(), ByRef iv As Byte()) As Byte()
+    Dim DataStream As New MemoryStream
+    Dim Data() As Byte
+    Dim DESEncrypt As ICryptoTransform
+    Dim Encrypted() As Byte
+    Dim DESProvider As TripleDESCryptoServiceProvider
+    Dim EncryptorStream As CryptoStream = Nothing
+
+    Try
+      Data = Encoding.ASCII.GetBytes(strData)
+      DESProvider = New TripleDESCryptoServiceProvider
+      If key Is Nothing Then
+        Return Nothing
+      Else
+        DESProvider.Key = key
+      End If
+      If iv Is Nothing Then
+        DESProvider.GenerateIV()
+        iv = DESProvider.IV
+      Else
+        DESProvider.IV = iv
+      End If
+      DESEncrypt = DESProvider.CreateEncryptor()
+      EncryptorStream = New CryptoStream(DataStream, DESEncrypt, CryptoStreamMode.Write)
+      EncryptorStream.Write(Data, 0, Data.Length)
+      EncryptorStream.FlushFinalBlock()
+      DataStream.Position = 0
+      ReDim Encrypted(CInt(DataStream.Length - 1))
+      DataStream.Read(Encrypted, 0, CInt(DataStream.Length))
+      Return Encrypted
+    Catch ex As Exception
+      Throw New ApplicationException("Cannot Encrypt")
+    Finally
+      DataStream.Close()
+      If EncryptorStream IsNot Nothing Then EncryptorStream.Close()
+    End Try
+  End Function
+
+  Public Shared Function Decrypt(ByVal data As Byte(), ByVal key As Byte(), ByRef iv As Byte()) As String
+    Dim DataStream As New MemoryStream
+    Dim Decrypted() As Byte
+    Dim Decryptor As ICryptoTransform
+    Dim DESProvider As TripleDESCryptoServiceProvider
+    Dim DecryptDataStream As CryptoStream = Nothing
+    Try
+      DESProvider = New TripleDESCryptoServiceProvider
+      If key Is Nothing OrElse iv Is Nothing Then Return Nothing
+      DESProvider.Key = key
+      DESProvider.IV = iv
+      Decryptor = DESProvider.CreateDecryptor()
+      DecryptDataStream = New CryptoStream(DataStream, Decryptor, CryptoStreamMode.Write)
+      DecryptDataStream.Write(data, 0, data.Length)
+      DecryptDataStream.FlushFinalBlock()
+      DataStream.Position = 0
+      ReDim Decrypted(CInt(DataStream.Length - 1))
+      DataStream.Read(Decrypted, 0, CInt(DataStream.Length))
+      Return Encoding.ASCII.GetString(Decrypted)
+    Catch
+      Throw New ApplicationException("Cannot Decrypt")
+    Finally
+      DataStream.Close()
+      If DecryptDataStream IsNot Nothing Then
+        DecryptDataStream.Close()
+      End If
+    End Try
+  End Function
+End Class

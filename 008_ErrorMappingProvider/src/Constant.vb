@@ -1,0 +1,13 @@
+''' <summary>
+''' Configuration key names and the message for incorrect configuration, shared as constants within
+''' this namespace.
+''' </summary>
+Public Class Constant
+    Public Const CONFIG_PROVIDERDATA As String = "providerData"
+    Public Const CONFIG_AUTHENTICATIONREQUIRED As String = "authenticationRequired"
+    Public Const CONFIG_USER As String = "user"
+    Public Const CONFIG_PASSWORD As String = "password"
+    Public Const CONFIG_BASIC As String = "Basic"
+    Public Const CONFIG_CONNECTIONSTRING As String = "CONNECTIONSTRING"
+    Public Const EXCEPTION_CONFIGURATION As String = "Incorrect coniguration of Error Mapping Provider"
+End Class
