@@ -58,7 +58,7 @@ Public Class BLBundle
         End If
     End Sub
 
-    Public ReadOnly Property ID() As String
+    Public ReadOnly Property ID() As String Implements ICartItem.ID
         Get
             ' Prefixes the bundle ID with the numeric value of ItemType.Bundle. For example,
             ' if that value were 2 and the bundle ID "75", the result would be "275".
@@ -66,24 +66,24 @@ Public Class BLBundle
         End Get
     End Property
 
-    Public ReadOnly Property Name() As String
+    Public ReadOnly Property Name() As String Implements ICartItem.Name
         Get
             Return m_gwyBundle.Name
         End Get
     End Property
-    Public ReadOnly Property Description() As String
+    Public ReadOnly Property Description() As String Implements ICartItem.Description
         Get
             Return m_gwyBundle.Description
         End Get
     End Property
 
-    Public ReadOnly Property InstallPrice() As Decimal
+    Public ReadOnly Property InstallPrice() As Decimal Implements ICartItem.InstallPrice
         Get
             Return m_gwyBundle.InstallPrice
         End Get
     End Property
 
-    Public ReadOnly Property InstallDescription() As String
+    Public ReadOnly Property InstallDescription() As String Implements ICartItem.InstallDescription
         Get
             Return m_gwyBundle.InstallDescription
         End Get
@@ -143,7 +143,7 @@ Public Class BLBundle
     ''' <summary>
     ''' Converted from the bundle's category by Common.ConvertToUICategory on every read.
     ''' </summary>
-    Public ReadOnly Property Category() As Enumerations.Category
+    Public ReadOnly Property Category() As Enumerations.Category Implements ICartItem.Category
         Get
             Return Common.ConvertToUICategory(m_gwyBundle.Category)
         End Get
@@ -156,7 +156,7 @@ Public Class BLBundle
     End Property
 
 
-    Public ReadOnly Property Type() As ItemType
+    Public ReadOnly Property Type() As ItemType Implements ICartItem.Type
         Get
             Return ItemType.Bundle
         End Get
@@ -230,7 +230,7 @@ Public Class BLBundle
     ''' <summary>
     ''' Returns the dictionary passed to the constructor, as is.
     ''' </summary>
-    Public ReadOnly Property Children() As Dictionary(Of String, ISubCartItem)
+    Public ReadOnly Property Children() As Dictionary(Of String, ISubCartItem) Implements ICartItem.Children
         Get
             Return m_children
         End Get

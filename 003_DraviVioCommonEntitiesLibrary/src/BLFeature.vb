@@ -43,7 +43,7 @@ Public Class BLFeature
         m_gwyFeature = f
     End Sub
 
-    Public ReadOnly Property ID() As String
+    Public ReadOnly Property ID() As String Implements ISubCartItem.ID
         Get
             ' The enum is joined as its underlying number with no separator. For example, enum
             ' value 3 and feature ID "17" give "317".
@@ -51,7 +51,7 @@ Public Class BLFeature
         End Get
     End Property
 
-    Public ReadOnly Property Name() As String
+    Public ReadOnly Property Name() As String Implements ISubCartItem.Name
         Get
             Return m_gwyFeature.Name
         End Get
@@ -85,7 +85,7 @@ Public Class BLFeature
         End Get
     End Property
 
-    Public ReadOnly Property Category() As Enumerations.Category
+    Public ReadOnly Property Category() As Enumerations.Category Implements ISubCartItem.Category
         Get
             Return Common.ConvertToUICategory(m_gwyFeature.Category)
         End Get
@@ -307,7 +307,7 @@ Public Class BLFeature
     ''' Choices added to the Feature later do not appear. If Choices is Nothing, the result is an
     ''' empty dictionary.
     ''' </summary>
-    Public ReadOnly Property Children() As Dictionary(Of String, ISubCartItem)
+    Public ReadOnly Property Children() As Dictionary(Of String, ISubCartItem) Implements ISubCartItem.Children
         Get
             If m_children Is Nothing Then
                 m_children = New Dictionary(Of String, ISubCartItem)

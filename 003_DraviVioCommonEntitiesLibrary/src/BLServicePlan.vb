@@ -26,7 +26,7 @@ Imports DraviVio.CommonEntities.Library.Enumerations
     End Sub
 
 #Region "   Properties  "
-    Public ReadOnly Property ID() As String
+    Public ReadOnly Property ID() As String Implements ICartItem.ID, ISubCartItem.ID
         Get
             ' The ID is prefixed with Category.Analog. The catalog and bundle dictionaries are
             ' keyed on this prefixed form, not on the raw plan ID.
@@ -34,25 +34,25 @@ Imports DraviVio.CommonEntities.Library.Enumerations
         End Get
     End Property
 
-    Public ReadOnly Property Name() As String
+    Public ReadOnly Property Name() As String Implements ICartItem.Name, ISubCartItem.Name
         Get
             Return m_gwySP.Name
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String
+    Public ReadOnly Property Description() As String Implements ICartItem.Description
         Get
             Return m_gwySP.Description
         End Get
     End Property
 
-    Public ReadOnly Property InstallPrice() As Decimal
+    Public ReadOnly Property InstallPrice() As Decimal Implements ICartItem.InstallPrice
         Get
             Return m_gwySP.InstallPrice
         End Get
     End Property
 
-    Public ReadOnly Property InstallDescription() As String
+    Public ReadOnly Property InstallDescription() As String Implements ICartItem.InstallDescription
         Get
             Return m_gwySP.InstallDescription
         End Get
@@ -79,13 +79,13 @@ Imports DraviVio.CommonEntities.Library.Enumerations
         End Set
     End Property
 
-    Public ReadOnly Property Type() As ItemType
+    Public ReadOnly Property Type() As ItemType Implements ICartItem.Type
         Get
             Return ItemType.ServicePlan
         End Get
     End Property
 
-    Public ReadOnly Property Category() As Enumerations.Category
+    Public ReadOnly Property Category() As Enumerations.Category Implements ICartItem.Category, ISubCartItem.Category
         Get
             Return Common.ConvertToUICategory(m_gwySP.Category)
         End Get
@@ -237,7 +237,7 @@ Imports DraviVio.CommonEntities.Library.Enumerations
         End Get
     End Property
 
-    Public ReadOnly Property Features() As Dictionary(Of String, ISubCartItem)
+    Public ReadOnly Property Features() As Dictionary(Of String, ISubCartItem) Implements ICartItem.Children, ISubCartItem.Children
         Get
             ' The features are built once on first access and then reused, so selection state
             ' set on these BLFeature objects persists between refreshes. Later changes to

@@ -4,7 +4,7 @@ Imports System.Web
 ''' <summary>
 ''' Abstract client for managed content: content IDs, versions, display schedules, images and
 ''' binary files. Versions, schedules, images and binary files use the
-''' WS_ContentService.ContentSchema types.
+''' ContentSchema types.
 ''' </summary>
 Public MustInherit Class ContentClient
     Inherits GenericClient
@@ -17,7 +17,7 @@ Public MustInherit Class ContentClient
                          ByVal OwnerID As String,
                          ByVal Ownertype As String) As Integer
     Public MustOverride Function GetVersions(ByVal trackingID As String,
-                             ByVal ContentID As Integer) As List(Of WS_ContentService.ContentSchema.VERSION)
+                             ByVal ContentID As Integer) As List(Of ContentSchema.VERSION)
 
     ''----------- Versioning----------------
     Public MustOverride Sub UpdateVersionText(ByVal TrackingId As String,
@@ -43,7 +43,7 @@ Public MustInherit Class ContentClient
 
 
     Public MustOverride Function GetSchedules(ByVal trackingID As String,
-                                ByVal VersionID As Integer) As List(Of WS_ContentService.ContentSchema.SCHEDULE)
+                                ByVal VersionID As Integer) As List(Of ContentSchema.SCHEDULE)
 
 
     ''' <summary>
@@ -66,10 +66,10 @@ Public MustInherit Class ContentClient
 
     '' ----- version image
     Public MustOverride Function GetImageForVersion(ByVal trackingID As String,
-                                           ByVal VersionID As Integer) As WS_ContentService.ContentSchema.IMAGE()
+                                           ByVal VersionID As Integer) As ContentSchema.IMAGE()
 
     Public MustOverride Sub UpdateVersionImage(ByVal trackingID As String,
-                                        ByVal objVersion As WS_ContentService.ContentSchema.IMAGE)
+                                        ByVal objVersion As ContentSchema.IMAGE)
 
     ''' <summary>
     ''' Deleting a version image needs both the image ID and the version ID.
@@ -79,7 +79,7 @@ Public MustInherit Class ContentClient
                                         ByVal versionID As Integer)
 
     Public MustOverride Sub AddVersionImage(ByVal trackingID As String,
-                                           ByVal objImage As WS_ContentService.ContentSchema.IMAGE)
+                                           ByVal objImage As ContentSchema.IMAGE)
 
     ''---------------- image
     Public MustOverride Function GetImages(ByVal trackingID As String) As List(Of String)
@@ -96,12 +96,12 @@ Public MustInherit Class ContentClient
                                         ByVal Name As String)
 
     Public MustOverride Function GetImage(ByVal trackingID As String,
-                                            ByVal ImageName As String) As WS_ContentService.ContentSchema.IMAGE
+                                            ByVal ImageName As String) As ContentSchema.IMAGE
 
     '--------- Binary Content
     Public MustOverride Function GetBinaryFile(ByVal trackingID As String,
                                     ByVal BinaryFileName As String,
-                                    ByVal BinaryFileExtension As String) As WS_ContentService.ContentSchema.BINARYFILE
+                                    ByVal BinaryFileExtension As String) As ContentSchema.BINARYFILE
 
     Public MustOverride Function GetContent(ByVal trackingID As String,
                           ByVal UserControl As String,

@@ -4,6 +4,15 @@
 ''' </summary>
 Public Interface ICartItem
 
+    ReadOnly Property ID() As String
+    ReadOnly Property Name() As String
+    ReadOnly Property Description() As String
+    ReadOnly Property Type() As Enumerations.ItemType
+    ReadOnly Property Category() As Enumerations.Category
+    ReadOnly Property InstallPrice() As Decimal
+    ReadOnly Property InstallDescription() As String
+    ReadOnly Property Children() As Dictionary(Of String, ISubCartItem)
+
     Property Price() As Decimal
     ReadOnly Property ContractDescription() As String
     ReadOnly Property ContractTermsAndConditions() As String

@@ -5,6 +5,10 @@ Imports DraviVio.CommonEntities.Library.Enumerations
 ''' MinSelection/MaxSelection.
 ''' </summary>
 Public Interface ISubCartItem
+    ReadOnly Property ID() As String
+    ReadOnly Property Name() As String
+    ReadOnly Property Category() As Category
+    ReadOnly Property Children() As Dictionary(Of String, ISubCartItem)
     ReadOnly Property FeatureType() As FeatureType
     Property Price() As Decimal
     Property IsSelected() As Boolean

@@ -4,6 +4,7 @@ Namespace Enumerations
 ''' correct.
 ''' </summary>
 Public Enum BLServiceType
+    None = 0
     Basic = 1
     Digital = 2
     HDTV = 3

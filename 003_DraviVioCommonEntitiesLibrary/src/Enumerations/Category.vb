@@ -7,5 +7,7 @@ Public Enum Category
     HSD = 2
     Telephoney = 3
     UnSpecified = 4
+    ' Analog prefixes service plan IDs (BLServicePlan.ID), which callers look up as ItemType.ServicePlan & ID.
+    Analog = 2
 End Enum
 End Namespace

@@ -16,5 +16,9 @@ Public Enum FeatureCategory
     VideoFeature = 10
     Deposit = 11
     Other = 12
+    Hours = 13
+    Extras = 14
+    ExtraHours = 15
+    HDPackage = 16
 End Enum
 End Namespace

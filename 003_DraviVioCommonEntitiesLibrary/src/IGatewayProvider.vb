@@ -1,0 +1,3 @@
+Public Interface IGatewayProvider
+    Sub Populate(ByVal configData As String)
+End Interface
