@@ -1372,11 +1372,7 @@ Public Class BLAddress
         End Set
     End Property
 
-    ''' <summary>
-    ''' Zip4 is not part of IAddress. Code holding only the interface cannot read it and must work
-    ''' with BLAddress directly.
-    ''' </summary>
-    Public Property Zip4 As String
+    Public Property Zip4 As String Implements IAddress.Zip4
         Get
             Return m_zip4
         End Get

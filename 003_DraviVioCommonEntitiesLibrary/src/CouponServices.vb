@@ -1024,6 +1024,10 @@ Public Class CouponServices
         Expired = 2
         InActive = 4
         Redeemed = 8
+        ActivatesInTheFuture = 16
+        NewCoupon = 0
+        Sent = 32
+        Failed = 64
     End Enum
 
 #End Region

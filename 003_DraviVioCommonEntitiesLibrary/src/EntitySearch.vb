@@ -15,6 +15,10 @@ Public Class EntitySearch
         DOC = 2
         SUPPORT_ARTICLE_FROM_DB = 3
         CONTENT_ARTICLE_FROM_DB = 4
+        bing = 5
+        powerpoint = 6
+        word = 7
+        xls = 8
     End Enum
 
     ''' <summary>
@@ -24,6 +28,8 @@ Public Class EntitySearch
     Public Enum SearchResultType
         Support = 0
         Site = 1
+        Document = 2
+        Web = 3
     End Enum
 
 

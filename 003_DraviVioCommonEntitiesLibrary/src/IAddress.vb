@@ -12,4 +12,5 @@ Public Interface IAddress
     ''' Zip is a string, so leading zeros and ZIP+4 forms are kept.
     ''' </summary>
     Property Zip() As String
+    Property Zip4() As String
 End Interface

@@ -1,6 +1,5 @@
 Option Strict On
 
-Public MustInherit Class IErrorMappingProvider
-    Inherits GatewayProvider
-
-End Class
+Public Interface IErrorMappingProvider
+    Function GetErrorMessageList(ByVal strDataSourceName As String, ByVal aryErrorList As Object, ByVal strErrorMessage As String) As String
+End Interface

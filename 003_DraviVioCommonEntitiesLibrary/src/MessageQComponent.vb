@@ -43,7 +43,6 @@ Public Class MessageQComponent
         '
         'MessageQueue1
         '
-        Me.MessageQueue1.MessageReadPropertyFilter.LookupId = True
         Me.MessageQueue1.Path = "mqhost.example\Private$\PortalErrorLogging"
 
     End Sub
@@ -51,14 +50,12 @@ Public Class MessageQComponent
 
     Public Sub AddAMessage(ByVal strPath As String, ByVal strMessage As String)
         MessageQueue1.Path = strPath
-        MessageQueue1.Label = "Portal Errors"
         MessageQueue1.Formatter = New System.Messaging.XmlMessageFormatter
         MessageQueue1.Send(strMessage)
     End Sub
 
     Public Sub AddAMessage(ByVal strPath As String, ByVal errObj As Object)
         MessageQueue1.Path = strPath
-        MessageQueue1.Label = "Portal Errors"
         MessageQueue1.Formatter = New System.Messaging.XmlMessageFormatter
         MessageQueue1.Send(errObj)
     End Sub

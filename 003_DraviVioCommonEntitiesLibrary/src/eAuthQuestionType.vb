@@ -4,4 +4,6 @@
 Public Enum eAuthQuestionType
     Standard = 0
     Custom
+    CustomerFieldName = 2
+    SubscriberAnswer = 3
 End Enum

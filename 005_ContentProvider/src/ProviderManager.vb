@@ -1052,7 +1052,7 @@ Public Class ProviderManager
                     CustomizationsDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     For Each l As DataRow In ds.Tables("CHOICES").Rows
                         If l("CUSTOMIZATION_TABLE_ID") = k("CUSTOMIZATION_TABLE_ID") Then
-                            CustomizationsDictionary.Add(l("ID"), New Library.Items(l("ID"), l("DESCRIPTION"), Library.Enumerations.GwyItemType.ChoiceItem, 0, Nothing, Nothing, "GWY"))
+                            CustomizationsDictionary.Add(l("ID"), New Library.Items(l("ID"), l("DESCRIPTION"), Library.Enumerations.GwyItemType.Choice, 0, Nothing, Nothing, "GWY"))
                         End If
                     Next
                     ChoicesDictionary.Add(k("ID"), New Library.Items(k("ID"), k("DESCRIPTION"), Library.Enumerations.GwyItemType.Customization, 0, Nothing, CustomizationsDictionary, "GWY"))

@@ -9,7 +9,6 @@ Imports EBSServicesProvider.WSCSG_Payment
 Imports EBSServicesProvider.WSICOMS_Account
 
 Partial Public Class ProviderManager
-    Implements IEBSServicesProvider
 
 #Region "Builders"
 

@@ -57,6 +57,8 @@ Partial Public Class ProviderManager
                 wsReqGetOrders.CustomerId = objParam.CustomerId
                 wsReqGetOrders.LocationId = objParam.LocationId
 
+                wsCSGOrder = New WSCSG_Order.OrderServicePort
+                wsCSGOrder.Url = New System.Uri(CType(HttpContext.Current.Application.Item(Constant.EBSSERVICESPROVIDER_CSGORDERWEBSERVICE_URL), String)).AbsoluteUri
                 Dim wsResGetOrders As WSCSG_Order.GetOrdersResponse = wsCSGOrder.GetOrders(wsReqGetOrders)
 
                 ' A missing response and a missing Result block both count as no data, because the
@@ -117,6 +119,8 @@ Partial Public Class ProviderManager
                 wsReqGetOrders.OrderCheckInStatus = objParam.OrderCheckInStatus
                 wsReqGetOrders.WorkOrderNumber = objParam.WorkOrderNumber
 
+                wsICOMSOrder = New WSICOMS_Order.OrderServicePort
+                wsICOMSOrder.Url = New System.Uri(CType(HttpContext.Current.Application.Item(Constant.EBSSERVICESPROVIDER_ICOMSORDERWEBSERVICE_URL), String)).AbsoluteUri
                 Dim wsResGetOrders As WSICOMS_Order.GetOrdersResponse = wsICOMSOrder.GetOrders(wsReqGetOrders)
                 If wsResGetOrders Is Nothing Then
                     Throw New Exception("Web service did not return any data")

@@ -159,7 +159,7 @@ Partial Public Class ProviderManager
             ' Any return code other than Success is thrown here as its enum name, so the Result
             ' copy below never runs for a failed call. The caller then sees only Exception,
             ' ExceptionMessage and ExceptionStackTrace, with results.Result left unset.
-            If rsp.Result.ReturnCode <> WSCLU.ResultReturnCode.Success Then Throw New System.Exception(rsp.Result.ReturnCode.ToString())
+            If rsp.Result.ReturnCode <> Global.EBSServicesProvider.WSCLU.ResultReturnCode.Success Then Throw New System.Exception(rsp.Result.ReturnCode.ToString())
 
             ' A successful response may still carry no lineup. In that case results.SingleLineup
             ' stays Nothing and no failure is reported.
@@ -280,7 +280,7 @@ Partial Public Class ProviderManager
             rsp = wsCLU.GetLineupBySystemFTA(request)
             If rsp Is Nothing Then Throw New System.Exception("Web service did not return any data")
             If rsp.Result Is Nothing Then Throw New System.Exception("Web service did not return any data")
-            If rsp.Result.ReturnCode <> WSCLU.ResultReturnCode.Success Then Throw New System.Exception(rsp.Result.ReturnCode.ToString())
+            If rsp.Result.ReturnCode <> Global.EBSServicesProvider.WSCLU.ResultReturnCode.Success Then Throw New System.Exception(rsp.Result.ReturnCode.ToString())
 
             If Not rsp.SingleLineup Is Nothing Then
                 results.SingleLineup = New EntityEBSServices.SingleLineup()
@@ -379,7 +379,7 @@ Partial Public Class ProviderManager
             rsp = wsCLU.GetLineupByZipZip4(request)
             If rsp Is Nothing Then Throw New System.Exception("Web service did not return any data")
             If rsp.Result Is Nothing Then Throw New System.Exception("Web service did not return any data")
-            If rsp.Result.ReturnCode <> WSCLU.ResultReturnCode.Success Then Throw New System.Exception(rsp.Result.ReturnCode.ToString())
+            If rsp.Result.ReturnCode <> Global.EBSServicesProvider.WSCLU.ResultReturnCode.Success Then Throw New System.Exception(rsp.Result.ReturnCode.ToString())
 
             If Not rsp.SingleLineup Is Nothing Then
                 results.SingleLineup = New EntityEBSServices.SingleLineup()

@@ -259,7 +259,7 @@ Public Class ProviderManager
     ''' <summary>
     ''' Rebuilds the whole cache from the table into a new dictionary, then swaps it in.
     ''' </summary>
-    Private Sub UpdateErrorMappingCollection()
+    Public Sub UpdateErrorMappingCollection()
         Dim strSQLStatement As String = "SELECT * FROM Admin.ERROR_CODE_MAPPING"
         Me.CMD = Me.DB.GetSqlStringCommand(strSQLStatement)
         Dim dsDataSet As DataSet = Me.DB.ExecuteDataSet(Me.CMD)

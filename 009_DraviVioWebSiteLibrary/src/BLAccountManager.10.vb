@@ -13,11 +13,11 @@ Partial Public Class BLAccountManager
                 Dim MSEmailInfo As BLAccount.BLMember.BLMSEmailInfo
                 Dim oldpack As BLAccount.BLMember.BLMSPackageInfo
 
-                If account.User Is Nothing Then
-                    account.User = New BLAccount.BLMember
+                If account.Person Is Nothing Then
+                    account.Person = New BLAccount.BLMember
                 End If
-                If account.User.MSPackageInfo Is Nothing Then
-                    account.User.MSPackageInfo = New Generic.List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
+                If account.Person.MSPackageInfo Is Nothing Then
+                    account.Person.MSPackageInfo = New Generic.List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
                 End If
 
                 For Each pkg In objResponse.families
@@ -39,11 +39,11 @@ Partial Public Class BLAccountManager
                                         MSEmailInfo.hOHStatusField = eMailInfo.HOHStatus
                                         Select Case eMailInfo.HOHStatus.ToString.Trim.ToUpper
                                             Case "P"
-                                                MSEmailInfo.IsParentEAddress = True
+                                                MSEmailInfo.IsParentEAddressField = True
                                             Case "C"
-                                                MSEmailInfo.IsParentEAddress = False
+                                                MSEmailInfo.IsParentEAddressField = False
                                             Case Else
-                                                MSEmailInfo.IsParentEAddress = False
+                                                MSEmailInfo.IsParentEAddressField = False
                                         End Select
                                     End If
                                     If Not eMailInfo.provisioningId Is Nothing Then
@@ -69,14 +69,14 @@ Partial Public Class BLAccountManager
                             MSPack.typeField = pkg.type
                         End If
                         'Remove Expired
-                        For Each oldpack In account.User.MSPackageInfo
+                        For Each oldpack In account.Person.MSPackageInfo
                             If oldpack.provisioningIdField.Trim = MSPack.provisioningIdField.Trim Then
                                 MSPack.webspaceField = oldpack.webspaceField
-                                account.User.MSPackageInfo.Remove(oldpack)
+                                account.Person.MSPackageInfo.Remove(oldpack)
                                 Exit For
                             End If
                         Next
-                        account.User.MSPackageInfo.Add(MSPack)
+                        account.Person.MSPackageInfo.Add(MSPack)
                     End If
                 Next
             End If
@@ -92,11 +92,11 @@ Partial Public Class BLAccountManager
                 Dim MSEmailInfo As BLAccount.BLMember.BLMSEmailInfo
                 Dim oldpack As BLAccount.BLMember.BLMSPackageInfo
 
-                If account.User Is Nothing Then
-                    account.User = New BLAccount.BLMember
+                If account.Person Is Nothing Then
+                    account.Person = New BLAccount.BLMember
                 End If
-                If account.User.MSPackageInfo Is Nothing Then
-                    account.User.MSPackageInfo = New Generic.List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
+                If account.Person.MSPackageInfo Is Nothing Then
+                    account.Person.MSPackageInfo = New Generic.List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
                 End If
 
                 For Each pkg In objResponse.families
@@ -121,11 +121,11 @@ Partial Public Class BLAccountManager
                                         MSEmailInfo.hOHStatusField = eMailInfo.HOHStatus
                                         Select Case eMailInfo.HOHStatus.ToString.Trim.ToUpper
                                             Case "P"
-                                                MSEmailInfo.IsParentEAddress = True
+                                                MSEmailInfo.IsParentEAddressField = True
                                             Case "C"
-                                                MSEmailInfo.IsParentEAddress = False
+                                                MSEmailInfo.IsParentEAddressField = False
                                             Case Else
-                                                MSEmailInfo.IsParentEAddress = False
+                                                MSEmailInfo.IsParentEAddressField = False
                                         End Select
                                     End If
                                     If Not eMailInfo.provisioningId Is Nothing Then
@@ -151,14 +151,14 @@ Partial Public Class BLAccountManager
                             MSPack.typeField = pkg.type
                         End If
                         'Remove Expired
-                        For Each oldpack In account.User.MSPackageInfo
+                        For Each oldpack In account.Person.MSPackageInfo
                             If oldpack.provisioningIdField.Trim = MSPack.provisioningIdField.Trim Then
                                 MSPack.webspaceField = oldpack.webspaceField
-                                account.User.MSPackageInfo.Remove(oldpack)
+                                account.Person.MSPackageInfo.Remove(oldpack)
                                 Exit For
                             End If
                         Next
-                        account.User.MSPackageInfo.Add(MSPack)
+                        account.Person.MSPackageInfo.Add(MSPack)
                     End If
                 Next
             End If
@@ -189,14 +189,14 @@ Partial Public Class BLAccountManager
             configSync = Activator.GetObject(GetType(IMemberServicesProvider), HttpContext.Current.Application("RemoteURL_MemberServicesProvider"))
             resp = DirectCast(configSync.CreateEmailAccount(emailParams), DraviVio.CommonEntities.Library.EntityMemberServices.TheCommonResponse)
             If Not resp.Exception Then
-                If account Is Nothing OrElse account.User Is Nothing OrElse account.User.MSPackageInfo Is Nothing Then
+                If account Is Nothing OrElse account.Person Is Nothing OrElse account.Person.MSPackageInfo Is Nothing Then
                 Else
-                    For Each ab As IAccount.IMember.IMemberServicePackageInfo In account.User.MSPackageInfo
+                    For Each ab As IAccount.IMember.IMemberServicePackageInfo In account.Person.MSPackageInfo
                         If ab.provisioningIdField = lProvisioningID Then
                             If ab.emailsField Is Nothing Then ab.emailsField = New Generic.List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServiceEmailInfo)
                             Dim msei As New BLAccount.BLMember.BLMSEmailInfo
                             msei.domainField = lDomain
-                            msei.IsParentEAddress = False
+                            msei.IsParentEAddressField = False
                             msei.provisioningIdField = lProvisioningID
                             msei.userNameField = eMailID.Substring(0, InStr(eMailID, "@") - 1)
                             ab.emailsField.Add(msei)
@@ -351,12 +351,12 @@ Partial Public Class BLAccountManager
                             Dim bSecurityKey As Boolean = False
                             If account Is Nothing Then account = New BLAccount
 
-                            If account.User Is Nothing Then account.User = New BLAccount.BLMember
+                            If account.Person Is Nothing Then account.Person = New BLAccount.BLMember
 
-                            If account.User.MSPackageInfo Is Nothing Then account.User.MSPackageInfo = New Generic.List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
+                            If account.Person.MSPackageInfo Is Nothing Then account.Person.MSPackageInfo = New Generic.List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
 
-                            If account.User.MSPackageInfo.Count > 0 Then
-                                For Each ab As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                            If account.Person.MSPackageInfo.Count > 0 Then
+                                For Each ab As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                                     If ab.provisioningIdField.Trim = BLMemberSecurityKey.provisioningIdField.Trim Then
                                         ab.SecurityKeys = BLMemberSecurityKey.SecurityKeys
                                         bSecurityKey = True
@@ -365,7 +365,7 @@ Partial Public Class BLAccountManager
                             End If
 
                             If bSecurityKey = False Then
-                                account.User.MSPackageInfo.Add(BLMemberSecurityKey)
+                                account.Person.MSPackageInfo.Add(BLMemberSecurityKey)
                             End If
                         Next
 
@@ -444,11 +444,11 @@ Partial Public Class BLAccountManager
             resp = DirectCast(configSync.RemoveEmailAccount(afparams), DraviVio.CommonEntities.Library.EntityMemberServices.TheCommonResponse)
             If Not resp.Exception Then
 
-                If account Is Nothing OrElse account.User Is Nothing OrElse account.User.MSPackageInfo Is Nothing Then
+                If account Is Nothing OrElse account.Person Is Nothing OrElse account.Person.MSPackageInfo Is Nothing Then
                 Else
-                    For Each msPackage As IAccount.IMember.IMemberServicePackageInfo In account.User.MSPackageInfo
+                    For Each msPackage As IAccount.IMember.IMemberServicePackageInfo In account.Person.MSPackageInfo
                         For Each MSEmailAddress As BLAccount.BLMember.BLMSEmailInfo In msPackage.emailsField
-                            If MSEmailAddress.FullEmailAddress = eMailID Then
+                            If MSEmailAddress.FullEmailAddressField = eMailID Then
                                 msPackage.emailsField.Remove(MSEmailAddress)
                                 Me.SetSession("AccountManager", ValuesForSetSession)
                                 Exit For

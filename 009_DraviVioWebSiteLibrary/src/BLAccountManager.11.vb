@@ -40,9 +40,9 @@ Partial Public Class BLAccountManager
             If Not theResponse.Exception Then
 
                 If account IsNot Nothing Then
-                    If account.User IsNot Nothing Then
-                        If account.User.MSPackageInfo IsNot Nothing Then
-                            For Each pkg As IAccount.IMember.IMemberServicePackageInfo In account.User.MSPackageInfo
+                    If account.Person IsNot Nothing Then
+                        If account.Person.MSPackageInfo IsNot Nothing Then
+                            For Each pkg As IAccount.IMember.IMemberServicePackageInfo In account.Person.MSPackageInfo
 
                                 Dim bDidThisRun1 As Boolean = False
 
@@ -50,8 +50,8 @@ Partial Public Class BLAccountManager
 
                                     ' Every entry equal to emailID is marked primary, so
                                     ' duplicates all end up with "P".
-                                    If eml.FullEmailAddress = emailID Then
-                                        eml.IsParentEAddress = True
+                                    If eml.FullEmailAddressField = emailID Then
+                                        eml.IsParentEAddressField = True
                                         eml.hOHStatusField = "P"
                                         bDidThisRun1 = True
                                     End If
@@ -66,8 +66,8 @@ Partial Public Class BLAccountManager
 
                                     For Each eml As BLAccount.BLMember.BLMSEmailInfo In pkg.emailsField
 
-                                        If eml.FullEmailAddress <> emailID Then
-                                            eml.IsParentEAddress = False
+                                        If eml.FullEmailAddressField <> emailID Then
+                                            eml.IsParentEAddressField = False
                                             eml.hOHStatusField = "C"
                                         End If
 
@@ -129,7 +129,7 @@ Partial Public Class BLAccountManager
 
             ' Nothing is sent to the billing system when the account number is missing.
             If accountNumber Is Nothing Then
-                LogException(New Exception("Could not find account number to pay by credit card"), ExceptionSeverity.Severe)
+                BLCommon.LogException(New Exception("Could not find account number to pay by credit card"), ExceptionSeverity.Severe)
                 Return Nothing
             End If
 
@@ -166,16 +166,16 @@ Partial Public Class BLAccountManager
                     crdReq.Number = cardNumber
 
                     Select Case CType(cardType, Enumerations.CreditCardType)
-                        Case Enumerations.CreditCardType.Amex
+                        Case Enumerations.CreditCardType.AmericanExpress
                             crdReq.Type = CardPaymentRequestCreditCardType.Amex
-                        Case Enumerations.CreditCardType.MasterCard
+                        Case Enumerations.CreditCardType.Master
                             crdReq.Type = CardPaymentRequestCreditCardType.MasterCard
                         Case Enumerations.CreditCardType.Visa
                             crdReq.Type = CardPaymentRequestCreditCardType.Visa
                         Case Enumerations.CreditCardType.Discover
                             crdReq.Type = CardPaymentRequestCreditCardType.Discover
                         Case Else
-                            LogException(New Exception("Invalid card type: " & cardType), ExceptionSeverity.Severe)
+                            BLCommon.LogException(New Exception("Invalid card type: " & cardType), ExceptionSeverity.Severe)
                             Return Nothing
                     End Select
 
@@ -242,11 +242,11 @@ Partial Public Class BLAccountManager
 
                                 Return confirmation
                             Else
-                                LogException(New Exception("Could not find confirmation number for pay by credit card"), ExceptionSeverity.Severe)
+                                BLCommon.LogException(New Exception("Could not find confirmation number for pay by credit card"), ExceptionSeverity.Severe)
                                 Return Nothing
                             End If
                         Else
-                            LogException(New Exception("Could not find account number to pay by credit card"), ExceptionSeverity.Severe)
+                            BLCommon.LogException(New Exception("Could not find account number to pay by credit card"), ExceptionSeverity.Severe)
                             Return Nothing
                         End If
                     End If
@@ -297,7 +297,7 @@ Partial Public Class BLAccountManager
                     If [Enum].IsDefined(GetType(StatementCode), CType(CInt(Right(accountNumber, 1)), StatementCode)) Then
                         pmtReq(0).StatementCode = CInt(Right(accountNumber, 1))
                     Else
-                        LogException(New Exception("Invalid Statement code: " & accountID), ExceptionSeverity.Severe)
+                        BLCommon.LogException(New Exception("Invalid Statement code: " & accountID), ExceptionSeverity.Severe)
                         Return Nothing
                     End If
 
@@ -312,16 +312,16 @@ Partial Public Class BLAccountManager
                     ' The accepted card types differ by system. CSG takes Discover but not Diners
                     ' Club, and ICOMS the reverse.
                     Select Case CType(cardType, Enumerations.CreditCardType)
-                        Case Enumerations.CreditCardType.Amex
+                        Case Enumerations.CreditCardType.AmericanExpress
                             crdReq.CreditCardType = EntityEBSServices.CreditCardType.Amex
-                        Case Enumerations.CreditCardType.MasterCard
+                        Case Enumerations.CreditCardType.Master
                             crdReq.CreditCardType = EntityEBSServices.CreditCardType.MasterCard
                         Case Enumerations.CreditCardType.Visa
                             crdReq.CreditCardType = EntityEBSServices.CreditCardType.Visa
                         Case Enumerations.CreditCardType.DinersClub
                             crdReq.CreditCardType = EntityEBSServices.CreditCardType.DinersClub
                         Case Else
-                            LogException(New Exception("Invalid card type: " & cardType), ExceptionSeverity.Severe)
+                            BLCommon.LogException(New Exception("Invalid card type: " & cardType), ExceptionSeverity.Severe)
                             Return Nothing
                     End Select
 
@@ -382,7 +382,7 @@ Partial Public Class BLAccountManager
 
                                 Return confirmation
                             Else
-                                LogException(New Exception("Could not find confirmation number for pay by credit card"), ExceptionSeverity.Severe)
+                                BLCommon.LogException(New Exception("Could not find confirmation number for pay by credit card"), ExceptionSeverity.Severe)
                                 Return Nothing
                             End If
                         Else
@@ -397,7 +397,7 @@ Partial Public Class BLAccountManager
 
         Catch e As Exception
             ' Every failure is logged as Severe and then passed on to the caller.
-            LogException(e, ExceptionSeverity.Severe)
+            BLCommon.LogException(e, ExceptionSeverity.Severe)
             Throw e
         End Try
 

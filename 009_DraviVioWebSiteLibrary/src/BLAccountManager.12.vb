@@ -61,7 +61,7 @@ Partial Public Class BLAccountManager
                                 .Type = EntityEBSServices.CardPaymentRequestCreditCardType.AMERICANEXPRESS
                             Case Enumerations.CreditCardType.Discover
                                 .Type = EntityEBSServices.CardPaymentRequestCreditCardType.DISCOVER
-                            Case Enumerations.CreditCardType.MasterCard
+                            Case Enumerations.CreditCardType.Master
                                 .Type = EntityEBSServices.CardPaymentRequestCreditCardType.MASTERCARD
                             Case Enumerations.CreditCardType.Visa
                                 .Type = EntityEBSServices.CardPaymentRequestCreditCardType.VISA
@@ -123,7 +123,7 @@ Partial Public Class BLAccountManager
                         Return Nothing
                     End If
 
-                Case Enumerations.BillingVendorType.ICOMS
+                Case Enumerations.BillingVendorType.ICOM
 
                     Dim request As New EntityEBSServices.AddCardPaymentRequestICOMS
                     Dim icomsresponse As New EntityEBSServices.AddCardPaymentResponseICOMS
@@ -161,9 +161,9 @@ Partial Public Class BLAccountManager
                                 .CreditCardType = EntityEBSServices.CreditCardType.AmericanExpress
                             Case Enumerations.CreditCardType.Discover
                                 .CreditCardType = EntityEBSServices.CreditCardType.Discover
-                            Case Enumerations.CreditCardType.MasterCard
+                            Case Enumerations.CreditCardType.Master
                                 .CreditCardType = EntityEBSServices.CreditCardType.MasterCard
-                            Case Enumerations.CreditCardType.VisaDebit
+                            Case Enumerations.CreditCardType.Debit
                                 .CreditCardType = EntityEBSServices.CreditCardType.Visa
                             Case Else
                                 common.LogException(New Exception("Invalid card type: " & cardType), Enumerations.ExceptionSeverity.Exception)

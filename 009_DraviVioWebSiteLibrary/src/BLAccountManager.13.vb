@@ -2,7 +2,6 @@ Imports System.Web
 Imports System.Web.UI
 Imports DraviVio.CommonEntities.Library
 Imports DraviVio.CommonEntities.Library.EntityEBSServices
-Imports DraviVio.CommonEntities.Library.IAccount
 
 Partial Public Class BLAccountManager
     Inherits AccountClient
@@ -158,7 +157,7 @@ Partial Public Class BLAccountManager
                         Return Nothing
                     End If
 
-                Case Enumerations.BillingVendorType.ICOMS
+                Case Enumerations.BillingVendorType.ICOM
                     eaepr_ICOMS = New EntityEBSServices.AddEFTPaymentRequestICOMS
                     eaer_ICOMS = New EntityEBSServices.AddEFTPaymentResponseICOMS
                     eftpmt = New EntityEBSServices.EFTPayment(0) {}

@@ -305,14 +305,14 @@ Partial Public Class BLAccountManager
                     Dim errorRecommendedAction As String = ""
                     Dim errorValues As String = ""
 
-                    serviceability = GetServiceabilityByTelephoneeNumber(account.HomePhone, vendorType, errorMessage, errorCode, errorDescription, errorRecommendedAction, errorValues)
+                    serviceability = GetServiceabilityByTelephoneeNumber(account.Phone, vendorType, errorMessage, errorCode, errorDescription, errorRecommendedAction, errorValues)
                     ' An empty or missing result returns Nothing. When several entries are
                     ' found, the first one is used.
                     Dim homePhoneFound As Boolean = If(serviceability IsNot Nothing AndAlso serviceability.Count > 0, True, False)
                     If (homePhoneFound) Then
 
                     Else
-                        Common.LogException(New Exception("Account Manager: Pay By Credit Card - My Account returns multiple accounts: " & account.HomePhone), ExceptionSeverity.Error)
+                        Common.LogException(New Exception("Account Manager: Pay By Credit Card - My Account returns multiple accounts: " & account.Phone), ExceptionSeverity.Error)
                         Return Nothing
                     End If
                     Dim location As IAccount.IBill = serviceability.Item(0)

@@ -39,8 +39,8 @@ Partial Public Class BLAccountManager
             Select Case objReturnBillingVendorType
                 Case Enumerations.BillingVendorType.CSG
                     account.BillingVendorType = Enumerations.BillingVendorType.CSG
-                Case Enumerations.BillingVendorType.ICOMS
-                    account.BillingVendorType = Enumerations.BillingVendorType.ICOMS
+                Case Enumerations.BillingVendorType.ICOM
+                    account.BillingVendorType = Enumerations.BillingVendorType.ICOM
             End Select
 
             ' Or does not short-circuit, but VB compares a Nothing string as empty, so the
@@ -134,7 +134,7 @@ Partial Public Class BLAccountManager
 
 
 
-                    Case Enumerations.BillingVendorType.ICOMS
+                    Case Enumerations.BillingVendorType.ICOM
 
                         'Extend logic to include ICOMS account
                         Dim _GetAccountStatementsRequestICOMS As EntityEBSServices.GetAccountStatementsAllRequestICOMS
@@ -261,11 +261,11 @@ Partial Public Class BLAccountManager
                 _ReturnBillSummary.Add(_item)
             Next
             account.Bill = _AccountBilling
-            If account.User Is Nothing Then account.User = New BLAccount.BLMember()
-            If account.User.Email Is Nothing Then account.User.Email = New List(Of IAccount.IMember.IEmail)
+            If account.Person Is Nothing Then account.Person = New BLAccount.BLMember()
+            If account.Person.Email Is Nothing Then account.Person.Email = New List(Of IAccount.IMember.IEmail)
             ' Each successful lookup appends another entry, so repeated calls in one session
             ' add the same address again.
-            account.User.Email.Add(New BLAccount.BLMember.BLEMail(email, True))
+            account.Person.Email.Add(New BLAccount.BLMember.BLEMail(email, True))
 
             SetSession("AccountManager", ValuesForSetSession)
             Return _ReturnBillSummary
@@ -312,7 +312,7 @@ Partial Public Class BLAccountManager
 
                 ' account.User and its MSPackageInfo must already be set, because this loop
                 ' does not create them.
-                For Each objMSInfo In account.User.MSPackageInfo
+                For Each objMSInfo In account.Person.MSPackageInfo
 
                     ' Only the stored id is trimmed here, unlike RemoveWebSpaceAccount, so a
                     ' provisioningID with surrounding spaces matches no package. True is still
@@ -373,7 +373,7 @@ Partial Public Class BLAccountManager
 
             ' If no package matches, webspaceLogin is left unset and the request is still
             ' sent.
-            For Each objMSInfo As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+            For Each objMSInfo As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                 If objMSInfo.provisioningIdField.Trim = provisioningID.Trim Then
                     _req.webspaceLogin = objMSInfo.webspaceField
                     Exit For
@@ -391,7 +391,7 @@ Partial Public Class BLAccountManager
             'If Successful clear the webspace name in Session and return true
             'If failed log error
             If Not _res.Exception Then
-                For Each objMSInfo As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                For Each objMSInfo As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                     If objMSInfo.provisioningIdField.Trim = provisioningID.Trim Then
                         objMSInfo.webspaceField = Nothing
                         Exit For
@@ -440,10 +440,10 @@ Partial Public Class BLAccountManager
             If account Is Nothing = False Then
                 If account.MyAccountCachedPropertyNames Is Nothing = False Then
                     If (account.MyAccountCachedPropertyNames.Contains("webspace") = False) Then
-                        If account.User Is Nothing = False Then
-                            If account.User.MSPackageInfo Is Nothing = False Then
-                                If account.User.MSPackageInfo.Count > 0 Then
-                                    For Each objMSPackageInfo As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                        If account.Person Is Nothing = False Then
+                            If account.Person.MSPackageInfo Is Nothing = False Then
+                                If account.Person.MSPackageInfo.Count > 0 Then
+                                    For Each objMSPackageInfo As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                                         If objMSPackageInfo.webspaceField Is Nothing Then
 
                                             Dim _UpdateMyAccountWebSpaceNameInAccountObject As Boolean = UpdateMyAccountWebSpaceNameInAccountObject()
@@ -508,19 +508,19 @@ Partial Public Class BLAccountManager
                             If account Is Nothing Then
                                 account = New BLAccount
                             End If
-                            If account.User Is Nothing Then
-                                account.User = New BLAccount.BLMember
+                            If account.Person Is Nothing Then
+                                account.Person = New BLAccount.BLMember
                             End If
-                            If account.User.MSPackageInfo Is Nothing Then
-                                account.User.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
+                            If account.Person.MSPackageInfo Is Nothing Then
+                                account.Person.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
                             End If
 
                             ' When the list already holds packages, response entries are only
                             ' copied onto the ones whose trimmed provisioning id matches.
                             ' Unmatched response entries are not added.
-                            If account.User.MSPackageInfo.Count > 0 Then
+                            If account.Person.MSPackageInfo.Count > 0 Then
 
-                                For Each objMSPackageInfo As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                                For Each objMSPackageInfo As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
 
                                     If objMSPackageInfo.webspaceField Is Nothing Then
                                         ' Every stored package with a Nothing name gets "",
@@ -535,7 +535,7 @@ Partial Public Class BLAccountManager
                                 Next
                             Else
                                 'call add if invalid
-                                account.User.MSPackageInfo.Add(_objMSPackageInfo)
+                                account.Person.MSPackageInfo.Add(_objMSPackageInfo)
                             End If
 
                         Next

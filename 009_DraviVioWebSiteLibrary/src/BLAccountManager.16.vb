@@ -114,7 +114,7 @@ Partial Public Class BLAccountManager
                 End If
                 SetSession("AccountManager", ValuesForSetSession)
                 Common.LogException(New ApplicationException("Account Manager -Check Telephone Number failed for:" & areaCode & "-" & prefixCode), ExceptionSeverity.Medium)
-                Return Enumerations.TriState.NotSet.ToString()
+                Return Enumerations.TriState.Unspecified.ToString()
             End If
         Catch ex As Exception
             ' Every failure reaches the caller as this one ApplicationException, with the original
@@ -365,7 +365,7 @@ Partial Public Class BLAccountManager
                 If (Not response.CouponStatusResult Is Nothing) Then
                     Dim statusItem As New BLCouponStatus
 
-                    statusItem.AccountNumber = response.CouponStatusResult.AccountId
+                    statusItem.AccountId = response.CouponStatusResult.AccountId
                     statusItem.CouponId = response.CouponStatusResult.CouponId
                     statusItem.CouponDescription = response.CouponStatusResult.CouponDescription
                     ' Known statuses become the codes "0", "1", "4" and "8", and any other value
@@ -490,7 +490,7 @@ Partial Public Class BLAccountManager
                     For Each ch As CouponServices.CustomerRedemptionHistoryResult In response.CouponRedemptionHistoryResult
                         Dim couponStatusCh As New BLCouponStatus
 
-                        couponStatusCh.AccountNumber = ch.AccountId
+                        couponStatusCh.AccountId = ch.AccountId
                         couponStatusCh.CouponId = ch.CouponId
                         couponStatusCh.CouponDescription = ch.CouponDescription
                         ' Enum name here, not the numeric codes used by CouponStatus.

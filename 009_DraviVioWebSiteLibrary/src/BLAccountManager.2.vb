@@ -41,8 +41,8 @@ Partial Public Class BLAccountManager
 
                 Dim ExistingLOBs As New List(Of DraviVio.CommonEntities.Library.Enumerations.Category)
                 If Not account Is Nothing Then
-                    If Not account.ExistingLOB Is Nothing Then
-                        ExistingLOBs = account.ExistingLOB
+                    If Not account.ExistingService Is Nothing Then
+                        ExistingLOBs = account.ExistingService
                     End If
                 End If
                 ' From here on, even a failed sign-in leaves a fresh account without the
@@ -79,7 +79,7 @@ Partial Public Class BLAccountManager
                     ''Need to validate account number==null.  If not null, move on to next set of code.  Else break from the code
                     Dim NewExistingLOBs As New List(Of DraviVio.CommonEntities.Library.Enumerations.Category)()
                     If Not account Is Nothing Then
-                        account.ExistingLOB = ExistingLOBs
+                        account.ExistingService = ExistingLOBs
                     End If
                     If MSAuthenticateMsresults.accountNumber Is Nothing Then
                         BLCommon.LogException(New Exception("Invalid account Number"), DraviVio.CommonEntities.Library.Enumerations.ExceptionSeverity.High)
@@ -114,11 +114,11 @@ Partial Public Class BLAccountManager
                     End If
                     '' We also need to get contact/bill information from the mem serv in order to get a contact email
                     If Not GetSignInDataResponse.MSAuthenticateMsExResponse Is Nothing Then
-                        account.User = New DraviVio.CommonEntities.Library.BLAccount.BLMember()
+                        account.Person = New DraviVio.CommonEntities.Library.BLAccount.BLMember()
 
-                        account.User.ContactEmailAddress = GetSignInDataResponse.MSAuthenticateMsExResponse.contactEmail
-                        account.User.FirstName = GetSignInDataResponse.MSAuthenticateMsExResponse.firstName
-                        account.User.LastName = GetSignInDataResponse.MSAuthenticateMsExResponse.lastName
+                        account.Person.ContactEmailAddress = GetSignInDataResponse.MSAuthenticateMsExResponse.contactEmail
+                        account.Person.FirstName = GetSignInDataResponse.MSAuthenticateMsExResponse.firstName
+                        account.Person.LastName = GetSignInDataResponse.MSAuthenticateMsExResponse.lastName
                         account.AccountType = GetSignInDataResponse.MSAuthenticateMsExResponse.accountType
                         '' Need to set the bill address
                         Dim serviceAddress As New BLAddress
@@ -167,7 +167,7 @@ Partial Public Class BLAccountManager
                         ' The address and phone are set only after the zip check passes. A zip
                         ' failure returns before they are set.
                         account.Address = serviceAddress
-                        account.HomePhone = GetSignInDataResponse.MSAuthenticateMsExResponse.phoneNumber
+                        account.Phone = GetSignInDataResponse.MSAuthenticateMsExResponse.phoneNumber
                     End If
                     If Not GetSignInDataResponse.MSAuthenticateMsExResponse Is Nothing Then
                         If Not GetSignInDataResponse.MSAuthenticateMsExResponse.packageArray Is Nothing Then
@@ -176,7 +176,7 @@ Partial Public Class BLAccountManager
                                     If Not GetSignInDataResponse.MSAuthenticateMsExResponse.packageArray Is Nothing Then
                                         If GetSignInDataResponse.MSAuthenticateMsExResponse.packageArray.Length > 0 Then
                                             If Not GetSignInDataResponse.MSAuthenticateMsExResponse.packageArray(idx) Is Nothing Then
-                                                If Not account.ExistingLOB Is Nothing Then
+                                                If Not account.ExistingService Is Nothing Then
                                                     If Not (GetSignInDataResponse.MSAuthenticateMsExResponse.packageArray(idx).type Is Nothing) Then
                                                         Dim lowerCaseType As String
                                                         Dim moxiPackageName As Boolean = False
@@ -208,8 +208,8 @@ Partial Public Class BLAccountManager
                                                         ' ExistingLOB unchanged.
                                                         Select Case lowerCaseType
                                                             Case "hsd"
-                                                                If Not (account.ExistingLOB.Contains(DraviVio.CommonEntities.Library.Enumerations.Category.Internet) = True) Then
-                                                                    account.ExistingLOB.Add(DraviVio.CommonEntities.Library.Enumerations.Category.Internet)
+                                                                If Not (account.ExistingService.Contains(DraviVio.CommonEntities.Library.Enumerations.Category.Internet) = True) Then
+                                                                    account.ExistingService.Add(DraviVio.CommonEntities.Library.Enumerations.Category.Internet)
                                                                 End If
                                                             Case Else
                                                                 lowerCaseType = lowerCaseType 'do nothing
@@ -259,13 +259,13 @@ Partial Public Class BLAccountManager
                                         If account Is Nothing Then
                                             account = New DraviVio.CommonEntities.Library.BLAccount
                                         End If
-                                        If account.User Is Nothing Then
-                                            account.User = New DraviVio.CommonEntities.Library.BLAccount.BLMember
+                                        If account.Person Is Nothing Then
+                                            account.Person = New DraviVio.CommonEntities.Library.BLAccount.BLMember
                                         End If
-                                        If account.User.MSPackageInfo Is Nothing Then
-                                            account.User.MSPackageInfo = New List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
+                                        If account.Person.MSPackageInfo Is Nothing Then
+                                            account.Person.MSPackageInfo = New List(Of DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo)
                                         End If
-                                        account.User.MSPackageInfo.Add(lPack)
+                                        account.Person.MSPackageInfo.Add(lPack)
 
                                     Next
                                 End If
@@ -307,7 +307,7 @@ Partial Public Class BLAccountManager
                             Case "100", "200", "300", "400", "500", "700", "800"
 
                                 'all cases do the same code, so lets just drop back into that block
-                                account.BillingVendorType = DraviVio.CommonEntities.Library.Enumerations.BillingVendorType.ICOMS
+                                account.BillingVendorType = DraviVio.CommonEntities.Library.Enumerations.BillingVendorType.ICOM
                                 Dim EPP As New BillSummary(i)
                                 account.Bill.Add(EPP)
                             Case Else
@@ -422,7 +422,7 @@ Partial Public Class BLAccountManager
 
                                                             getICOMSBillStatements(resGetData.PreConversionICOMSAccountNumber, responseICOMS)
 
-                                                            account.BillingVendorType = Enumerations.BillingVendorType.ICOMS
+                                                            account.BillingVendorType = Enumerations.BillingVendorType.ICOM
                                                         Else
                                                             account.Bill(0).DisplayBillSummary = False
                                                         End If
@@ -439,7 +439,7 @@ Partial Public Class BLAccountManager
                                 End If
                             End If
 
-                        Case Enumerations.BillingVendorType.ICOMS
+                        Case Enumerations.BillingVendorType.ICOM
 
                             If Not GetSignInDataResponse Is Nothing Then
 

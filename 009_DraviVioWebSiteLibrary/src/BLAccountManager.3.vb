@@ -145,7 +145,7 @@ Partial Public Class BLAccountManager
             Dim displayMessage As String
 
 
-            CCOMTrackingID = trackingid
+            Me.TrackingID = trackingid
 
             ' The account object is reused across calls; it is only created when missing, and the
             ' vendor type is set on it below.
@@ -173,7 +173,7 @@ Partial Public Class BLAccountManager
             ElseIf accountID.Length > 16 Then
                 Select Case accountID.Substring(0, 1)
                     Case "1", "2", "3", "4", "5"
-                        account.BillingVendorType = CommonEntities.Library.Enumerations.BillingVendorType.ICOMS
+                        account.BillingVendorType = CommonEntities.Library.Enumerations.BillingVendorType.ICOM
                     Case Else
                         _LastCCOMDisplayFriendlyExceptionMessage = "Account numbers must begin with 1, 2, 3, 4, or 5 for validation."
                         Return False
@@ -293,7 +293,7 @@ Partial Public Class BLAccountManager
                                         account.Address.Zip = accountCSG.ZipCode.Substring(0, 5)
                                     End If
 
-                                    account.HomePhone = accountCSG.PrimaryPhone
+                                    account.Phone = accountCSG.PrimaryPhone
                                 Else
 
                                     _LastCCOMDisplayFriendlyExceptionMessage = "Unable to create account, Phone Number and Zip Code associated to account were not found"
@@ -319,7 +319,7 @@ Partial Public Class BLAccountManager
                         Return True
                     End If
 
-                Case CommonEntities.Library.Enumerations.BillingVendorType.ICOMS
+                Case CommonEntities.Library.Enumerations.BillingVendorType.ICOM
 
                     headerInfoICOMS = New EntityEBSServices.IcomsHeaderInfo_CPNIVerification
                     paramIRequestICOMS = New EntityEBSServices.GetCPNIVerificationRequestICOMS
@@ -440,7 +440,7 @@ Partial Public Class BLAccountManager
                                                 account.Address.Zip = serviceResponseICOMS.AccountInfo.Account.ZipCode.Substring(0, 5)
                                             End If
 
-                                            account.HomePhone = serviceResponseICOMS.AccountInfo.Account.PrimaryPhone
+                                            account.Phone = serviceResponseICOMS.AccountInfo.Account.PrimaryPhone
                                         Else
                                             _LastCCOMDisplayFriendlyExceptionMessage = "Unable to create account, Phone Number and Zip Code associated to account were not found"
                                             Common.LogException(New Exception("Account Manager - GetCPNIVerification failed for CSG as:" & "Unable to create account, Phone Number and Zip Code associated to account were not found"), CommonEntities.Library.Enumerations.ExceptionSeverity.Handled)
@@ -497,7 +497,7 @@ Partial Public Class BLAccountManager
                         Else
                             _LastCCOMDisplayFriendlyExceptionMessage = "Could not authenticate username/Security question/Security answer combination for CSG at this time."
                         End If
-                    Case CommonEntities.Library.Enumerations.BillingVendorType.ICOMS
+                    Case CommonEntities.Library.Enumerations.BillingVendorType.ICOM
                         If Not IResponseICOMS Is Nothing Then
                             If Not IResponseICOMS.DraviVio_Friendly_Messages Is Nothing Then
                                 _LastCCOMDisplayFriendlyExceptionMessage = IResponseICOMS.DraviVio_Friendly_Messages

@@ -327,7 +327,7 @@ Partial Public Class BLAccountManager
                     arrBillObj.Add(objBill)
                     Return arrBillObj
 
-                Case CommonEntities.Library.Enumerations.BillingVendorType.ICOMS
+                Case CommonEntities.Library.Enumerations.BillingVendorType.ICOM
                     Dim icomsHeaderInfo As New DraviVio.CommonEntities.Library.EntityEBSServices.IcomsHeaderInfo
                     ' Only site ids "100" through "600" set SiteId. Any other value sends the
                     ' header with its default SiteId.
@@ -404,18 +404,18 @@ Partial Public Class BLAccountManager
     Private Sub RemoveNonDisplayablePackagesFromAccountObj()
 
         If Not Me.account Is Nothing Then 'account object
-            If Not Me.account.User Is Nothing Then 'user object
-                If Not Me.account.User.MSPackageInfo Is Nothing Then 'MS packages list object
+            If Not Me.account.Person Is Nothing Then 'user object
+                If Not Me.account.Person.MSPackageInfo Is Nothing Then 'MS packages list object
                     Dim newMSPackagesList As New List(Of DraviVio.CommonEntities.Library.BLAccount.BLMember.BLMSPackageInfo)   'new list object
                     ' The packages are copied first because removal works on the copy. The
                     ' loop below can then walk the original list without changing the
                     ' collection it enumerates.
-                    For Each packageItem As BLAccount.BLMember.BLMSPackageInfo In Me.account.User.MSPackageInfo 'loop throgh packages list object
+                    For Each packageItem As BLAccount.BLMember.BLMSPackageInfo In Me.account.Person.MSPackageInfo 'loop throgh packages list object
                         newMSPackagesList.Add(packageItem)
 
                     Next packageItem
 
-                    For Each packageItem As BLAccount.BLMember.BLMSPackageInfo In Me.account.User.MSPackageInfo 'loop throgh packages list object
+                    For Each packageItem As BLAccount.BLMember.BLMSPackageInfo In Me.account.Person.MSPackageInfo 'loop throgh packages list object
                         If Not packageItem Is Nothing Then 'an individual package object
                             Dim scrubbedPackageObject As New BLAccount.BLMember.BLMSPackageInfo
 
@@ -447,11 +447,11 @@ Partial Public Class BLAccountManager
                     Next packageItem
 
                     'Re populate old list object with new list object 
-                    Me.account.User.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
+                    Me.account.Person.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
                     ' The rebuilt list holds only the kept packages and is exposed as the
                     ' interface type.
                     For Each package As DraviVio.CommonEntities.Library.IAccount.IMember.IMemberServicePackageInfo In newMSPackagesList
-                        Me.account.User.MSPackageInfo.Add(package)
+                        Me.account.Person.MSPackageInfo.Add(package)
                     Next
 
                 End If ' account.User.MSPackageInfo IsNot Nothing

@@ -54,13 +54,13 @@ Partial Public Class BLAccountManager
                             ' it already had.
                             If Not response.Accounts Is Nothing Then
                                 Dim cAccount As EntityEBSServices.AccountCSG = response.Accounts(0)
-                                If account.User Is Nothing Then
-                                    account.User = New CommonEntities.Library.BLAccount.BLMember()
+                                If account.Person Is Nothing Then
+                                    account.Person = New CommonEntities.Library.BLAccount.BLMember()
                                 End If
-                                account.User.FirstName = cAccount.FirstName
-                                account.User.LastName = cAccount.LastName
-                                account.User.Salutation = cAccount.Salutation
-                                account.HomePhone = cAccount.PrimaryPhone
+                                account.Person.FirstName = cAccount.FirstName
+                                account.Person.LastName = cAccount.LastName
+                                account.Person.Salutation = cAccount.Salutation
+                                account.Phone = cAccount.PrimaryPhone
                                 ' Without a stored zip, the address is taken entirely from the
                                 ' billing record and a serviceability lookup is forced.
                                 If account.Address.Zip Is Nothing Then
@@ -119,8 +119,8 @@ Partial Public Class BLAccountManager
                                 End If
                                 item.BillAmount = cAccount.CurrentAccountBalance
                                 If Not cAccount.LinesOfBusiness Is Nothing Then
-                                    If account.ExistingLOB Is Nothing Then
-                                        account.ExistingLOB = New List(Of Enumerations.Category)
+                                    If account.ExistingService Is Nothing Then
+                                        account.ExistingService = New List(Of Enumerations.Category)
                                     End If
                                     ' Each line of business is added to ExistingLOB at most
                                     ' once, even across several bills.
@@ -128,18 +128,18 @@ Partial Public Class BLAccountManager
                                         Select Case lineOfBusiness.Type
                                             Case EntityEBSServices.LineOfBusinessTypeCSG.INT
                                                 item.BillDescription = item.Description & "and High - Speed Internet  "
-                                                If Not account.ExistingLOB.Contains(Enumerations.Category.HighSpeedInternet) Then
-                                                    account.ExistingLOB.Add(Enumerations.Category.HighSpeedInternet)
+                                                If Not account.ExistingService.Contains(Enumerations.Category.HSD) Then
+                                                    account.ExistingService.Add(Enumerations.Category.HSD)
                                                 End If
                                             Case EntityEBSServices.LineOfBusinessTypeCSG.TEL
                                                 item.BillDescription = item.Description & "and Telephone  "
-                                                If Not account.ExistingLOB.Contains(Enumerations.Category.Telephone) Then
-                                                    account.ExistingLOB.Add(Enumerations.Category.Telephone)
+                                                If Not account.ExistingService.Contains(Enumerations.Category.Telephoney) Then
+                                                    account.ExistingService.Add(Enumerations.Category.Telephoney)
                                                 End If
                                             Case EntityEBSServices.LineOfBusinessTypeCSG.VID
                                                 item.BillDescription = item.Description & "and Digital Cable  "
-                                                If Not account.ExistingLOB.Contains(Enumerations.Category.DigitalCable) Then
-                                                    account.ExistingLOB.Add(Enumerations.Category.DigitalCable)
+                                                If Not account.ExistingService.Contains(Enumerations.Category.DigitalCable) Then
+                                                    account.ExistingService.Add(Enumerations.Category.DigitalCable)
                                                 End If
                                         End Select
                                     Next
@@ -157,7 +157,7 @@ Partial Public Class BLAccountManager
                                 fetchBill = False
                             End If
                         Next
-                    Case Enumerations.BillingVendorType.icoms
+                    Case Enumerations.BillingVendorType.ICOM
                         Dim icomsHeader As New EntityEBSServices.IcomsHeaderInfo()
                         ebs = CType(Activator.GetObject(GetType(CommonEntities.Library.IEBSServicesProvider), CStr(HttpContext.Current.Application("RemoteURL_EBSServicesProvider"))), CommonEntities.Library.IEBSServicesProvider)
                         Dim siteId As String
@@ -305,7 +305,7 @@ Partial Public Class BLAccountManager
                     ' ICOMS numbers are cut to 16 characters, which drops codes appended in
                     ' MyAccount. Any other vendor type leaves Item unset.
                     serviceabilityCriteria.Item = account.Bill(0).AccountNumber
-                Case Enumerations.BillingVendorType.icoms
+                Case Enumerations.BillingVendorType.ICOM
                     serviceabilityCriteria.Item = account.Bill(0).AccountNumber.Substring(0, 16)
             End Select
             serviceabilityCriteria.ItemElementName = EntityEBSServices.ItemChoiceType.Item

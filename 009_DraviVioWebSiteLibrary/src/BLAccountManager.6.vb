@@ -31,11 +31,11 @@ Partial Public Class BLAccountManager
                     SetSession("AccountManager", ValuesForSetSession)
                     Return True
                 Case Else
-                    LogException(New Exception("Account Manager - Set Locale ID ID for localename: " & localeName), ExceptionSeverity.WARNING)
+                    BLCommon.LogException(New Exception("Account Manager - Set Locale ID ID for localename: " & localeName), ExceptionSeverity.WARNING)
                     Return False
             End Select
         Catch ex As Exception
-            LogException(ex, ExceptionSeverity.WARNING)
+            BLCommon.LogException(ex, ExceptionSeverity.WARNING)
             Throw ex
         End Try
     End Function
@@ -70,7 +70,7 @@ Partial Public Class BLAccountManager
             SetSession("AccountManager", ValuesForSetSession)
             Return addresses
         Catch ex As Exception
-            LogException(ex, ExceptionSeverity.ERROR)
+            BLCommon.LogException(ex, ExceptionSeverity.ERROR)
             Throw ex
         End Try
     End Function
@@ -95,7 +95,7 @@ Partial Public Class BLAccountManager
             SetSession("AccountManager", ValuesForSetSession)
             Return retval
         Catch ex As Exception
-            LogException(ex, ExceptionSeverity.ERROR)
+            BLCommon.LogException(ex, ExceptionSeverity.ERROR)
             Throw ex
         End Try
     End Function
@@ -109,7 +109,7 @@ Partial Public Class BLAccountManager
             Dim tmp As New Address(street, apt, city, state, zip, String.Empty)
             SetSession("AccountManager", ValuesForSetSession)
         Catch ex As Exception
-            LogException(ex, ExceptionSeverity.CRITICAL)
+            BLCommon.LogException(ex, ExceptionSeverity.CRITICAL)
             Throw ex
         End Try
     End Sub
@@ -170,7 +170,7 @@ Partial Public Class BLAccountManager
                 End If
             Else
                 Me.ResetAccount()
-                LogException(New Exception("Account Manager - Serviceaability failed with  reason as:" & results.ExceptionMessage & "-" & results.ExceptionStackTrace), ExceptionSeverity.ERROR)
+                BLCommon.LogException(New Exception("Account Manager - Serviceaability failed with  reason as:" & results.ExceptionMessage & "-" & results.ExceptionStackTrace), ExceptionSeverity.ERROR)
                 Return False
             End If
 
@@ -205,8 +205,8 @@ Partial Public Class BLAccountManager
             ' A location with no available service resets the account and returns False, so it is
             ' handled the same as no match.
             If account IsNot Nothing Then
-                If account.AvailableLOB IsNot Nothing Then
-                    If account.AvailableLOB.Count > 0 Then
+                If account.AvailableServices IsNot Nothing Then
+                    If account.AvailableServices.Count > 0 Then
                         Return True
                     Else
                         ResetAccount()
@@ -250,7 +250,7 @@ Partial Public Class BLAccountManager
                     Return False
                 End If
             Else
-                LogException(New Exception("Account Manager - Serviceaability failed with  reason as:" & results.ExceptionMessage & "-" & results.ExceptionStackTrace), ExceptionSeverity.ERROR)
+                BLCommon.LogException(New Exception("Account Manager - Serviceaability failed with  reason as:" & results.ExceptionMessage & "-" & results.ExceptionStackTrace), ExceptionSeverity.ERROR)
                 Return False
             End If
 
@@ -293,7 +293,7 @@ Partial Public Class BLAccountManager
                 ' Site is set only for ICOMS. Any other provider string, including Nothing, is
                 ' treated as EBS.
                 If objResponse.ServiceabilityResult(0).LocationAvailableServices.BillingProvider = "ICOMS" Then
-                    .BillingVendorType = BillingVendorType.ICOMS
+                    .BillingVendorType = BillingVendorType.ICOM
                     .Site = objResponse.ServiceabilityResult(0).LocationAvailableServices.Site
                 Else
                     .BillingVendorType = BillingVendorType.EBS
@@ -316,30 +316,30 @@ Partial Public Class BLAccountManager
                     ' AvailableLOB is appended to, never replaced. The Contains check keeps each
                     ' service type once even if the response lists it twice. Only entries with
                     ' Available = True are added, and unrecognised descriptions are ignored.
-                    If .AvailableLOB Is Nothing Then .AvailableLOB = New List(Of CommonEntities.Library.Enumerations.BLServiceType)
+                    If .AvailableServices Is Nothing Then .AvailableServices = New List(Of CommonEntities.Library.Enumerations.BLServiceType)
 
                     For Each service As GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService In objResponse.ServiceabilityResult(0).LocationAvailableServices.Service
                         Select Case service.Description
                             Case "Basic"
-                                If Not .AvailableLOB.Contains(Enumerations.BLServiceType.Basic) And service.Available = True Then .AvailableLOB.Add(Enumerations.BLServiceType.Basic)
+                                If Not .AvailableServices.Contains(Enumerations.BLServiceType.Basic) And service.Available = True Then .AvailableServices.Add(Enumerations.BLServiceType.Basic)
                             Case "DVR"
-                                If Not .AvailableLOB.Contains(Enumerations.BLServiceType.DVR) And service.Available = True Then .AvailableLOB.Add(Enumerations.BLServiceType.DVR)
+                                If Not .AvailableServices.Contains(Enumerations.BLServiceType.DVR) And service.Available = True Then .AvailableServices.Add(Enumerations.BLServiceType.DVR)
                             Case "Digital"
-                                If Not .AvailableLOB.Contains(Enumerations.BLServiceType.digital) And service.Available = True Then .AvailableLOB.Add(Enumerations.BLServiceType.digital)
+                                If Not .AvailableServices.Contains(Enumerations.BLServiceType.digital) And service.Available = True Then .AvailableServices.Add(Enumerations.BLServiceType.digital)
                             Case "HDTV"
-                                If Not .AvailableLOB.Contains(Enumerations.BLServiceType.hdtv) And service.Available = True Then .AvailableLOB.Add(Enumerations.BLServiceType.hdtv)
+                                If Not .AvailableServices.Contains(Enumerations.BLServiceType.hdtv) And service.Available = True Then .AvailableServices.Add(Enumerations.BLServiceType.hdtv)
                             Case "VOD"
-                                If Not .AvailableLOB.Contains(Enumerations.BLServiceType.vod) And service.Available = True Then .AvailableLOB.Add(Enumerations.BLServiceType.vod)
+                                If Not .AvailableServices.Contains(Enumerations.BLServiceType.vod) And service.Available = True Then .AvailableServices.Add(Enumerations.BLServiceType.vod)
                             Case "HSD"
-                                If Not .AvailableLOB.Contains(Enumerations.BLServiceType.hsd) And service.Available = True Then .AvailableLOB.Add(Enumerations.BLServiceType.hsd)
+                                If Not .AvailableServices.Contains(Enumerations.BLServiceType.hsd) And service.Available = True Then .AvailableServices.Add(Enumerations.BLServiceType.hsd)
                             Case "Telephony"
-                                If Not .AvailableLOB.Contains(Enumerations.BLServiceType.telephony) And service.Available = True Then .AvailableLOB.Add(Enumerations.BLServiceType.telephony)
+                                If Not .AvailableServices.Contains(Enumerations.BLServiceType.telephony) And service.Available = True Then .AvailableServices.Add(Enumerations.BLServiceType.telephony)
                         End Select
                     Next
                 Else
                     ' Leaving here skips the resident section, so IsExistingUser and ExistingLOB
                     ' keep whatever values they already had.
-                    LogException(New Exception("Account Manager - Serviceability failed with  no Availableservices"), ExceptionSeverity.ERROR)
+                    BLCommon.LogException(New Exception("Account Manager - Serviceability failed with  no Availableservices"), ExceptionSeverity.ERROR)
                     Exit Sub
                 End If
 
@@ -351,25 +351,25 @@ Partial Public Class BLAccountManager
                     ' ------------------------------------------------------------------------
                     .IsExistingUser = True
 
-                    If .ExistingLOB Is Nothing Then .ExistingLOB = New List(Of CommonEntities.Library.Enumerations.Category)
+                    If .ExistingService Is Nothing Then .ExistingService = New List(Of CommonEntities.Library.Enumerations.Category)
                     For Each resident As GetServiceabilityResponseServiceabilityResultLocationResidentServices In objResponse.ServiceabilityResult(0).LocationResidentServices
-                        If account.User Is Nothing Then account.User = New BLAccount.BLMember
-                        account.User.FirstName = resident.FirstName
-                        account.User.LastName = resident.LastName
-                        account.User.Salutation = String.Empty
-                        account.HomePhone = resident.TelephoneNumber
+                        If account.Person Is Nothing Then account.Person = New BLAccount.BLMember
+                        account.Person.FirstName = resident.FirstName
+                        account.Person.LastName = resident.LastName
+                        account.Person.Salutation = String.Empty
+                        account.Phone = resident.TelephoneNumber
 
                         If resident.Service IsNot Nothing Then
                             For Each service As GetServiceabilityResponseServiceabilityResultLocationResidentServicesService In resident.Service
                                 Select Case service.LOB_Descr
                                     Case "Data"
-                                        If Not .ExistingLOB.Contains(Enumerations.Category.hsd) Then .ExistingLOB.Add(Enumerations.Category.hsd)
+                                        If Not .ExistingService.Contains(Enumerations.Category.hsd) Then .ExistingService.Add(Enumerations.Category.hsd)
                                     Case "Video"
-                                        If Not .ExistingLOB.Contains(Enumerations.Category.video) Then .ExistingLOB.Add(Enumerations.Category.video)
+                                        If Not .ExistingService.Contains(Enumerations.Category.video) Then .ExistingService.Add(Enumerations.Category.video)
                                     ' "Voice" and "Telephony" both map to the single telephony
                                     ' category, and duplicates are suppressed.
                                     Case "Voice", "Telephony"
-                                        If Not .ExistingLOB.Contains(Enumerations.Category.telephony) Then .ExistingLOB.Add(Enumerations.Category.telephony)
+                                        If Not .ExistingService.Contains(Enumerations.Category.telephony) Then .ExistingService.Add(Enumerations.Category.telephony)
                                 End Select
                             Next
                         End If
@@ -440,12 +440,12 @@ Partial Public Class BLAccountManager
 
                 ' Any provider other than "ICOMS" is reported as EBS.
                 If results.ServiceabilityResult(0).LocationAvailableServices.BillingProvider = "ICOMS" Then
-                    vendorType = BillingVendorType.ICOMS
+                    vendorType = BillingVendorType.ICOM
                 Else
                     vendorType = BillingVendorType.EBS
                 End If
             Else
-                LogException(New Exception("Account Manager - Serviceaability failed with  reason as:" & results.ExceptionMessage & "-" & results.ExceptionStackTrace), ExceptionSeverity.ERROR)
+                BLCommon.LogException(New Exception("Account Manager - Serviceaability failed with  reason as:" & results.ExceptionMessage & "-" & results.ExceptionStackTrace), ExceptionSeverity.ERROR)
                 Return Nothing
             End If
 

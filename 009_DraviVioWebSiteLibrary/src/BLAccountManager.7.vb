@@ -47,7 +47,7 @@ Partial Public Class BLAccountManager
             ' one, is treated as RISC. Site is only assigned for ICOMS, so for RISC it keeps
             ' whatever value it already had.
             If objResponse.LocationAvailableServices.BillingProvider = "ICOMS" Then
-                objBLAccount.BillingVendorType = Enumerations.BillingVendorType.ICOMS
+                objBLAccount.BillingVendorType = Enumerations.BillingVendorType.ICOM
                 objBLAccount.Site = objResponse.LocationAvailableServices.Site
             Else
                 objBLAccount.BillingVendorType = Enumerations.BillingVendorType.RISC
@@ -71,7 +71,7 @@ Partial Public Class BLAccountManager
             ' keep their previous values.
             If objResponse.LocationAvailableServices.Service IsNot Nothing Then
                 ' for initial u/s serviceability only to list available services
-                If objBLAccount.AvailableLOB Is Nothing Then objBLAccount.AvailableLOB = New List(Of Enumerations.BLServiceType)
+                If objBLAccount.AvailableServices Is Nothing Then objBLAccount.AvailableServices = New List(Of Enumerations.BLServiceType)
 
                 ' Descriptions are matched exactly, and unknown ones are ignored. The Contains
                 ' checks keep AvailableLOB free of duplicates when a service is listed twice
@@ -80,37 +80,37 @@ Partial Public Class BLAccountManager
                 For Each service In objResponse.LocationAvailableServices.Service
                     Select Case service.Description
                         Case "Basic"
-                            If Not (objBLAccount.AvailableLOB.Contains(Enumerations.BLServiceType.basic)) And service.Available Then
-                                objBLAccount.AvailableLOB.Add(Enumerations.BLServiceType.basic)
+                            If Not (objBLAccount.AvailableServices.Contains(Enumerations.BLServiceType.basic)) And service.Available Then
+                                objBLAccount.AvailableServices.Add(Enumerations.BLServiceType.basic)
                             End If
                         Case "DVR"
-                            If Not (objBLAccount.AvailableLOB.Contains(Enumerations.BLServiceType.DVR)) And service.Available Then
-                                objBLAccount.AvailableLOB.Add(Enumerations.BLServiceType.DVR)
+                            If Not (objBLAccount.AvailableServices.Contains(Enumerations.BLServiceType.DVR)) And service.Available Then
+                                objBLAccount.AvailableServices.Add(Enumerations.BLServiceType.DVR)
                             End If
                         Case "Digital"
-                            If Not (objBLAccount.AvailableLOB.Contains(Enumerations.BLServiceType.Digital)) And service.Available Then
-                                objBLAccount.AvailableLOB.Add(Enumerations.BLServiceType.Digital)
+                            If Not (objBLAccount.AvailableServices.Contains(Enumerations.BLServiceType.Digital)) And service.Available Then
+                                objBLAccount.AvailableServices.Add(Enumerations.BLServiceType.Digital)
                             End If
                         Case "HDTV"
-                            If Not (objBLAccount.AvailableLOB.Contains(Enumerations.BLServiceType.HDTV)) And service.Available Then
-                                objBLAccount.AvailableLOB.Add(Enumerations.BLServiceType.HDTV)
+                            If Not (objBLAccount.AvailableServices.Contains(Enumerations.BLServiceType.HDTV)) And service.Available Then
+                                objBLAccount.AvailableServices.Add(Enumerations.BLServiceType.HDTV)
                             End If
                         Case "VOD"
-                            If Not (objBLAccount.AvailableLOB.Contains(Enumerations.BLServiceType.VOD)) And service.Available Then
-                                objBLAccount.AvailableLOB.Add(Enumerations.BLServiceType.VOD)
+                            If Not (objBLAccount.AvailableServices.Contains(Enumerations.BLServiceType.VOD)) And service.Available Then
+                                objBLAccount.AvailableServices.Add(Enumerations.BLServiceType.VOD)
                             End If
                         Case "HSD"
-                            If Not (objBLAccount.AvailableLOB.Contains(Enumerations.BLServiceType.HSD)) And service.Available Then
-                                objBLAccount.AvailableLOB.Add(Enumerations.BLServiceType.HSD)
+                            If Not (objBLAccount.AvailableServices.Contains(Enumerations.BLServiceType.HSD)) And service.Available Then
+                                objBLAccount.AvailableServices.Add(Enumerations.BLServiceType.HSD)
                             End If
                         Case "Telephony" 'LPhone
-                            If Not (objBLAccount.AvailableLOB.Contains(Enumerations.BLServiceType.Telephony)) And service.Available Then
-                                objBLAccount.AvailableLOB.Add(Enumerations.BLServiceType.Telephony)
+                            If Not (objBLAccount.AvailableServices.Contains(Enumerations.BLServiceType.Telephony)) And service.Available Then
+                                objBLAccount.AvailableServices.Add(Enumerations.BLServiceType.Telephony)
                             End If
                     End Select
                 Next
             Else
-                LogException(New Exception("Account Manager - Serviceability failed with  no Availableservices"), Enumerations.ExceptionSeverity.Warning)
+                BLCommon.LogException(New Exception("Account Manager - Serviceability failed with  no Availableservices"), Enumerations.ExceptionSeverity.Warning)
                 Exit Sub
             End If
 
@@ -120,7 +120,7 @@ Partial Public Class BLAccountManager
                 ' A non-null resident list marks the user as existing even if the list is
                 ' empty.
                 objBLAccount.IsExistingUser = True
-                If objBLAccount.ExistingLOB Is Nothing Then objBLAccount.ExistingLOB = New List(Of Enumerations.Category)
+                If objBLAccount.ExistingService Is Nothing Then objBLAccount.ExistingService = New List(Of Enumerations.Category)
                 For Each bill As EntityEBSServices.GetServiceabilityResponseServiceabilityResultLocationResidentServices In objResponse.LocationResidentServices
                     'billing portion 
                     account.Bill = New List(Of IAccount.IBill)
@@ -130,12 +130,12 @@ Partial Public Class BLAccountManager
 
 
                     'user portion 
-                    If account.User Is Nothing Then account.User = New BLAccount.BLMember()
-                    account.User.FirstName = bill.FirstName
-                    account.User.LastName = bill.LastName
-                    account.User.Salutation = ""
+                    If account.Person Is Nothing Then account.Person = New BLAccount.BLMember()
+                    account.Person.FirstName = bill.FirstName
+                    account.Person.LastName = bill.LastName
+                    account.Person.Salutation = ""
 
-                    account.HomePhone = bill.TelephoneNumber
+                    account.Phone = bill.TelephoneNumber
 
                     If bill.Service IsNot Nothing Then
                         For Each service In bill.Service
@@ -144,16 +144,16 @@ Partial Public Class BLAccountManager
                                 ' ExistingLOB gathers categories across all resident accounts,
                                 ' each one only once.
                                 Case "Data"
-                                    If Not (objBLAccount.ExistingLOB.Contains(Enumerations.Category.Internet)) Then
-                                        objBLAccount.ExistingLOB.Add(Enumerations.Category.Internet)
+                                    If Not (objBLAccount.ExistingService.Contains(Enumerations.Category.Internet)) Then
+                                        objBLAccount.ExistingService.Add(Enumerations.Category.Internet)
                                     End If
                                 Case "Video"
-                                    If Not (objBLAccount.ExistingLOB.Contains(Enumerations.Category.Video)) Then
-                                        objBLAccount.ExistingLOB.Add(Enumerations.Category.Video)
+                                    If Not (objBLAccount.ExistingService.Contains(Enumerations.Category.Video)) Then
+                                        objBLAccount.ExistingService.Add(Enumerations.Category.Video)
                                     End If
                                 Case "Voice", "Telephony" 'LPhone
-                                    If Not (objBLAccount.ExistingLOB.Contains(Enumerations.Category.Telephony)) Then
-                                        objBLAccount.ExistingLOB.Add(Enumerations.Category.Telephony)
+                                    If Not (objBLAccount.ExistingService.Contains(Enumerations.Category.Telephony)) Then
+                                        objBLAccount.ExistingService.Add(Enumerations.Category.Telephony)
                                     End If
                             End Select
                         Next
@@ -191,7 +191,7 @@ Partial Public Class BLAccountManager
             End Select
             SetSession("AccountManager", ValuesForSetSession)
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
         End Try
     End Sub
 
@@ -204,14 +204,14 @@ Partial Public Class BLAccountManager
         With account
             .Bill = Nothing
             .BillingAddress = Nothing
-            If .ExistingLOB IsNot Nothing Then .ExistingLOB = Nothing
-            .HomePhone = String.Empty
+            If .ExistingService IsNot Nothing Then .ExistingService = Nothing
+            .Phone = String.Empty
             .SecurityQuestion = String.Empty
             .SecurityAnswer = String.Empty
             .ShippingAddress = Nothing
             .SSN = String.Empty
-            If .User IsNot Nothing Then .User = Nothing
-            .WebSpaceID = String.Empty
+            If .Person IsNot Nothing Then .Person = Nothing
+            .WebSpcaeID = String.Empty
             .IsExistingUser = False
         End With
     End Sub
@@ -266,7 +266,7 @@ Partial Public Class BLAccountManager
 
             SetSession("AccountManager", Me.ValuesForSetSession)
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw
         End Try
     End Sub
@@ -280,7 +280,7 @@ Partial Public Class BLAccountManager
             PopulateLocalVariables(trackingID)
             Return HouseRef
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw ex
         End Try
     End Function
@@ -290,7 +290,7 @@ Partial Public Class BLAccountManager
             PopulateLocalVariables(trackingID)
             Return EntityID
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw ex
         End Try
     End Function
@@ -335,7 +335,7 @@ Partial Public Class BLAccountManager
                 End If
             End If
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw ex
         Finally
             oReq = Nothing
@@ -380,7 +380,7 @@ Partial Public Class BLAccountManager
                 End If
             End If
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw ex
         Finally
             oReq = Nothing
@@ -416,11 +416,11 @@ Partial Public Class BLAccountManager
                     _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
                 SetSession("AccountManager", ValuesForSetSession)
-                LogException(New Exception(String.Concat("Account Manager -Change Account User ID failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
+                BLCommon.LogException(New Exception(String.Concat("Account Manager -Change Account User ID failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
                 Return False
             End If
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw ex
         End Try
     End Function
@@ -466,13 +466,13 @@ Partial Public Class BLAccountManager
                         _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                     End If
                     SetSession("AccountManager", ValuesForSetSession)
-                    LogException(New Exception(String.Concat("Account Manager -Change Account Password failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
+                    BLCommon.LogException(New Exception(String.Concat("Account Manager -Change Account Password failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
 
                     blnReturnValue = False
                 End If
             End If
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw ex
         End Try
 
@@ -504,11 +504,11 @@ Partial Public Class BLAccountManager
                     _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
                 SetSession("AccountManager", ValuesForSetSession)
-                LogException(New Exception(String.Concat("Account Manager -Change Account Password failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
+                BLCommon.LogException(New Exception(String.Concat("Account Manager -Change Account Password failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
                 Return False
             End If
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Critical)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Critical)
             Throw ex
         End Try
     End Function

@@ -82,19 +82,19 @@ Partial Public Class BLAccountManager
             ' This changes only the account held in the session; nothing is sent to the
             ' member-services provider.
             With account
-                If account.User Is Nothing Then account.User = New BLAccount.BLMember
-                .User.LastName = lName
-                .User.FirstName = fName
+                If account.Person Is Nothing Then account.Person = New BLAccount.BLMember
+                .Person.LastName = lName
+                .Person.FirstName = fName
                 If Not email = String.Empty Then
-                    If .User.Email Is Nothing Then
-                        .User.Email = New List(Of IAccount.IMember.IEmail)
+                    If .Person.Email Is Nothing Then
+                        .Person.Email = New List(Of IAccount.IMember.IEmail)
                     End If
                     ' Each call appends an entry and keeps the earlier ones, so repeated calls can
                     ' list the same address more than once.
-                    .User.Email.Add(New BLAccount.BLMember.BLEMail(email, True))
+                    .Person.Email.Add(New BLAccount.BLMember.BLEMail(email, True))
                 End If
 
-                .HomePhone = phone
+                .Phone = phone
                 ' Address fields are written only when street1 is given. Street2, city, state and
                 ' zip then overwrite the stored values, even when they are Nothing.
                 If street1 IsNot Nothing Then
@@ -138,14 +138,14 @@ Partial Public Class BLAccountManager
             If account IsNot Nothing Then
                 If account.MyAccountCachedPropertyNames IsNot Nothing Then
                     If Not account.MyAccountCachedPropertyNames.Contains("securitykeys") Then
-                        If account.User IsNot Nothing Then
-                            If account.User.MSPackageInfo IsNot Nothing Then
-                                If account.User.MSPackageInfo.Count > 0 Then
+                        If account.Person IsNot Nothing Then
+                            If account.Person.MSPackageInfo IsNot Nothing Then
+                                If account.Person.MSPackageInfo.Count > 0 Then
                                     ' The first package without keys triggers one reload of every
                                     ' package, and the method returns at once. It runs only when
                                     ' the cache list exists, lacks "securitykeys", and at least
                                     ' one package is present.
-                                    For Each pkg As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                                    For Each pkg As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                                         If pkg.SecurityKeys Is Nothing Then
                                             Dim returnvalue = UpdateMyAccountSecurityKeysInAccountObject()
                                             Return returnvalue
@@ -207,11 +207,11 @@ Partial Public Class BLAccountManager
                                 End If
                             End If
                             If account Is Nothing Then account = New BLAccount
-                            If account.User Is Nothing Then account.User = New BLAccount.BLMember
-                            If account.User.MSPackageInfo Is Nothing Then account.User.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
+                            If account.Person Is Nothing Then account.Person = New BLAccount.BLMember
+                            If account.Person.MSPackageInfo Is Nothing Then account.Person.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
 
-                            If account.User.MSPackageInfo.Count > 0 Then
-                                For Each pkg As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                            If account.Person.MSPackageInfo.Count > 0 Then
+                                For Each pkg As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                                     ' Every existing package ends this pass with a non-Nothing key
                                     ' list, even with no match. GetMSSecurityKeys tests for
                                     ' Nothing, so these packages are not reloaded.
@@ -220,7 +220,7 @@ Partial Public Class BLAccountManager
                                     If pkg.provisioningIdField.Trim = msPckgInfoToAdd.provisioningIdField.Trim Then pkg.SecurityKeys = msPckgInfoToAdd.SecurityKeys
                                 Next
                             Else
-                                account.User.MSPackageInfo.Add(msPckgInfoToAdd)
+                                account.Person.MSPackageInfo.Add(msPckgInfoToAdd)
                             End If
                         Next
                         ' The session is saved once, after all reply packages are merged.
@@ -393,31 +393,31 @@ Partial Public Class BLAccountManager
                 .Address = New BLAddress(String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
                 .AddressID = Nothing
                 .AreaID = 0
-                If Not .AvailableLOB Is Nothing Then
-                    .AvailableLOB = Nothing
+                If Not .AvailableServices Is Nothing Then
+                    .AvailableServices = Nothing
                 End If
                 .Bill = Nothing
                 .BillingAddress = Nothing
                 .BillingCode = 0
                 .BillingVendorType = Nothing
-                If .ExistingLOB IsNot Nothing Then
-                    .ExistingLOB = Nothing
+                If .ExistingService IsNot Nothing Then
+                    .ExistingService = Nothing
                 End If
                 .FTA = String.Empty
-                .HomePhone = String.Empty
+                .Phone = String.Empty
                 .KMAID = 0
                 .RegionID = 0
                 .SecurityQuestion = String.Empty
                 .SecurityAnswer = String.Empty
                 .ShippingAddress = Nothing
                 .SSN = String.Empty
-                If Not .User Is Nothing Then
-                    .User = Nothing
+                If Not .Person Is Nothing Then
+                    .Person = Nothing
                 End If
                 ' ResetUser sets a different UserStatus; the two resets are not interchangeable.
                 .UserStatus = 1
                 .UserType = 1
-                .WebSpaceID = String.Empty
+                .WebSpcaeID = String.Empty
                 .IsExistingUser = False
                 .LoginID = Nothing
                 ' With this list set to Nothing, GetMSSecurityKeys skips loading keys until the
@@ -445,16 +445,16 @@ Partial Public Class BLAccountManager
                 .Bill = Nothing
                 .BillingAddress = Nothing
                 .BillingCode = 0
-                .ExistingLOB = Nothing
-                .HomePhone = String.Empty
+                .ExistingService = Nothing
+                .Phone = String.Empty
                 .SecurityQuestion = String.Empty
                 .SecurityAnswer = String.Empty
                 .ShippingAddress = Nothing
                 .SSN = String.Empty
-                .User = Nothing
+                .Person = Nothing
                 .UserStatus = 4
                 .UserType = 1
-                .WebSpaceID = String.Empty
+                .WebSpcaeID = String.Empty
                 .IsExistingUser = False
 
             End With
@@ -492,8 +492,8 @@ Partial Public Class BLAccountManager
 
             If Not CommonResponse.Exception Then
                 If (account IsNot Nothing) Then
-                    If account.User IsNot Nothing Then
-                        account.User.ContactEmailAddress = newEmailAddress
+                    If account.Person IsNot Nothing Then
+                        account.Person.ContactEmailAddress = newEmailAddress
                     End If
                 End If
                 Me.SetSession("AccountManager", Me.ValuesForSetSession)

@@ -87,13 +87,13 @@ Partial Public Class BLAccountManager
                     _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
 
-                LogException(New Exception("Account Manager -Change contact Email Address failed as:" & getDataResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
+                BLCommon.LogException(New Exception("Account Manager -Change contact Email Address failed as:" & getDataResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
 
                 Return Nothing
             End If
 
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Fatal)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Fatal)
             Throw
         End Try
 
@@ -156,12 +156,12 @@ Partial Public Class BLAccountManager
                     _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your security code."
                 End If
 
-                LogException(New Exception("Account Manager - Get Customer  failed as:" & getCustomerResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
+                BLCommon.LogException(New Exception("Account Manager - Get Customer  failed as:" & getCustomerResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
                 Return Nothing
             End If
 
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Fatal)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Fatal)
             Throw ex
 
         End Try
@@ -227,13 +227,13 @@ Partial Public Class BLAccountManager
                     _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to update your security code."
                 End If
 
-                LogException(New Exception("Account Manager - Update Security Code  failed as:" & updateCustomFieldResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
+                BLCommon.LogException(New Exception("Account Manager - Update Security Code  failed as:" & updateCustomFieldResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
                 Return False
 
             End If
 
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Fatal)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Fatal)
             Throw ex
 
         End Try
@@ -293,7 +293,7 @@ Partial Public Class BLAccountManager
                         _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your username."
                     End If
 
-                    LogException(New Exception("Account Manager - Get Login username  failed as:" & getLoginResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
+                    BLCommon.LogException(New Exception("Account Manager - Get Login username  failed as:" & getLoginResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
 
                     Return False
 
@@ -302,7 +302,7 @@ Partial Public Class BLAccountManager
             End If
         Catch ex As Exception
 
-            LogException(ex, Enumerations.ExceptionSeverity.Fatal)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Fatal)
             ' The friendly message is set before rethrowing, so a caller that catches the
             ' exception still has text to display.
             _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your username."
@@ -365,7 +365,7 @@ Partial Public Class BLAccountManager
 
             'Check for Exception and return error
             If _Response.Exception Then
-                GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.FatalError
+                GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
 
                 If True = (Not _Response.DraviVio_Friendly_Messages Is Nothing) Then
                     _LastCYMETIADisplayFriendlyExceptionMessage = _Response.DraviVio_Friendly_Messages
@@ -422,12 +422,12 @@ Partial Public Class BLAccountManager
                         If _ZipMatchCnt > 1 Then
                             'So, we got more than one Matches, transfer or go to customer service
                             'Based on this outcome, you would also ask to TALK to a CUSTOMER SERVICE
-                            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.MoreThanOneMatch
+                            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Mutliple
                         ElseIf _ZipMatchCnt = 1 Then
                             ' The status is set to MatchFound before the security question is
                             ' fetched. It is downgraded to FatalError below when no question
                             ' comes back.
-                            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.MatchFound
+                            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Success
                             'Only One Match found
                             _BLFinalAcctList = Me.GetSecurityQuestion(TrackingID, _MatchedAccount.AccountNumber)
 
@@ -440,18 +440,18 @@ Partial Public Class BLAccountManager
                                 MyAccountRetUNameAccount.AccountNumber = _MatchedAccount.AccountNumber
                                 MyAccountRetUNameAccount.ZipCode = _MatchedAccount.ZipCode
                             Else
-                                GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.FatalError
+                                GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
                             End If
                         Else
                             'No Account Was Found, So, ZipMatchCnt=0
-                            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.FatalError
+                            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
                             _LastCYMETIADisplayFriendlyExceptionMessage = "Our system is unable to provide the information necessary to obtain your username online at this time.  Please call 1-800-555-0100 for assistance."
                         End If
                     Else
 
                         'No Account Was Found, So, ZipMatchCnt=0
                         _LastCYMETIADisplayFriendlyExceptionMessage = "Our system is unable to provide the information necessary to obtain your username online at this time.  Please call 1-800-555-0100 for assistance."
-                        GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.FatalError
+                        GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
 
                     End If
                 End If
@@ -461,7 +461,7 @@ Partial Public Class BLAccountManager
         Catch ex As Exception
             ' This catch returns FatalError without logging and without rethrowing, unlike the
             ' other methods in this class. It leaves any earlier friendly message unchanged.
-            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.FatalError
+            GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
         Finally
             ' The session is written on every path, including errors, so the retrieve-username
             ' state survives to the next request.
@@ -514,9 +514,9 @@ Partial Public Class BLAccountManager
             ' E-mail addresses are loaded once per cached account state. The whole lookup is
             ' skipped if "email" is already marked as cached or if the member has no service
             ' packages.
-            If Not account Is Nothing AndAlso Not account.MyAccountCachedPropertyNames Is Nothing AndAlso Not account.MyAccountCachedPropertyNames.Contains("email") AndAlso Not account.User Is Nothing AndAlso Not account.User.MSPackageInfo Is Nothing AndAlso account.User.MSPackageInfo.Count > 0 Then
+            If Not account Is Nothing AndAlso Not account.MyAccountCachedPropertyNames Is Nothing AndAlso Not account.MyAccountCachedPropertyNames.Contains("email") AndAlso Not account.Person Is Nothing AndAlso Not account.Person.MSPackageInfo Is Nothing AndAlso account.Person.MSPackageInfo.Count > 0 Then
 
-                For Each package As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                For Each package As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
 
                     ' Only packages that still lack e-mail data trigger a lookup. Each lookup
                     ' is for the whole login, not for this package.
@@ -558,7 +558,7 @@ Partial Public Class BLAccountManager
             SetSession("AccountManager", ValuesForSetSession)
 
         Catch ex As Exception
-            LogException(ex, Enumerations.ExceptionSeverity.Fatal)
+            BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Fatal)
             Throw ex
         Finally
             getEmailRequest = Nothing
@@ -573,11 +573,11 @@ Partial Public Class BLAccountManager
         ' a freshly loaded account.
         If Not objResponse Is Nothing AndAlso Not objResponse.families Is Nothing Then
 
-            If account.User Is Nothing Then
-                account.User = New BLAccount.BLMember
+            If account.Person Is Nothing Then
+                account.Person = New BLAccount.BLMember
             End If
-            If account.User.MSPackageInfo Is Nothing Then
-                account.User.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
+            If account.Person.MSPackageInfo Is Nothing Then
+                account.Person.MSPackageInfo = New List(Of IAccount.IMember.IMemberServicePackageInfo)
             End If
 
             For Each family As EntityMemberServices.PackageInfo In objResponse.families
@@ -606,11 +606,11 @@ Partial Public Class BLAccountManager
                                     ' keeps its default.
                                     Select Case email.HOHStatus.ToString.Trim.ToUpper
                                         Case "P"
-                                            emailInfo.IsParentEAddress = True
+                                            emailInfo.IsParentEAddressField = True
                                         Case "C"
-                                            emailInfo.IsParentEAddress = False
+                                            emailInfo.IsParentEAddressField = False
                                         Case Else
-                                            emailInfo.IsParentEAddress = False
+                                            emailInfo.IsParentEAddressField = False
                                     End Select
                                 End If
                                 If Not email.provisioningId Is Nothing Then
@@ -634,7 +634,7 @@ Partial Public Class BLAccountManager
                         package.provisioningIdField = family.provisioningId
                     End If
 
-                    For Each existingPackage As BLAccount.BLMember.BLMSPackageInfo In account.User.MSPackageInfo
+                    For Each existingPackage As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                         ' Every existing package gets at least an empty list. After the first
                         ' returned family, the caller's loop no longer sees any package whose
                         ' emailsField is Nothing.

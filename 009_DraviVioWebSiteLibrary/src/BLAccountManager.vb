@@ -305,7 +305,7 @@ Partial Public Class BLAccountManager
             ' Phone and zip code come from the session account. They are left unset when there
             ' is no account or no address.
             If Not (Me.account Is Nothing) Then
-                MyCreateMemberServiceRequest.phone = Me.account.HomePhone
+                MyCreateMemberServiceRequest.phone = Me.account.Phone
                 If Not (Me.account.Address Is Nothing) Then
                     MyCreateMemberServiceRequest.zipCode = Me.account.Address.Zip
                 End If

@@ -123,7 +123,7 @@ Public Class BLAffliateCatalogManager
             End If
 
         Catch ex As Exception
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         End Try
     End Sub
@@ -158,7 +158,7 @@ Public Class BLAffliateCatalogManager
                         Dim welravioResult As WELRAVIOQueryOffersResponse = g2bclient.QueryOffers(welravioArg)
                         If welravioResult IsNot Nothing Then
                             If welravioResult.Exception Then
-                                LogException(New ApplicationException("Catalog Manager: Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
+                                BLCommon.LogException(New ApplicationException("Catalog Manager: Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
                                 Return Nothing
                             End If
                             ' TrackingID and MSOID are stored on the account so a later
@@ -174,7 +174,7 @@ Public Class BLAffliateCatalogManager
                             ' keeps the questions already on the account.
                             BuildGeneralQuestionList(welravioResult, account)
                         Else
-                            LogException(New ApplicationException("Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
+                            BLCommon.LogException(New ApplicationException("Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
                             Return Nothing
                         End If
                     Else
@@ -182,7 +182,7 @@ Public Class BLAffliateCatalogManager
                         Dim welravioResult As WELRAVIOQueryOffersResubmitResponse = g2bclient.QueryOffersResubmit(welravioArg)
                         If welravioResult IsNot Nothing Then
                             If welravioResult.Exception Then
-                                LogException(New ApplicationException("Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
+                                BLCommon.LogException(New ApplicationException("Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
                                 Return Nothing
                             End If
                             If welravioResult.ProductCatalog IsNot Nothing Then
@@ -191,7 +191,7 @@ Public Class BLAffliateCatalogManager
                                 Return Nothing
                             End If
                         Else
-                            LogException(New ApplicationException("Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
+                            BLCommon.LogException(New ApplicationException("Cannot retrive Catalog for Address : " & account.Address.Street1 & "," & account.Address.Street2 & "," & account.Address.Zip))
                             Return Nothing
                         End If
                     End If
@@ -208,11 +208,11 @@ Public Class BLAffliateCatalogManager
 
             Return Me.catalog
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot get Product Catalog", ex)
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
     End Function
@@ -227,7 +227,7 @@ Public Class BLAffliateCatalogManager
         If providerResponse.CustomerAuthFieldDefinition.NewCustomer IsNot Nothing Then ' use for new customer Questions
             ' The question dictionary is replaced only when new-customer definitions are
             ' present. Otherwise any existing dictionary is kept and extended below.
-            account.WELRAVIO_AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
+            account.AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
             For k As Integer = 0 To providerResponse.CustomerAuthFieldDefinition.NewCustomer.Count - 1
                 If providerResponse.CustomerAuthFieldDefinition.NewCustomer(k).CustomAuth IsNot Nothing Then
                     For j As Integer = 0 To providerResponse.CustomerAuthFieldDefinition.NewCustomer(k).CustomAuth.Count - 1
@@ -242,7 +242,7 @@ Public Class BLAffliateCatalogManager
                             ' upper case.
                             question.QuestionName = providerResponse.CustomerAuthFieldDefinition.NewCustomer(k).CustomAuth(j).name.Trim.ToUpper
                         End If
-                        question.AuthQuestionType = eAuthQuestionType.CustomAuth
+                        question.AuthQuestionType = eAuthQuestionType.Custom
                         question.IsMasked = providerResponse.CustomerAuthFieldDefinition.NewCustomer(k).CustomAuth(j).privateField
                         If question.QuestionID IsNot Nothing Then
                             ' For members, question "300" is stored already answered with
@@ -254,8 +254,8 @@ Public Class BLAffliateCatalogManager
                                 End If
                             End If
                         End If
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(question.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(question.QuestionID, question)
+                        If Not account.AuthQuestion.ContainsKey(question.QuestionID) Then
+                            account.AuthQuestion.Add(question.QuestionID, question)
                         End If
                     Next
                 End If
@@ -266,9 +266,9 @@ Public Class BLAffliateCatalogManager
                         ' serves as both ID and name. No CustomerType is set on them.
                         question.QuestionID = providerResponse.CustomerAuthFieldDefinition.NewCustomer(k).StandardAuth(j).ToString
                         question.QuestionName = providerResponse.CustomerAuthFieldDefinition.NewCustomer(k).StandardAuth(j).ToString.Trim.ToUpper
-                        question.AuthQuestionType = eAuthQuestionType.StandardizedAuth
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(question.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(question.QuestionID, question)
+                        question.AuthQuestionType = eAuthQuestionType.Standard
+                        If Not account.AuthQuestion.ContainsKey(question.QuestionID) Then
+                            account.AuthQuestion.Add(question.QuestionID, question)
                         End If
                     Next
                 End If
@@ -277,8 +277,8 @@ Public Class BLAffliateCatalogManager
 
 
         If providerResponse.CustomerAuthFieldDefinition.ExistingCustomer IsNot Nothing Then
-            If account.WELRAVIO_AuthQuestion Is Nothing Then
-                account.WELRAVIO_AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
+            If account.AuthQuestion Is Nothing Then
+                account.AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
             End If
             For k As Integer = 0 To providerResponse.CustomerAuthFieldDefinition.ExistingCustomer.Count - 1
                 If providerResponse.CustomerAuthFieldDefinition.ExistingCustomer(k).CustomAuth IsNot Nothing Then
@@ -294,7 +294,7 @@ Public Class BLAffliateCatalogManager
                                 question.QuestionName = providerResponse.CustomerAuthFieldDefinition.ExistingCustomer(k).CustomAuth(j).name.Trim.ToUpper
                             End If
                         End If
-                        question.AuthQuestionType = eAuthQuestionType.CustomAuth
+                        question.AuthQuestionType = eAuthQuestionType.Custom
                         question.IsMasked = providerResponse.CustomerAuthFieldDefinition.ExistingCustomer(k).CustomAuth(j).privateField
                         If question.QuestionID IsNot Nothing Then
                             If question.QuestionID.Trim = "300" Then
@@ -304,8 +304,8 @@ Public Class BLAffliateCatalogManager
                                 End If
                             End If
                         End If
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(question.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(question.QuestionID, question)
+                        If Not account.AuthQuestion.ContainsKey(question.QuestionID) Then
+                            account.AuthQuestion.Add(question.QuestionID, question)
                         End If
                     Next
                 End If
@@ -314,9 +314,9 @@ Public Class BLAffliateCatalogManager
                         Dim question As New BLG2BAuthQuestion
                         question.QuestionID = providerResponse.CustomerAuthFieldDefinition.ExistingCustomer(k).StandardAuth(j).ToString
                         question.QuestionName = providerResponse.CustomerAuthFieldDefinition.ExistingCustomer(k).StandardAuth(j).ToString.Trim.ToUpper
-                        question.AuthQuestionType = eAuthQuestionType.StandardizedAuth
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(question.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(question.QuestionID, question)
+                        question.AuthQuestionType = eAuthQuestionType.Standard
+                        If Not account.AuthQuestion.ContainsKey(question.QuestionID) Then
+                            account.AuthQuestion.Add(question.QuestionID, question)
                         End If
                     Next
                 End If
@@ -373,7 +373,7 @@ Public Class BLAffliateCatalogManager
             RefreshFeatureList()
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot Clear cart", ex)
-            LogException(ape, Enumerations.ExceptionSeverity.Severe)
+            BLCommon.LogException(ape, Enumerations.ExceptionSeverity.Severe)
             Throw ape
         End Try
     End Sub
@@ -391,11 +391,11 @@ Public Class BLAffliateCatalogManager
             ' the bundle. An unknown ID adds nothing.
             If catalog.Bundles.ContainsKey(itemID) Then
                 Dim item As ICartItem = catalog.Bundles(itemID)
-                _message = New Notification(Enumerations.NotificationAction.Added, item.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                _message = New Notification(Enumerations.NotificationAction.Add, item.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                 AddItemToCart(item)
             ElseIf catalog.ServicePlans.ContainsKey(itemID) Then
                 Dim item As ICartItem = catalog.ServicePlans(itemID)
-                _message = New Notification(Enumerations.NotificationAction.Added, item.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                _message = New Notification(Enumerations.NotificationAction.Add, item.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                 AddItemToCart(item)
             End If
             ' Adding ends the undo history, availability is refreshed, and prices are
@@ -406,11 +406,11 @@ Public Class BLAffliateCatalogManager
             SetSession("AffiliateCatalogManager", Me.ValuesForSetSession)
             Return _message
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot add item to cart", ex)
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
     End Function
@@ -474,7 +474,7 @@ Public Class BLAffliateCatalogManager
                 End If
                 Dim insertedItem As ISubCartItem = Nothing
                 If Me.featureList.TryGetValue(itemID, insertedItem) Then
-                    _message = New Notification(Enumerations.NotificationAction.Added, insertedItem.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                    _message = New Notification(Enumerations.NotificationAction.Add, insertedItem.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                     ' Without a parent the notification is returned but nothing is added.
                     If Not ParentID Is Nothing Then
                         AddSubItemToCart_Checkout(insertedItem)
@@ -485,17 +485,17 @@ Public Class BLAffliateCatalogManager
                 PopulateLocalVariables(trackID)
                 Dim insertedItem As ISubCartItem = Nothing
                 If Me.featureList.TryGetValue(itemID, insertedItem) Then
-                    _message = New Notification(Enumerations.NotificationAction.Added, insertedItem.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                    _message = New Notification(Enumerations.NotificationAction.Add, insertedItem.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                     AddSubItemToCart(insertedItem, ParentID)
                     Return _message
                 End If
             End If
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot add feature to Cart")
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
         Return Nothing
@@ -774,7 +774,7 @@ Public Class BLAffliateCatalogManager
                             ' _message must already hold a Notification from the caller,
                             ' because SetMessageResult is called on it. The early return
                             ' leaves selections and all slot features untouched.
-                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.NotificationNotApplicable, Enumerations.NotificationSeverity.Info)
+                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.NotificationNotApplicable, Enumerations.NotificationSeverity.IsMessage)
                             Return Nothing
                         End If
                         ' Exactly one entry means TV 2 is new and is appended. With more
@@ -836,7 +836,7 @@ Public Class BLAffliateCatalogManager
                     ' removable once chosen for TV 2.
                     If key = BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, dict) Or key = BLCommon.GetKey(BLCommon.Receivers.EQUIP_2, dict) Then
                         Dim objValue As ISubCartItem
-                        If parenttv2.Choices.TryGetValue(key, objValue) Then
+                        If parenttv2.Children.TryGetValue(key, objValue) Then
                             Dim bf As BLFeature = DirectCast(objValue, BLFeature)
                             bf.ISRemovable = False
                         End If
@@ -889,7 +889,7 @@ Public Class BLAffliateCatalogManager
                 End If
             End If
         Catch ex As Exception
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         End Try
     End Function
@@ -922,9 +922,9 @@ Public Class BLAffliateCatalogManager
             If bf.ID = itemID Then
                 Return Nothing
             End If
-            If bf.Choices IsNot Nothing AndAlso bf.Choices.Count > 0 Then
+            If bf.Children IsNot Nothing AndAlso bf.Children.Count > 0 Then
                 Dim subitem As ISubCartItem = Nothing
-                If bf.Choices.TryGetValue(itemID, subitem) Then
+                If bf.Children.TryGetValue(itemID, subitem) Then
                     Return bf
                 End If
             End If
@@ -960,18 +960,18 @@ Public Class BLAffliateCatalogManager
                     End If
                 Next
             End If
-            _message = New Notification(Enumerations.NotificationAction.Removed, itemName, Enumerations.NotificationCode.ItemAddedIntoCart)
+            _message = New Notification(Enumerations.NotificationAction.Remove, itemName, Enumerations.NotificationCode.ItemAddedIntoCart)
             RemoveItemFromCart(itemID, Nothing)
             RefreshFeatureList()
             sCart.UpdateCartItemsPrice()
             SetSession("AffiliateCatalogManager", Me.ValuesForSetSession)
             Return _message
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot remove from cart", ex)
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
     End Function
@@ -1028,7 +1028,7 @@ Public Class BLAffliateCatalogManager
                 Dim f As BLFeature
                 For Each rt As ISubCartItem In sp.Features.Values
                     f = DirectCast(rt, BLFeature)
-                    If f.FeatureType = Enumerations.FeatureType.Feature AndAlso f.ChoicesSelection IsNot Nothing Then
+                    If f.FeatureType = Enumerations.FeatureType.Feature AndAlso f.SelectedChoices IsNot Nothing Then
                         f.SelectedChoices.Clear()
                     End If
                 Next
@@ -1037,7 +1037,7 @@ Public Class BLAffliateCatalogManager
             Dim bf As BLFeature
             For Each sc As ISubCartItem In item.Children.Values
                 bf = DirectCast(sc, BLFeature)
-                If bf.FeatureType = Enumerations.FeatureType.Feature AndAlso bf.ChoicesSelection IsNot Nothing Then
+                If bf.FeatureType = Enumerations.FeatureType.Feature AndAlso bf.SelectedChoices IsNot Nothing Then
                     bf.SelectedChoices.Clear()
                 End If
             Next
@@ -1056,14 +1056,14 @@ Public Class BLAffliateCatalogManager
                 ' receivers is reloaded because it is not kept in session and may still be
                 ' Nothing in this request.
                 receivers = GenerateReceivers()
-                If objFeature.ChoicesSelection.Count < objFeature.MaxChoiceSelection Then
+                If objFeature.SelectedChoices.Count < objFeature.MaxChoiceSelection Then
                     objFeature.SelectedChoices.Add(choiceID)
                 Else
                     If objFeature.MaxChoiceSelection = 1 Then
                         objFeature.SelectedChoices.RemoveAt(0)
                         objFeature.SelectedChoices.Add(choiceID)
                     Else
-                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.NotificationNotApplicable, Enumerations.NotificationSeverity.Info)
+                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.NotificationNotApplicable, Enumerations.NotificationSeverity.IsMessage)
                     End If
                 End If
                 ' A change to the HDTV tier feature re-derives the DVR feature's service
@@ -1073,7 +1073,7 @@ Public Class BLAffliateCatalogManager
                 End If
             Else
                 receivers = GenerateReceivers()
-                If objFeature.ChoicesSelection.Contains(choiceID) Then
+                If objFeature.SelectedChoices.Contains(choiceID) Then
                     objFeature.SelectedChoices.Remove(choiceID)
                 End If
                 If objFeature.ID = BLCommon.GetKey(BLCommon.Receivers.HDTV_TIER, Me.receivers) Then
@@ -1081,7 +1081,7 @@ Public Class BLAffliateCatalogManager
                 End If
             End If
         Catch ex As Exception
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         End Try
     End Function
@@ -1097,7 +1097,7 @@ Public Class BLAffliateCatalogManager
                     cs = ht(itemID)
                     ht.Remove(itemID)
                 End If
-                _message = New Notification(Enumerations.NotificationAction.Removed, f.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                _message = New Notification(Enumerations.NotificationAction.Remove, f.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                 Dim parentFeature As ISubCartItem = DirectCast(catalog.Cart, BLShoppingCart).GetParentFeature(itemID, parentid)
                 If parentFeature IsNot Nothing Then
                     Dim bf As BLFeature = DirectCast(parentFeature, BLFeature)
@@ -1106,7 +1106,7 @@ Public Class BLAffliateCatalogManager
                     ' The choice is taken out of its parent feature before the TV slot list is
                     ' adjusted and the feature is refreshed. The refresh then sees the reduced
                     ' selection.
-                    If bf.ChoicesSelection.Contains(itemID) Then
+                    If bf.SelectedChoices.Contains(itemID) Then
                         bf.SelectedChoices.Remove(itemID)
                     End If
                     receivers = GenerateReceivers()
@@ -1171,11 +1171,11 @@ Public Class BLAffliateCatalogManager
                 Return _message
             End If
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot remove feature from cart", ex)
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
         Return Nothing
@@ -1202,7 +1202,7 @@ Public Class BLAffliateCatalogManager
                     Else
                         sCart.m_undo = False
                     End If
-                    _message = New Notification(Enumerations.NotificationAction.Added, item.Description, Enumerations.NotificationCode.ItemAddedIntoCart)
+                    _message = New Notification(Enumerations.NotificationAction.Add, item.Description, Enumerations.NotificationCode.ItemAddedIntoCart)
                     Select Case item.Type
                         Case Enumerations.GwyItemType.Bundle
                             If catalog.Bundles.ContainsKey(item.ID) Then
@@ -1219,7 +1219,7 @@ Public Class BLAffliateCatalogManager
                                     cs.FeatureType = Enumerations.FeatureType.Placeholder
                                     cstj.Add(i.ID, cs)
                                     Dim ph As BLFeature = DirectCast(catalog.Cart, BLShoppingCart).FindPlaceholder(i.ID)
-                                    ph.ChoicesSelection.Add(i.ID)
+                                    ph.SelectedChoices.Add(i.ID)
                                     catalog.RefreshFeature(ph, False, True, cstj)
                                 Next
                             End If
@@ -1233,7 +1233,7 @@ Public Class BLAffliateCatalogManager
                                     cs.FeatureType = Enumerations.FeatureType.Placeholder
                                     cstj.Add(i.ID, cs)
                                     Dim ph As BLFeature = DirectCast(catalog.Cart, BLShoppingCart).FindPlaceholder(i.ID)
-                                    ph.ChoicesSelection.Add(i.ID)
+                                    ph.SelectedChoices.Add(i.ID)
                                     catalog.RefreshFeature(ph, False, True, cstj)
                                 Next
                             End If
@@ -1247,11 +1247,11 @@ Public Class BLAffliateCatalogManager
             End If
             Return _message
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot un-do previous removal", ex)
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
     End Function
@@ -1406,11 +1406,11 @@ Public Class BLAffliateCatalogManager
             If sp IsNot Nothing AndAlso sp.Features.ContainsKey(itemID) Then
                 Dim feature As BLFeature = DirectCast(sp.Features.Item(itemID), BLFeature)
                 If feature Is Nothing Then
-                    Return New Notification(Enumerations.NotificationAction.Added, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
+                    Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
                 End If
                 cs.Category = feature.Category
                 cs.FeatureType = feature.FeatureType
-                _message = New Notification(Enumerations.NotificationAction.Added, feature.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                _message = New Notification(Enumerations.NotificationAction.Add, feature.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                 feature.QuantitySelected = Quantity
                 If Quantity = 0 Then
                     ht.Remove(itemID)
@@ -1424,16 +1424,16 @@ Public Class BLAffliateCatalogManager
                 RefreshFeatureList()
                 sCart.UpdateCartItemsPrice()
             Else
-                Return New Notification(Enumerations.NotificationAction.Added, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
+                Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
             End If
             SetSession("AffiliateCatalogManager", Me.ValuesForSetSession)
             Return _message
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot add feature with quantity to cart", ex)
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
     End Function
@@ -1475,19 +1475,19 @@ Public Class BLAffliateCatalogManager
             If sp IsNot Nothing AndAlso sp.Features.ContainsKey(itemID) Then
                 Dim feature As BLFeature = DirectCast(sp.Features.Item(itemID), BLFeature)
                 If feature Is Nothing Then
-                    Return New Notification(Enumerations.NotificationAction.Added, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
+                    Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
                 End If
                 cs.Category = feature.Category
                 cs.FeatureType = feature.FeatureType
-                _message = New Notification(Enumerations.NotificationAction.Added, feature.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                _message = New Notification(Enumerations.NotificationAction.Add, feature.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                 If feature Is Nothing Then
-                    Return New Notification(Enumerations.NotificationAction.Added, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
+                    Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
                 End If
                 ' cs and the notification end up taken from the featureList entry, replacing
                 ' the values read from the plan's feature just above.
                 cs.Category = item.Category
                 cs.FeatureType = item.FeatureType
-                _message = New Notification(Enumerations.NotificationAction.Added, item.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
+                _message = New Notification(Enumerations.NotificationAction.Add, item.Name, Enumerations.NotificationCode.ItemAddedIntoCart)
                 feature.Text = TextEntry
                 If TextEntry.Equals(String.Empty) Then
                     If ht.ContainsKey(itemID) Then
@@ -1503,16 +1503,16 @@ Public Class BLAffliateCatalogManager
                 RefreshFeatureList()
                 sCart.UpdateCartItemsPrice()
             Else
-                Return New Notification(Enumerations.NotificationAction.Added, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
+                Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
             End If
             SetSession("AffiliateCatalogManager", Me.ValuesForSetSession)
             Return _message
         Catch ex As ApplicationException
-            LogException(ex)
+            BLCommon.LogException(ex)
             Throw ex
         Catch ex As Exception
             Dim ape As New ApplicationException("Cannot add feature with text entry to cart", ex)
-            LogException(ape)
+            BLCommon.LogException(ape)
             Throw ape
         End Try
     End Function
@@ -1549,7 +1549,7 @@ Public Class BLAffliateCatalogManager
                 For Each serviceplan As ISubCartItem In cartItem.Children.Values
                     sp = DirectCast(serviceplan, BLServicePlan)
                     For Each feature As BLFeature In sp.Features.Values
-                        For Each choice As BLFeature In feature.Choices.Values
+                        For Each choice As BLFeature In feature.Children.Values
                             If choice.ISSelected Then
                                 choiceFeature = New Items(choice.ID, choice.Description, Enumerations.GwyItemType.Choice, 0, Nothing, Nothing, "GWY")
                                 slist.Add(choiceFeature.ID, choiceFeature)
@@ -1562,7 +1562,7 @@ Public Class BLAffliateCatalogManager
                 Dim f As Items
                 For Each i As ISubCartItem In cartItem.Children.Values
                     s = DirectCast(i, BLFeature)
-                    For Each c As BLFeature In s.Choices.Values
+                    For Each c As BLFeature In s.Children.Values
                         If c.ISSelected Then
                             f = New Items(c.ID, c.Description, Enumerations.GwyItemType.Choice, 0, Nothing, Nothing, "GWY")
                             slist.Add(f.ID, f)
@@ -1617,12 +1617,12 @@ Public Class BLAffliateCatalogManager
             If result.Exception = False Then
                 Return result.Data
             Else
-                LogException(New Exception("catalog Manager - Get Choose options xml failed as:" & result.ExceptionMessage & " - " & result.ExceptionStackTrace), Enumerations.ExceptionSeverity.Warning)
+                BLCommon.LogException(New Exception("catalog Manager - Get Choose options xml failed as:" & result.ExceptionMessage & " - " & result.ExceptionStackTrace), Enumerations.ExceptionSeverity.Warning)
                 Return Nothing
             End If
         Catch ex As Exception
             Dim ape As New ApplicationException("catalog Manager - Get Choose options xml failed", ex)
-            LogException(ape, Enumerations.ExceptionSeverity.Warning)
+            BLCommon.LogException(ape, Enumerations.ExceptionSeverity.Warning)
             Throw ape
         Finally
             c = Nothing
@@ -1655,12 +1655,12 @@ Public Class BLAffliateCatalogManager
                 Next
                 Return nodeList
             Else
-                LogException(New Exception("catalog Manager - GetShowPriceList xml failed as:" & result.ExceptionMessage & " - " & result.ExceptionStackTrace), Enumerations.ExceptionSeverity.Warning)
+                BLCommon.LogException(New Exception("catalog Manager - GetShowPriceList xml failed as:" & result.ExceptionMessage & " - " & result.ExceptionStackTrace), Enumerations.ExceptionSeverity.Warning)
                 Return Nothing
             End If
         Catch ex As Exception
             Dim ape As New ApplicationException("catalog Manager - GetShowPriceList failed", ex)
-            LogException(ape, Enumerations.ExceptionSeverity.Warning)
+            BLCommon.LogException(ape, Enumerations.ExceptionSeverity.Warning)
             Throw ape
         Finally
             ' Setting c to Nothing only drops the local reference to the proxy.

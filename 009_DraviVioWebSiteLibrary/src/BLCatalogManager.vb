@@ -401,7 +401,7 @@ Public Class BLCatalogManager
             ' The new-customer pass replaces any earlier question dictionary, and the
             ' existing-customer pass only adds to it. When both lists carry the same
             ' QuestionID, the new-customer entry is kept because it is added first.
-            account.WELRAVIO_AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
+            account.AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
             Dim newAuthQ As BLG2BAuthQuestion
 
             ' provider sends back a list of ccmCustomerFieldInfo (on this node - NewCustomer)
@@ -447,8 +447,8 @@ Public Class BLCatalogManager
 
                         ' The first question for an ID is kept, and later duplicates from any
                         ' list are dropped.
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
+                        If Not account.AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
+                            account.AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
                         End If
                     Next
                 End If
@@ -471,8 +471,8 @@ Public Class BLCatalogManager
                         newAuthQ.AuthQuestionType = eAuthQuestionType.SubscriberAnswer
 
                         ' add to account
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
+                        If Not account.AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
+                            account.AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
                         End If
 
                     Next
@@ -486,8 +486,8 @@ Public Class BLCatalogManager
 
             ' Created only when the new-customer pass did not run, so both sets end up in one
             ' dictionary.
-            If account.WELRAVIO_AuthQuestion Is Nothing Then
-                account.WELRAVIO_AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
+            If account.AuthQuestion Is Nothing Then
+                account.AuthQuestion = New Dictionary(Of String, IAccount.IAuthQuestion)
             End If
 
             Dim newAuthQ As BLG2BAuthQuestion
@@ -535,8 +535,8 @@ Public Class BLCatalogManager
 
                         End If
 
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
+                        If Not account.AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
+                            account.AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
                         End If
                     Next
                 End If
@@ -556,8 +556,8 @@ Public Class BLCatalogManager
                         newAuthQ.AuthQuestionType = eAuthQuestionType.SubscriberAnswer
 
                         ' add to global account dictionary
-                        If Not account.WELRAVIO_AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
-                            account.WELRAVIO_AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
+                        If Not account.AuthQuestion.ContainsKey(newAuthQ.QuestionID) Then
+                            account.AuthQuestion.Add(newAuthQ.QuestionID, newAuthQ)
                         End If
 
 
@@ -688,7 +688,7 @@ Public Class BLCatalogManager
             Dim basefeatures As List(Of String)
             Dim featuresByCategory As New Dictionary(Of Enumerations.Category, List(Of String))
             For Each bundle As BLBundle In catalog.Bundles.Values
-                For Each sp As BLServicePlan In bundle.ServicePlans.Values
+                For Each sp As BLServicePlan In bundle.Children.Values
                     SetRemovableForServicePlan(sp, basefeatures, featuresByCategory)
                 Next
             Next
@@ -731,7 +731,7 @@ Public Class BLCatalogManager
             featuresByCategory.Add(sp.Category, basefeatures)
         End If
         For Each f As BLFeature In sp.Features.Values
-            If f.Choices Is Nothing OrElse f.Choices.Count = 0 Then
+            If f.Children Is Nothing OrElse f.Children.Count = 0 Then
                 If basefeatures.Contains(f.ID) Then
                     f.ISRemovable = False
                 Else
@@ -739,7 +739,7 @@ Public Class BLCatalogManager
                 End If
             Else
                 f.ISRemovable = False
-                For Each c As BLFeature In f.Choices.Values
+                For Each c As BLFeature In f.Children.Values
                     c.ISRemovable = True
                 Next
             End If
@@ -758,7 +758,7 @@ Public Class BLCatalogManager
             For Each sp As BLServicePlan In catalog.ServicePlans.Values
                 If sp.Category.Equals(Enumerations.Category.DigitalCable) Then
                     For Each f As BLFeature In sp.Features.Values
-                        If f.Choices Is Nothing OrElse f.Choices.Count = 0 Then
+                        If f.Children Is Nothing OrElse f.Children.Count = 0 Then
                             features.Add(f.ID)
                         End If
                     Next
@@ -775,7 +775,7 @@ Public Class BLCatalogManager
             If catalog.ServicePlans.ContainsKey(basedefault) Then
                 Dim sp As BLServicePlan = CType(catalog.ServicePlans(basedefault), BLServicePlan)
                 For Each f As BLFeature In sp.Features.Values
-                    If f.Choices Is Nothing OrElse f.Choices.Count = 0 Then
+                    If f.Children Is Nothing OrElse f.Children.Count = 0 Then
                         features.Add(f.ID)
                     End If
                 Next
@@ -1011,7 +1011,7 @@ Public Class BLCatalogManager
             Dim sp As BLServicePlan = FindServicePlan(item.Category, userSelections)
             ' Tells the user when the option brings in a plan that is not yet in the cart.
             If Not CType(catalog.Cart, BLShoppingCart).ContainsThisKey(sp.ID) Then
-                _message.SetMessageResult(String.Empty, sp.Name, Enumerations.NotificationCode.SelectedBundleServicePlan, Enumerations.NotificationSeverity.Information)
+                _message.SetMessageResult(String.Empty, sp.Name, Enumerations.NotificationCode.SelectedBundleServicePlan, Enumerations.NotificationSeverity.IsMessage)
             End If
             If Not conflictItemID Is Nothing AndAlso Not sp Is Nothing Then
                 ' FindOption gives the feature that holds the conflicting choice, or Nothing
@@ -1207,14 +1207,14 @@ Public Class BLCatalogManager
             'in this case we need to clear the selections of the child children
             For Each sp As BLServicePlan In item.Children.Values
                 For Each objFeature As BLFeature In sp.Features.Values
-                    If objFeature.FeatureType = Enumerations.FeatureType.Option AndAlso Not objFeature.ChoicesSelection Is Nothing Then
+                    If objFeature.FeatureType = Enumerations.FeatureType.Option AndAlso Not objFeature.SelectedChoices Is Nothing Then
                         objFeature.SelectedChoices.Clear()
                     End If
                 Next
             Next
         Else
             For Each objFeature As BLFeature In item.Children.Values
-                If objFeature.FeatureType = Enumerations.FeatureType.Option AndAlso Not objFeature.ChoicesSelection Is Nothing Then
+                If objFeature.FeatureType = Enumerations.FeatureType.Option AndAlso Not objFeature.SelectedChoices Is Nothing Then
                     objFeature.SelectedChoices.Clear()
                 End If
             Next
@@ -1237,7 +1237,7 @@ Public Class BLCatalogManager
                     'Not one of the receiver
                     'Default max selection is 1
                     'Set condition of max selection =1
-                    If objFeature.ChoicesSelection.Count < objFeature.MaxChoiceSelection Then
+                    If objFeature.SelectedChoices.Count < objFeature.MaxChoiceSelection Then
                         objFeature.SelectedChoices.Add(choiceID)
                     Else
                         If objFeature.MaxChoiceSelection = 1 Then
@@ -1245,7 +1245,7 @@ Public Class BLCatalogManager
                             objFeature.SelectedChoices.RemoveAt(0)
                             objFeature.SelectedChoices.Add(choiceID)
                         Else
-                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.Error)
+                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                         End If
                     End If
 
@@ -1278,7 +1278,7 @@ Public Class BLCatalogManager
                                         objFeatureTV.SelectedChoices.Add("1" & BLCommon.GetKey(BLCommon.Receivers.INCLUDED, receivers))
                                         _choice = BLCommon.GetKey(BLCommon.Receivers.INCLUDED, receivers)
                                     Case 4
-                                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.Error)
+                                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                                     Case Else
                                         objFeatureTV.SelectedChoices.Add(CType(index + 1, String) & BLCommon.GetKey(BLCommon.Receivers.RECEIVER, receivers))
                                 End Select
@@ -1290,14 +1290,14 @@ Public Class BLCatalogManager
                                 ' neither the cart selections nor the HDTV/DVR services are
                                 ' touched.
                                 If objFeatureTV.SelectedChoices.Contains("1" & BLCommon.GetKey(BLCommon.Receivers.HD, receivers)) Or objFeatureTV.SelectedChoices.Contains("2" & BLCommon.GetKey(BLCommon.Receivers.HD, receivers)) Or objFeatureTV.SelectedChoices.Contains("3" & BLCommon.GetKey(BLCommon.Receivers.HD, receivers)) Then
-                                    _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.Error)
+                                    _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                                     Exit Function
                                 Else
                                     Select Case index
                                         Case 0, 1, 2
                                             objFeatureTV.SelectedChoices.Add(CType(index + 1, String) & BLCommon.GetKey(BLCommon.Receivers.HD, receivers))
                                         Case 4
-                                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.Error)
+                                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                                         Case Else
                                             ' With three slots filled, the HD entry is inserted
                                             ' at position 2. It is then read as TV 3, and the
@@ -1412,7 +1412,7 @@ Public Class BLCatalogManager
                                         objFeatureTV.SelectedChoices.Add("1" & BLCommon.GetKey(BLCommon.Receivers.INCLUDED, receivers))
                                         _choice = BLCommon.GetKey(BLCommon.Receivers.INCLUDED, receivers)
                                     Case 4
-                                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.Error)
+                                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                                     Case Else
                                         objFeatureTV.SelectedChoices.Add(CType(index + 1, String) & BLCommon.GetKey(BLCommon.Receivers.RECEIVER, receivers))
                                 End Select
@@ -1422,14 +1422,14 @@ Public Class BLCatalogManager
                                 ' Receiver keys not handled above follow the
                                 ' MaxChoiceSelection rule on objFeature itself, as
                                 ' non-receiver choices do.
-                                If objFeature.ChoicesSelection.Count < objFeature.MaxChoiceSelection Then
+                                If objFeature.SelectedChoices.Count < objFeature.MaxChoiceSelection Then
                                     objFeature.SelectedChoices.Add(choiceID)
                                 Else
                                     If objFeature.MaxChoiceSelection = 1 Then
                                         objFeature.SelectedChoices.RemoveAt(0)
                                         objFeature.SelectedChoices.Add(choiceID)
                                     Else
-                                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.Error)
+                                        _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                                     End If
                                 End If
                         End Select
@@ -1460,7 +1460,7 @@ Public Class BLCatalogManager
                     ' HDTV_SERVICE and DVR_SERVICE are plain choices on the service feature
                     ' and are removed directly.
                     If receivers(choiceID) = BLCommon.Receivers.HDTV_SERVICE Or receivers(choiceID) = BLCommon.Receivers.DVR_SERVICE Then
-                        If objFeature.ChoicesSelection.Contains(choiceID) Then
+                        If objFeature.SelectedChoices.Contains(choiceID) Then
                             objFeature.SelectedChoices.Remove(choiceID)
                         End If
                         UpdateHDTV_DVR_Service(sp)
@@ -1558,7 +1558,7 @@ Public Class BLCatalogManager
                         End If
                     End If
                 Else
-                    If objFeature.ChoicesSelection.Contains(choiceID) Then
+                    If objFeature.SelectedChoices.Contains(choiceID) Then
                         objFeature.SelectedChoices.Remove(choiceID)
                     End If
                     If objFeature.ID = BLCommon.GetKey(BLCommon.Receivers.HDTV_TIER, receivers) Then
@@ -1735,7 +1735,7 @@ Public Class BLCatalogManager
                         ' Slot 2 belongs to a multi-room choice in slot 1, so it cannot be set
                         ' on its own.
                         If selections.Count > 1 AndAlso (selections(0) = "1" & BLCommon.GetKey(BLCommon.Receivers.DVR_MULTI, dict) Or selections(0) = "1" & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, dict)) Then
-                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.Error)
+                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                             Return Nothing
                         ElseIf selections.Count = 1 Then
                             selections.Add(CType(2, String) & choiceID)
@@ -1796,7 +1796,7 @@ Public Class BLCatalogManager
                     If temp = BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, dict) Or temp = BLCommon.GetKey(BLCommon.Receivers.EQUIP_2, dict) Then
                         Dim tempFTR As ISubCartItem
 
-                        If objTVFeature.Choices.TryGetValue(temp, tempFTR) Then
+                        If objTVFeature.Children.TryGetValue(temp, tempFTR) Then
                             Dim hd_objTVFeature As BLFeature = CType(tempFTR, BLFeature)
                             hd_objTVFeature.ISRemovable = False
                         End If
@@ -1870,11 +1870,11 @@ Public Class BLCatalogManager
         For Each objFeature As BLFeature In newSP.Children.Values
             If oldSP.Features.ContainsKey(objFeature.ID) Then
                 Dim oldFeature As BLFeature = CType(oldSP.Features(objFeature.ID), BLFeature)
-                If oldFeature.ChoicesSelection Is Nothing OrElse Not oldFeature.ChoicesSelection.Count > 0 Then
+                If oldFeature.SelectedChoices Is Nothing OrElse Not oldFeature.SelectedChoices.Count > 0 Then
                     Continue For
                 Else
-                    Dim selectedChoices As String() = oldFeature.ChoicesSelection.ToArray()
-                    objFeature.ChoicesSelection.AddRange(selectedChoices)
+                    Dim selectedChoices As String() = oldFeature.SelectedChoices.ToArray()
+                    objFeature.SelectedChoices.AddRange(selectedChoices)
                     ' The old list was read into an array before this clear, and the quantity
                     ' is copied before it is zeroed, so the new feature gets both.
                     oldFeature.SelectedChoices.Clear()
@@ -1922,7 +1922,7 @@ Public Class BLCatalogManager
 
                 If _feature.ID = itemID Then
                     Return Nothing
-                ElseIf Not _feature.Choices Is Nothing AndAlso _feature.Choices.Count > 0 AndAlso _feature.Choices.TryGetValue(itemID, existingFeature) Then
+                ElseIf Not _feature.Children Is Nothing AndAlso _feature.Children.Count > 0 AndAlso _feature.Children.TryGetValue(itemID, existingFeature) Then
                     oldObjFeature = _feature
                     Exit For
                 End If
@@ -2043,14 +2043,14 @@ Public Class BLCatalogManager
 
                     'CHG0000166
                     If Not (CType(catalog.Cart, BLShoppingCart).ContainsThisKey(sp.ID)) Then ' If sp isn't already in the cart, notify user
-                        _message.SetMessageResult(String.Empty, sp.Name, Enumerations.NotificationCode.SelectedBundleServicePlan, Enumerations.NotificationSeverity.Information)
+                        _message.SetMessageResult(String.Empty, sp.Name, Enumerations.NotificationCode.SelectedBundleServicePlan, Enumerations.NotificationSeverity.IsMessage)
                     End If
                     AddItemToCart(sp, userSelections, True)
                     sCart.UpdateCartItemsPrice()
                 Else
                     Dim _objFeature As BLFeature = CType(CType(catalog.Cart, BLShoppingCart).GetParentFeature(itemID, parentid), BLFeature)
                     If Not _objFeature Is Nothing Then
-                        If _objFeature.ChoicesSelection.Contains(itemID) Then
+                        If _objFeature.SelectedChoices.Contains(itemID) Then
                             _objFeature.SelectedChoices.Remove(itemID)
                         End If
                         ' CHG0000166 - TV number options must also be updated where a TV option is the parent
@@ -2295,7 +2295,7 @@ Public Class BLCatalogManager
                                     selction.FeatureType = Enumerations.FeatureType.Placeholder
                                     userSelections.Add(it.ID, selction)
                                     Dim placeHolder As BLFeature = CType(catalog.Cart, BLShoppingCart).FindPlaceholder(it.ID)
-                                    placeHolder.ChoicesSelection.Add(it.ID)
+                                    placeHolder.SelectedChoices.Add(it.ID)
                                     catalog.RefreshFeature(placeHolder, False, True, userSelections)
                                 Next
                             End If
@@ -2310,7 +2310,7 @@ Public Class BLCatalogManager
                                     selction.FeatureType = Enumerations.FeatureType.Placeholder
                                     userSelections.Add(it.ID, selction)
                                     Dim placeHolder As BLFeature = CType(catalog.Cart, BLShoppingCart).FindPlaceholder(it.ID)
-                                    placeHolder.ChoicesSelection.Add(it.ID)
+                                    placeHolder.SelectedChoices.Add(it.ID)
                                     catalog.RefreshFeature(placeHolder, False, True, userSelections)
                                 Next
                             End If
@@ -2811,7 +2811,7 @@ Public Class BLCatalogManager
             If cartItem.Type = Enumerations.ItemType.Bundle Then
                 For Each sp As BLServicePlan In cartItem.Children.Values
                     For Each bf As BLFeature In sp.Features.Values
-                        For Each cf As BLFeature In bf.Choices.Values
+                        For Each cf As BLFeature In bf.Children.Values
                             If cf.ISSelected Then
                                 Dim selection As Integer
                                 If subItems.ContainsKey(cf.ID) Then
@@ -2832,7 +2832,7 @@ Public Class BLCatalogManager
                 Next
             Else
                 For Each cf As BLFeature In cartItem.Children.Values
-                    For Each q As BLFeature In cf.Choices.Values
+                    For Each q As BLFeature In cf.Children.Values
                         If q.ISSelected Then
                             Dim l As New Items(q.ID, q.Description, Enumerations.GwyItemType.Option, 0, Nothing, Nothing, "GWY")
                             subItems.Add(l.ID, l)
@@ -2901,7 +2901,7 @@ Public Class BLCatalogManager
                             RemoveItemFromCart(k, Nothing)
                         End If
                         list.Remove(k)
-                        _message.SetMessageResult(sp.Description, item.Name, Enumerations.NotificationCode.RemovedServicePlanDueToConflict, Enumerations.NotificationSeverity.Information)
+                        _message.SetMessageResult(sp.Description, item.Name, Enumerations.NotificationCode.RemovedServicePlanDueToConflict, Enumerations.NotificationSeverity.IsMessage)
                         ' Required as well as intended: list was changed inside the loop over
                         ' its keys.
                         Exit For
@@ -2931,15 +2931,15 @@ Public Class BLCatalogManager
                             If cart.CartItems.ContainsKey(bundleID) Then
                                 catalog.Refresh(CType(bundle, ICartItem), False, True, userSelections)
                             Else
-                                For Each sp As ICartItem In bundle.ServicePlans.Values
-                                    If sp.Type = Enumerations.ItemType.ServicePlan And bundle.ServicePlans.ContainsKey(sp.ID) Then
+                                For Each sp As ICartItem In bundle.Children.Values
+                                    If sp.Type = Enumerations.ItemType.ServicePlan And bundle.Children.ContainsKey(sp.ID) Then
                                         RemoveItemFromCart(sp.ID, userSelections)
                                     End If
                                 Next
                                 ' doDynamicBundle False stops AddItemToCart from calling back
                                 ' into DynamicBundle.
                                 AddItemToCart(CType(bundle, ICartItem), userSelections, False)
-                                _message.SetMessageResult(String.Empty, bundle.Name, Enumerations.NotificationCode.UpdatedBundle, Enumerations.NotificationSeverity.Information)
+                                _message.SetMessageResult(String.Empty, bundle.Name, Enumerations.NotificationCode.UpdatedBundle, Enumerations.NotificationSeverity.IsMessage)
 
                             End If
                         End If
@@ -2999,7 +2999,7 @@ Public Class BLCatalogManager
         For Each i As ICartItem In catalog.Cart.CartItems.Values
             If i.Type = Enumerations.ItemType.Bundle Then
                 RemoveItemFromCart(i.ID, userSelections)
-                _message.SetMessageResult(i.Description, String.Empty, Enumerations.NotificationCode.Dobule, Enumerations.NotificationSeverity.Information)
+                _message.SetMessageResult(i.Description, String.Empty, Enumerations.NotificationCode.Dobule, Enumerations.NotificationSeverity.IsMessage)
                 For Each element As ISubCartItem In i.Children.Values
                     If userSelections.ContainsKey(element.ID) Then
                         'Since user didn't change, add back
@@ -3172,12 +3172,12 @@ Public Class BLCatalogManager
 
             For Each f As BLFeature In sp.Features.Values
 
-                For Each c As BLFeature In f.Choices.Values
+                For Each c As BLFeature In f.Children.Values
                     ' For each feature, only the first of its choices found in the rule
                     ' defaults is selected.
                     If listOfDefaultChoices.Contains(c.ID) Then
 
-                        f.ChoicesSelection.Add(c.ID)
+                        f.SelectedChoices.Add(c.ID)
                         selection.Category = c.Category
                         selection.FeatureType = Enumerations.FeatureType.Placeholder
                         userSelections.Add(c.ID, selection)

@@ -240,12 +240,12 @@ Public Class BLCommon
    ''' </summary>
    Public Shared Function ConvertToGwyCardType(ByVal type As String) As CreditCardEnum
       Select Case type
-         Case CreditCardType.DC.ToString
-            Return CreditCardEnum.DC
-         Case CreditCardType.MC.ToString
-            Return CreditCardEnum.MC
-         Case CreditCardType.VS.ToString
-            Return CreditCardEnum.VS
+         Case Enumerations.CreditCardType.DC.ToString
+            Return CreditCardEnum.m_Diners
+         Case Enumerations.CreditCardType.MC.ToString
+            Return CreditCardEnum.m_MC
+         Case Enumerations.CreditCardType.VS.ToString
+            Return CreditCardEnum.m_Visa
          Case Else
             Throw New ApplicationException("Unknown Type")
       End Select
@@ -342,9 +342,9 @@ Public Class BLCommon
       For Each f As BLFeature In sp.Features.Values
          ' Only selected features that have choices are sent; a selected feature without choices
          ' is left out, and one with no selected choice becomes an empty group.
-         If (f.Choices.Count > 0 AndAlso f.ISSelected) Then
+         If (f.Children.Count > 0 AndAlso f.ISSelected) Then
             featureItem = New Items(f.ID, f.Description, Enumerations.GwyItemType.ItemGroup, 0, Nothing, Nothing, "BL")
-            For Each c As BLFeature In f.Choices.Values
+            For Each c As BLFeature In f.Children.Values
                If c.ISSelected Then
                   choiceItem = New Items(c.ID, c.Description, Enumerations.GwyItemType.Item, 0, Nothing, Nothing, "BL")
                   ' Choice IDs must be unique within a feature, or Add throws.
@@ -369,7 +369,7 @@ Public Class BLCommon
       ' An empty string, not Nothing, means the value was not found.
       Return String.Empty
    End Function
-   Friend Shared Sub LogException(ByVal ex As Exception, ByVal severity As Enumerations.ExceptionSeverity)
+   Friend Shared Sub LogException(ByVal ex As Exception, Optional ByVal severity As Enumerations.ExceptionSeverity = Enumerations.ExceptionSeverity.Medium)
       ' Every failure while logging is swallowed, so logging never throws back into the caller's
       ' error handling.
       Try

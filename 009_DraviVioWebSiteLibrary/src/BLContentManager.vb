@@ -132,7 +132,7 @@ Public Class BLContentManager
                 BLCommon.LogException(New Exception("Content Manager : Invalid LocaleID of Zero or Locale ID not set"), ExceptionSeverity.Medium)
                 Return 0
             End If
-            If accountManager.account.UserType <> UserType.SysAdmin Then
+            If accountManager.account.UserType <> UserType.Administrator Then
                 Select Case Ownertype
                     Case OwnerType.OCID, OwnerType.SCID, OwnerType.EPGID
                         If Len(OwnerID) > 1 Then
@@ -695,7 +695,7 @@ Public Class BLContentManager
 
                     ownertype_enum = BLCommon.ConvertToOwnerType(Ownertype)
 
-                    If accountManager.account.UserType <> UserType.SysAdmin Then
+                    If accountManager.account.UserType <> UserType.Administrator Then
                         Select Case ownertype_enum
                             Case Enumerations.OwnerType.OCID, Enumerations.OwnerType.SCID, Enumerations.OwnerType.EPGID
                                 If Len(OwnerID) > 1 Then
@@ -765,7 +765,7 @@ Public Class BLContentManager
                 Next
             Else
                 ownertype_enum = BLCommon.ConvertToOwnerType(Ownertype)
-                If accountManager.account.UserType <> UserType.SysAdmin Then
+                If accountManager.account.UserType <> UserType.Administrator Then
                     Select Case ownertype_enum
                         Case Enumerations.OwnerType.OCID, Enumerations.OwnerType.SCID, Enumerations.OwnerType.EPGID
                             If Len(OwnerID) > 1 Then
@@ -965,7 +965,7 @@ Public Class BLContentManager
             Else
                 accountManager = New BLAccountManager(accountManagerdm)
             End If
-            accountManager.account.UserType = UserType.SysAdmin
+            accountManager.account.UserType = UserType.Administrator
             Me.SetSession("AccountManager", accountManager.ValuesForSetSession)
 
             Dim XMLData As String = contentProvider.GetOwnerTypeList()

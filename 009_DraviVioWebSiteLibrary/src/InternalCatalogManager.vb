@@ -117,7 +117,7 @@ Public Class InternalCatalogManager
     '''<summary>
     '''Add To Cart with Notification parameter, In this function Notification can add to log file
     '''</summary>
-    Public Sub AddCartItem(ByVal itemID As String, ByVal notice As Common.Notify)
+    Public Sub AddCartItem(ByVal itemID As String, ByVal notice As CommonEntities.Library.Common.Notify)
         Try
             Dim objNotification As INotification = CatalogManagerProxy.AddCartItem(TrackingID, itemID)
             ' The callback runs only after the cart call has returned. If notice is Nothing,
@@ -130,7 +130,7 @@ Public Class InternalCatalogManager
     '''<summary>
     '''Add To Cart with Notification parameter with Parent ID, In this function Notification can add to log file
     '''</summary>
-    Public Sub AddSubCartItemWithParent(ByVal itemID As String, ByVal parentid As String, ByVal notice As Common.Notify)
+    Public Sub AddSubCartItemWithParent(ByVal itemID As String, ByVal parentid As String, ByVal notice As CommonEntities.Library.Common.Notify)
         Try
             Dim objNotification As INotification = CatalogManagerProxy.AddSubCartItemWithParent(TrackingID, itemID, parentid)
             notice.Invoke(objNotification)
@@ -141,7 +141,7 @@ Public Class InternalCatalogManager
     '''<summary>
     '''Add To Cart with Notification parameter, In this function Notification can add to log file
     '''</summary>
-    Public Sub AddSubCartItem(ByVal itemID As String, ByVal Quantity As Integer, ByVal notice As Common.Notify)
+    Public Sub AddSubCartItem(ByVal itemID As String, ByVal Quantity As Integer, ByVal notice As CommonEntities.Library.Common.Notify)
         Try
             Dim objNotification As INotification = CatalogManagerProxy.AddSubCartItem(TrackingID, itemID, Quantity)
             notice.Invoke(objNotification)
@@ -152,7 +152,7 @@ Public Class InternalCatalogManager
     '''<summary>
     '''Add free text Item to cart(e.g Movie with price ZERO) with Notification parameter, In this function Notification can add to log file
     '''</summary>
-    Public Sub AddSubCartItem(ByVal itemID As String, ByVal TextEntry As String, ByVal notice As Common.Notify)
+    Public Sub AddSubCartItem(ByVal itemID As String, ByVal TextEntry As String, ByVal notice As CommonEntities.Library.Common.Notify)
         Try
             Dim objNotification As INotification = CatalogManagerProxy.AddSubCartItem(TrackingID, itemID, TextEntry)
             notice.Invoke(objNotification)
@@ -163,7 +163,7 @@ Public Class InternalCatalogManager
     '''<summary>
     '''Remove From Cart with Notification parameter, In this function Notification can add to log file
     '''</summary>
-    Public Sub RemoveCartItem(ByVal itemID As String, ByVal notice As Common.Notify)
+    Public Sub RemoveCartItem(ByVal itemID As String, ByVal notice As CommonEntities.Library.Common.Notify)
         Try
             Dim objNotification As INotification = CatalogManagerProxy.RemoveCartItem(TrackingID, itemID)
             notice.Invoke(objNotification)
@@ -174,7 +174,7 @@ Public Class InternalCatalogManager
     '''<summary>
     '''Remove From Cart with Notification parameter, In this function Notification can add to log file
     '''</summary>
-    Public Sub RemoveSubCartItem(ByVal itemID As String, ByVal parentid As String, ByVal notice As Common.Notify)
+    Public Sub RemoveSubCartItem(ByVal itemID As String, ByVal parentid As String, ByVal notice As CommonEntities.Library.Common.Notify)
         Try
             Dim objNotification As INotification = CatalogManagerProxy.RemoveSubCartItem(TrackingID, itemID, parentid)
             notice.Invoke(objNotification)
@@ -197,7 +197,7 @@ Public Class InternalCatalogManager
     '''<summary>
     '''Undo of last remove item from cart
     '''</summary>
-    Public Sub UndoRemove(ByVal notice As Common.Notify)
+    Public Sub UndoRemove(ByVal notice As CommonEntities.Library.Common.Notify)
         Try
             Dim objNotification As INotification = CatalogManagerProxy.UndoRemove(TrackingID)
             notice.Invoke(objNotification)

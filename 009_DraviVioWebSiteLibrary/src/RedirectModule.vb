@@ -42,11 +42,10 @@ Public Class RedirectModule : Implements IHttpModule
                 ' also matches ".aspx", and "/x?f=y.html" passes as well.
                 If strFormat.ToLower.Contains(".aspx") OrElse strFormat.ToLower.Contains(".asp") OrElse strFormat.ToLower.Contains(".html") Then
                     If Not context.Application("redirects") Is Nothing Then
-                        Dim alRedirects As StringDictionary = CType(context.Application("redirects"), StringDictionary)
                         Dim currentURL As String = context.Request.Url.LocalPath.ToString()
-                        ' StringDictionary lowercases its keys, so this lookup ignores case.
-                        If alRedirects.ContainsKey(currentURL) Then
-                            Redirect301(alRedirects.Item(currentURL), True)
+                        Dim strNewURL As String = RedirectURL(currentURL, PAGE)
+                        If Not strNewURL Is Nothing Then
+                            Redirect301(strNewURL, True)
                         End If
                     End If
                 End If
@@ -80,7 +79,7 @@ Public Class RedirectModule : Implements IHttpModule
             For Each node As XmlNode In xmlNode.ChildNodes
                 'To handle the case sensitiveness related issue
                 If String.Compare(node.Attributes(OLDURL).Value, currentURL, True) = 0 Then
-                    pageName = node.Attributes(pageName).Value
+                    pageName = node.Attributes(PAGE).Value
                     Return node.Attributes(NEWURL).Value
                 End If
             Next

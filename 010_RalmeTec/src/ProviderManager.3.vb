@@ -479,7 +479,7 @@ Partial Public Class ProviderManager
         Dim mobjItems() As Object = Nothing
         Dim mintCtr As Integer
         Dim mstrName As String = String.Empty
-        Dim menuCategory As EntityWELRAVIOServices.CustomizationCategoryEnum = EntityWELRAVIOServices.CustomizationCategoryEnum.NotSpecified
+        Dim menuCategory As EntityWELRAVIOServices.CustomizationCategoryEnum = EntityWELRAVIOServices.CustomizationCategoryEnum.m_Other
         Dim mintItems As New Dictionary(Of Integer, Integer)
         Dim mselItems As New Dictionary(Of Integer, EntityWELRAVIOServices.SelectionType)
         Dim mtextItems As New Dictionary(Of Integer, EntityWELRAVIOServices.InputTextType)

@@ -6,7 +6,7 @@ Imports Microsoft.Practices.EnterpriseLibrary.Data
 
 
 Partial Public Class ProviderManager
-    Implements DraviVio.CommonEntities.Library.IRalmeTec
+    Inherits DraviVio.CommonEntities.Library.IRalmeTec
 
 #Region " Convert "
     ''' <summary>
@@ -64,7 +64,7 @@ Partial Public Class ProviderManager
         Dim lstrName As String = String.Empty
         ' Other is the starting value, so any source category not listed in the Select below
         ' arrives as Other, the same fallback ConvertCustomizationCategory uses.
-        Dim lenmcat As EntityWELRAVIOServices.CustomizationCategoryEnum = EntityWELRAVIOServices.CustomizationCategoryEnum.Other
+        Dim lenmcat As EntityWELRAVIOServices.CustomizationCategoryEnum = EntityWELRAVIOServices.CustomizationCategoryEnum.m_Other
         If pobjIncItem.Item IsNot Nothing Then
             ReDim lstrItem(pobjIncItem.Item.Length - 1)
             For i As Integer = 0 To pobjIncItem.Item.Length - 1
@@ -75,30 +75,30 @@ Partial Public Class ProviderManager
         ' This mapping repeats ConvertCustomizationCategory case for case. A category added to one
         ' must be added to the other, or the two paths will disagree.
         Select Case pobjIncItem.Category
-            Case WSG2B.CustomizationCategoryEnum.Discount
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Discount
-            Case WSG2B.CustomizationCategoryEnum.Feature
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Feature
-            Case WSG2B.CustomizationCategoryEnum.Not_Applicable
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Not_Applicable
-            Case WSG2B.CustomizationCategoryEnum.Option
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Option
-            Case WSG2B.CustomizationCategoryEnum.Package
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Package
+            Case WSG2B.CustomizationCategoryEnum.Software
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_Software
+            Case WSG2B.CustomizationCategoryEnum.HDUpgrade
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_HDUpgrade
+            Case WSG2B.CustomizationCategoryEnum.DataEquipment
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_DataEquipment
+            Case WSG2B.CustomizationCategoryEnum.DataFeature
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_DataFeature
+            Case WSG2B.CustomizationCategoryEnum.VoiceEquipment
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_VoiceEquipment
             Case WSG2B.CustomizationCategoryEnum.Other
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Other
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_Other
             Case WSG2B.CustomizationCategoryEnum.Premium
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Premium
-            Case WSG2B.CustomizationCategoryEnum.Promotion
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Promotion
-            Case WSG2B.CustomizationCategoryEnum.Property
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Property
-            Case WSG2B.CustomizationCategoryEnum.Service
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Service
-            Case WSG2B.CustomizationCategoryEnum.Equipment
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Equipment
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_Premium
+            Case WSG2B.CustomizationCategoryEnum.VoiceFeature
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_VoiceFeature
+            Case WSG2B.CustomizationCategoryEnum.VideoEquipment
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_VideoEquipment
+            Case WSG2B.CustomizationCategoryEnum.VideoFeature
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_VideoFeature
+            Case WSG2B.CustomizationCategoryEnum.Deposit
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_Deposit
             Case WSG2B.CustomizationCategoryEnum.Installation
-                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.Installation
+                lenmcat = EntityWELRAVIOServices.CustomizationCategoryEnum.m_Installation
         End Select
 
 
@@ -141,21 +141,21 @@ Partial Public Class ProviderManager
         Dim lobjReturnValue As WSG2B.HardwareCategoryEnum = WSG2B.HardwareCategoryEnum.SetTopBox
 
         Select Case pobjHWType
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.CableCARD
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_CableCARD
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.CableCARD
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.CableModem
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_CableModem
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.CableModem
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.DVRSetTopBox
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_DVRSetTopBox
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.DVRSetTopBox
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.HDDVRSetTopBox
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_HDDVRSetTopBox
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.HDDVRSetTopBox
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.HDSetTopBox
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_HDSetTopBox
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.HDSetTopBox
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.MobilePhone
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_MobilePhone
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.MobilePhone
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.SetTopBox
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_SetTopBox
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.SetTopBox
-            Case EntityWELRAVIOServices.HardwareCategoryEnum.VoiceModem
+            Case EntityWELRAVIOServices.HardwareCategoryEnum.m_VoiceModem
                 lobjReturnValue = WSG2B.HardwareCategoryEnum.VoiceModem
         End Select
 
@@ -166,24 +166,24 @@ Partial Public Class ProviderManager
     ''' Convert_ToWSHWCategory so a value maps the same way in both directions.
     ''' </summary>
     Private Function ConvertHWCategory(ByVal pobjHWType As WSG2B.HardwareCategoryEnum) As EntityWELRAVIOServices.HardwareCategoryEnum
-        Dim lenmReturnvalue As EntityWELRAVIOServices.HardwareCategoryEnum = EntityWELRAVIOServices.HardwareCategoryEnum.SetTopBox
+        Dim lenmReturnvalue As EntityWELRAVIOServices.HardwareCategoryEnum = EntityWELRAVIOServices.HardwareCategoryEnum.m_SetTopBox
         Select Case pobjHWType
             Case WSG2B.HardwareCategoryEnum.CableCARD
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.CableCARD
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_CableCARD
             Case WSG2B.HardwareCategoryEnum.CableModem
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.CableModem
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_CableModem
             Case WSG2B.HardwareCategoryEnum.DVRSetTopBox
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.DVRSetTopBox
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_DVRSetTopBox
             Case WSG2B.HardwareCategoryEnum.HDDVRSetTopBox
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.HDDVRSetTopBox
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_HDDVRSetTopBox
             Case WSG2B.HardwareCategoryEnum.HDSetTopBox
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.HDSetTopBox
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_HDSetTopBox
             Case WSG2B.HardwareCategoryEnum.MobilePhone
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.MobilePhone
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_MobilePhone
             Case WSG2B.HardwareCategoryEnum.SetTopBox
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.SetTopBox
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_SetTopBox
             Case WSG2B.HardwareCategoryEnum.VoiceModem
-                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.VoiceModem
+                lenmReturnvalue = EntityWELRAVIOServices.HardwareCategoryEnum.m_VoiceModem
         End Select
         Return lenmReturnvalue
     End Function
@@ -211,28 +211,28 @@ Partial Public Class ProviderManager
     Private Function ConvertFeatureCategory(ByVal pobjCustomCatEnum As WSG2B.CustomizationCategoryEnum) As FeatureCategory
         Try
             Select Case pobjCustomCatEnum
-                Case WSG2B.CustomizationCategoryEnum.Discount
-                    Return FeatureCategory.Discount
-                Case WSG2B.CustomizationCategoryEnum.Feature
-                    Return FeatureCategory.Feature
-                Case WSG2B.CustomizationCategoryEnum.Not_Applicable
-                    Return FeatureCategory.Not_Applicable
-                Case WSG2B.CustomizationCategoryEnum.Option
-                    Return FeatureCategory.Option
-                Case WSG2B.CustomizationCategoryEnum.Package
-                    Return FeatureCategory.Package
+                Case WSG2B.CustomizationCategoryEnum.Software
+                    Return FeatureCategory.Software
+                Case WSG2B.CustomizationCategoryEnum.HDUpgrade
+                    Return FeatureCategory.HDUpgrade
+                Case WSG2B.CustomizationCategoryEnum.DataEquipment
+                    Return FeatureCategory.DataEquipment
+                Case WSG2B.CustomizationCategoryEnum.DataFeature
+                    Return FeatureCategory.DataFeature
+                Case WSG2B.CustomizationCategoryEnum.VoiceEquipment
+                    Return FeatureCategory.VoiceEquipment
                 Case WSG2B.CustomizationCategoryEnum.Other
                     Return FeatureCategory.Other
                 Case WSG2B.CustomizationCategoryEnum.Premium
                     Return FeatureCategory.Premium
-                Case WSG2B.CustomizationCategoryEnum.Promotion
-                    Return FeatureCategory.Promotion
-                Case WSG2B.CustomizationCategoryEnum.Property
-                    Return FeatureCategory.Property
-                Case WSG2B.CustomizationCategoryEnum.Service
-                    Return FeatureCategory.Service
-                Case WSG2B.CustomizationCategoryEnum.Equipment
-                    Return FeatureCategory.Equipment
+                Case WSG2B.CustomizationCategoryEnum.VoiceFeature
+                    Return FeatureCategory.VoiceFeature
+                Case WSG2B.CustomizationCategoryEnum.VideoEquipment
+                    Return FeatureCategory.VideoEquipment
+                Case WSG2B.CustomizationCategoryEnum.VideoFeature
+                    Return FeatureCategory.VideoFeature
+                Case WSG2B.CustomizationCategoryEnum.Deposit
+                    Return FeatureCategory.Deposit
                 Case WSG2B.CustomizationCategoryEnum.Installation
                     Return FeatureCategory.Installation
                 Case Else
@@ -252,32 +252,32 @@ Partial Public Class ProviderManager
     Private Function ConvertCustomizationCategory(ByVal pobjCustomizationCatEnum As WSG2B.CustomizationCategoryEnum) As EntityWELRAVIOServices.CustomizationCategoryEnum
         Try
             Select Case pobjCustomizationCatEnum
-                Case WSG2B.CustomizationCategoryEnum.Discount
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Discount
-                Case WSG2B.CustomizationCategoryEnum.Feature
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Feature
-                Case WSG2B.CustomizationCategoryEnum.Not_Applicable
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Not_Applicable
-                Case WSG2B.CustomizationCategoryEnum.Option
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Option
-                Case WSG2B.CustomizationCategoryEnum.Package
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Package
+                Case WSG2B.CustomizationCategoryEnum.Software
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_Software
+                Case WSG2B.CustomizationCategoryEnum.HDUpgrade
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_HDUpgrade
+                Case WSG2B.CustomizationCategoryEnum.DataEquipment
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_DataEquipment
+                Case WSG2B.CustomizationCategoryEnum.DataFeature
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_DataFeature
+                Case WSG2B.CustomizationCategoryEnum.VoiceEquipment
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_VoiceEquipment
                 Case WSG2B.CustomizationCategoryEnum.Other
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Other
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_Other
                 Case WSG2B.CustomizationCategoryEnum.Premium
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Premium
-                Case WSG2B.CustomizationCategoryEnum.Promotion
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Promotion
-                Case WSG2B.CustomizationCategoryEnum.Property
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Property
-                Case WSG2B.CustomizationCategoryEnum.Service
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Service
-                Case WSG2B.CustomizationCategoryEnum.Equipment
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Equipment
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_Premium
+                Case WSG2B.CustomizationCategoryEnum.VoiceFeature
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_VoiceFeature
+                Case WSG2B.CustomizationCategoryEnum.VideoEquipment
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_VideoEquipment
+                Case WSG2B.CustomizationCategoryEnum.VideoFeature
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_VideoFeature
+                Case WSG2B.CustomizationCategoryEnum.Deposit
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_Deposit
                 Case WSG2B.CustomizationCategoryEnum.Installation
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Installation
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_Installation
                 Case Else
-                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.Other
+                    Return EntityWELRAVIOServices.CustomizationCategoryEnum.m_Other
             End Select
         Catch ex As Exception
             Throw New Exception(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & ex.Message)
@@ -290,36 +290,36 @@ Partial Public Class ProviderManager
     Private Function ConvertVideoCategory(ByVal pobjVideoCat As WSG2B.VideoCategoryEnum) As EntityWELRAVIOServices.VideoCategoryEnum
         Select Case pobjVideoCat
             Case WSG2B.VideoCategoryEnum.Basic
-                Return EntityWELRAVIOServices.VideoCategoryEnum.Basic
-            Case WSG2B.VideoCategoryEnum.CinemaMAX
-                Return EntityWELRAVIOServices.VideoCategoryEnum.CinemaMAX
-            Case WSG2B.VideoCategoryEnum.Expanded
-                Return EntityWELRAVIOServices.VideoCategoryEnum.Expanded
-            Case WSG2B.VideoCategoryEnum.HBOCinemaMAX
-                Return EntityWELRAVIOServices.VideoCategoryEnum.HBOCinemaMAX
-            Case WSG2B.VideoCategoryEnum.Preferred
-                Return EntityWELRAVIOServices.VideoCategoryEnum.Preferred
-            Case WSG2B.VideoCategoryEnum.Premier
-                Return EntityWELRAVIOServices.VideoCategoryEnum.Premier
-            Case WSG2B.VideoCategoryEnum.PremierMAX
-                Return EntityWELRAVIOServices.VideoCategoryEnum.PremierMAX
-            Case WSG2B.VideoCategoryEnum.Sports
-                Return EntityWELRAVIOServices.VideoCategoryEnum.Sports
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_Basic
+            Case WSG2B.VideoCategoryEnum.Digital
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_Digital
+            Case WSG2B.VideoCategoryEnum.HDDigital
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_HDDigital
+            Case WSG2B.VideoCategoryEnum.HDUpgrade
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_HDUpgrade
+            Case WSG2B.VideoCategoryEnum.DVRDigital
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_DVRDigital
+            Case WSG2B.VideoCategoryEnum.HDDVRDigital
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_HDDVRDigital
+            Case WSG2B.VideoCategoryEnum.DVRUpgrade
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_DVRUpgrade
+            Case WSG2B.VideoCategoryEnum.HDDVRUpgrade
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_HDDVRUpgrade
             Case Else
-                Return EntityWELRAVIOServices.VideoCategoryEnum.Basic
+                Return EntityWELRAVIOServices.VideoCategoryEnum.m_Basic
         End Select
 
     End Function
 
     ''' <summary>
-    ''' Anything other than OneTime is treated as Monthly.
+    ''' Anything other than Once is treated as Monthly.
     ''' </summary>
     Private Function ConvertPriceFrequency(ByVal pobjPriceEnum As WSG2B.PriceFrequencyEnum) As PriceFrequency
         Try
             Select Case pobjPriceEnum
                 Case WSG2B.PriceFrequencyEnum.Monthly
                     Return PriceFrequency.Monthly
-                Case WSG2B.PriceFrequencyEnum.OneTime
+                Case WSG2B.PriceFrequencyEnum.Once
                     Return PriceFrequency.OneTime
                 Case Else
                     Return PriceFrequency.Monthly
@@ -330,18 +330,18 @@ Partial Public Class ProviderManager
     End Function
 
     ''' <summary>
-    ''' Same rule as ConvertPriceFrequency, but into the entity enum: anything other than OneTime
+    ''' Same rule as ConvertPriceFrequency, but into the entity enum: anything other than Once
     ''' becomes Monthly.
     ''' </summary>
     Private Function ConvertPriceFrequencyEnum(ByVal pobjPriceEnum As WSG2B.PriceFrequencyEnum) As EntityWELRAVIOServices.PriceFrequencyEnum
         Try
             Select Case pobjPriceEnum
                 Case WSG2B.PriceFrequencyEnum.Monthly
-                    Return EntityWELRAVIOServices.PriceFrequencyEnum.Monthly
-                Case WSG2B.PriceFrequencyEnum.OneTime
-                    Return EntityWELRAVIOServices.PriceFrequencyEnum.OneTime
+                    Return EntityWELRAVIOServices.PriceFrequencyEnum.m_Monthly
+                Case WSG2B.PriceFrequencyEnum.Once
+                    Return EntityWELRAVIOServices.PriceFrequencyEnum.m_Once
                 Case Else
-                    Return EntityWELRAVIOServices.PriceFrequencyEnum.Monthly
+                    Return EntityWELRAVIOServices.PriceFrequencyEnum.m_Monthly
             End Select
         Catch ex As Exception
             Throw New Exception(System.Reflection.MethodBase.GetCurrentMethod.Name & " " & ex.Message)
@@ -349,20 +349,20 @@ Partial Public Class ProviderManager
     End Function
 
     ''' <summary>
-    ''' A service offer type not listed here is reported as DigitalVoice.
+    ''' A service offer type not listed here is reported as Voice.
     ''' </summary>
     Private Function ConvertOfferType(ByVal pobjType As WSG2B.OfferTypeEnum) As EntityWELRAVIOServices.OfferTypeEnum
         Select Case pobjType
-            Case WSG2B.OfferTypeEnum.DigitalVoice
-                Return EntityWELRAVIOServices.OfferTypeEnum.DigitalVoice
+            Case WSG2B.OfferTypeEnum.Voice
+                Return EntityWELRAVIOServices.OfferTypeEnum.m_Voice
             Case WSG2B.OfferTypeEnum.Video
-                Return EntityWELRAVIOServices.OfferTypeEnum.Video
-            Case WSG2B.OfferTypeEnum.InternetService
-                Return EntityWELRAVIOServices.OfferTypeEnum.InternetService
-            Case WSG2B.OfferTypeEnum.TV_Anywhere
-                Return EntityWELRAVIOServices.OfferTypeEnum.TV_Anywhere
+                Return EntityWELRAVIOServices.OfferTypeEnum.m_Video
+            Case WSG2B.OfferTypeEnum.Data
+                Return EntityWELRAVIOServices.OfferTypeEnum.m_Data
+            Case WSG2B.OfferTypeEnum.WirelessVoice
+                Return EntityWELRAVIOServices.OfferTypeEnum.m_WirelessVoice
             Case Else
-                Return EntityWELRAVIOServices.OfferTypeEnum.DigitalVoice
+                Return EntityWELRAVIOServices.OfferTypeEnum.m_Voice
         End Select
     End Function
 
@@ -388,12 +388,12 @@ Partial Public Class ProviderManager
     ''' sends unknown values to Monthly.
     ''' </summary>
     Private Function ConvertPriceType(ByVal pobjWELRAVIOPrice As WSG2B.PriceType) As EntityWELRAVIOServices.PriceType
-        Dim retVal As New EntityWELRAVIOServices.PriceType(EntityWELRAVIOServices.PriceFrequencyEnum.Monthly, String.Empty, 0)
+        Dim retVal As New EntityWELRAVIOServices.PriceType(EntityWELRAVIOServices.PriceFrequencyEnum.m_Monthly, String.Empty, 0)
         If pobjWELRAVIOPrice IsNot Nothing Then
             If pobjWELRAVIOPrice.Frequency = WSG2B.PriceFrequencyEnum.Monthly Then
-                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.Monthly
+                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.m_Monthly
             Else
-                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.OneTime
+                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.m_Once
             End If
             retVal.Description = DefaultString(pobjWELRAVIOPrice.Description)
             retVal.DisplayField = pobjWELRAVIOPrice.Display
@@ -411,12 +411,12 @@ Partial Public Class ProviderManager
     ''' overload: anything but Monthly becomes OneTime.
     ''' </summary>
     Private Function ConvertPriceType(ByVal pobjWELRAVIOPrice As WSG2B.CustomizablePriceType) As EntityWELRAVIOServices.CustomizablePriceType
-        Dim retVal As New EntityWELRAVIOServices.CustomizablePriceType(EntityWELRAVIOServices.PriceFrequencyEnum.Monthly, String.Empty, "0")
+        Dim retVal As New EntityWELRAVIOServices.CustomizablePriceType(EntityWELRAVIOServices.PriceFrequencyEnum.m_Monthly, String.Empty, "0")
         If pobjWELRAVIOPrice IsNot Nothing Then
             If pobjWELRAVIOPrice.Frequency = WSG2B.PriceFrequencyEnum.Monthly Then
-                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.Monthly
+                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.m_Monthly
             Else
-                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.OneTime
+                retVal.Frequency = EntityWELRAVIOServices.PriceFrequencyEnum.m_Once
             End If
             retVal.Description = DefaultString(pobjWELRAVIOPrice.Description)
             retVal.DisplayField = pobjWELRAVIOPrice.Display
@@ -438,39 +438,39 @@ Partial Public Class ProviderManager
 
             Select Case pobjWELRAVIOSpeed.Unit
                 Case WSG2B.DataRateEnum.Kbps
-                    retVal.Unit = EntityWELRAVIOServices.DataRateEnum.Kbps
+                    retVal.Unit = EntityWELRAVIOServices.DataRateEnum.m_Kbps
                 Case WSG2B.DataRateEnum.Mbps
-                    retVal.Unit = EntityWELRAVIOServices.DataRateEnum.Mbps
+                    retVal.Unit = EntityWELRAVIOServices.DataRateEnum.m_Mbps
                 Case Else
-                    retVal.Unit = EntityWELRAVIOServices.DataRateEnum.Kbps
+                    retVal.Unit = EntityWELRAVIOServices.DataRateEnum.m_Kbps
             End Select
         End If
         Return retVal
     End Function
 
     ''' <summary>
-    ''' A service value not listed here is reported as D.
+    ''' A service value not listed here is reported as CableHighSpeedData.
     ''' </summary>
     Private Function ConvertCableService(ByVal pobj As WSG2B.CableServiceEnum) As EntityWELRAVIOServices.CableServiceEnum
         Select Case pobj
-            Case WSG2B.CableServiceEnum.D
-                Return EntityWELRAVIOServices.CableServiceEnum.D
-            Case WSG2B.CableServiceEnum.E
-                Return EntityWELRAVIOServices.CableServiceEnum.E
-            Case WSG2B.CableServiceEnum.F
-                Return EntityWELRAVIOServices.CableServiceEnum.F
-            Case WSG2B.CableServiceEnum.G
-                Return EntityWELRAVIOServices.CableServiceEnum.G
-            Case WSG2B.CableServiceEnum.Basic
-                Return EntityWELRAVIOServices.CableServiceEnum.Basic
-            Case WSG2B.CableServiceEnum.Digi_BB
-                Return EntityWELRAVIOServices.CableServiceEnum.Digi_BB
-            Case WSG2B.CableServiceEnum.Roadrunner
-                Return EntityWELRAVIOServices.CableServiceEnum.Roadrunner
-            Case WSG2B.CableServiceEnum.TV_Anywhere
-                Return EntityWELRAVIOServices.CableServiceEnum.TV_Anywhere
+            Case WSG2B.CableServiceEnum.CableHighSpeedData
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableHighSpeedData
+            Case WSG2B.CableServiceEnum.CableBasicVideo
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableBasicVideo
+            Case WSG2B.CableServiceEnum.CableDigitalVideo
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableDigitalVideo
+            Case WSG2B.CableServiceEnum.CableHDVideo
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableHDVideo
+            Case WSG2B.CableServiceEnum.CableDVR
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableDVR
+            Case WSG2B.CableServiceEnum.CableVoice
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableVoice
+            Case WSG2B.CableServiceEnum.CableHomeNetwork
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableHomeNetwork
+            Case WSG2B.CableServiceEnum.CableWirelessVoice
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableWirelessVoice
             Case Else
-                Return EntityWELRAVIOServices.CableServiceEnum.D
+                Return EntityWELRAVIOServices.CableServiceEnum.m_CableHighSpeedData
         End Select
     End Function
 
@@ -493,7 +493,7 @@ Partial Public Class ProviderManager
 
     ''' <summary>
     ''' A missing contract yields a default ContractType. Otherwise an unknown LengthRate becomes
-    ''' Day.
+    ''' Days.
     ''' </summary>
     Private Function ConvertContract(ByVal pobj As WSG2B.ContractType) As EntityWELRAVIOServices.ContractType
         Dim retVal As New EntityWELRAVIOServices.ContractType
@@ -501,16 +501,16 @@ Partial Public Class ProviderManager
             retVal.Description = pobj.Description
             retVal.EarlyTermFee = pobj.EarlyTermFee
             Select Case pobj.LengthRate
-                Case WSG2B.ContractLengthRateEnum.Day
-                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.Day
-                Case WSG2B.ContractLengthRateEnum.Month
-                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.Month
-                Case WSG2B.ContractLengthRateEnum.Week
-                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.Week
-                Case WSG2B.ContractLengthRateEnum.Year
-                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.Year
+                Case WSG2B.ContractLengthRateEnum.Days
+                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.m_Days
+                Case WSG2B.ContractLengthRateEnum.Months
+                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.m_Months
+                Case WSG2B.ContractLengthRateEnum.Weeks
+                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.m_Weeks
+                Case WSG2B.ContractLengthRateEnum.Years
+                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.m_Years
                 Case Else
-                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.Day
+                    retVal.LengthRate = EntityWELRAVIOServices.ContractLengthRateEnum.m_Days
             End Select
             ' TermsAndConditions is always set to empty here and never taken from the source.
             retVal.TermsAndConditions = String.Empty
@@ -606,15 +606,15 @@ Partial Public Class ProviderManager
     ''' </summary>
     Private Function ConvertCreditCardname(ByVal poName As EntityWELRAVIOServices.CreditCardEnum) As WSG2B.CreditCardEnum
         Select Case poName
-            Case EntityWELRAVIOServices.CreditCardEnum.Amex
+            Case EntityWELRAVIOServices.CreditCardEnum.m_Amex
                 Return WSG2B.CreditCardEnum.Amex
-            Case EntityWELRAVIOServices.CreditCardEnum.Diners
+            Case EntityWELRAVIOServices.CreditCardEnum.m_Diners
                 Return WSG2B.CreditCardEnum.Diners
-            Case EntityWELRAVIOServices.CreditCardEnum.Discover
+            Case EntityWELRAVIOServices.CreditCardEnum.m_Discover
                 Return WSG2B.CreditCardEnum.Discover
-            Case EntityWELRAVIOServices.CreditCardEnum.MC
+            Case EntityWELRAVIOServices.CreditCardEnum.m_MC
                 Return WSG2B.CreditCardEnum.MC
-            Case EntityWELRAVIOServices.CreditCardEnum.Visa
+            Case EntityWELRAVIOServices.CreditCardEnum.m_Visa
                 Return WSG2B.CreditCardEnum.Visa
             Case Else
                 Return WSG2B.CreditCardEnum.Visa

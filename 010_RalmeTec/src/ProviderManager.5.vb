@@ -1,6 +1,6 @@
 Imports ichilds = DraviVio.CommonEntities.Library.EntityWELRAVIOServices
 Partial Public Class ProviderManager
-    Implements DraviVio.CommonEntities.Library.IRalmeTec
+    Inherits DraviVio.CommonEntities.Library.IRalmeTec
 
 
 #Region "Helper Methods"
@@ -97,20 +97,20 @@ Partial Public Class ProviderManager
 
     Private Function ConvertStandardAuthField(ByVal pobjStdAuth As WSG2B.StandardAuthFieldEnum) As ichilds.StandardAuthFieldEnum
         Select Case pobjStdAuth
-            Case WSG2B.StandardAuthFieldEnum.BTN : Return ichilds.StandardAuthFieldEnum.BTN
-            Case WSG2B.StandardAuthFieldEnum.DOB : Return ichilds.StandardAuthFieldEnum.DOB
-            Case WSG2B.StandardAuthFieldEnum.EMAIL : Return ichilds.StandardAuthFieldEnum.EMAIL
-            Case WSG2B.StandardAuthFieldEnum.SOCIALSECURITY : Return ichilds.StandardAuthFieldEnum.SOCIALSECURITY
-            Case WSG2B.StandardAuthFieldEnum.ADDRESSLINE1 : Return ichilds.StandardAuthFieldEnum.ADDRESSLINE1
-            Case WSG2B.StandardAuthFieldEnum.CITY : Return ichilds.StandardAuthFieldEnum.CITY
-            Case WSG2B.StandardAuthFieldEnum.STATE : Return ichilds.StandardAuthFieldEnum.STATE
-            Case WSG2B.StandardAuthFieldEnum.ZIP : Return ichilds.StandardAuthFieldEnum.ZIP
-            Case WSG2B.StandardAuthFieldEnum.SUITE : Return ichilds.StandardAuthFieldEnum.SUITE
-            Case WSG2B.StandardAuthFieldEnum.PHONENUMBER : Return ichilds.StandardAuthFieldEnum.PHONENUMBER
-            ' Any value not listed here maps to ADDRESSLINE1, so a value the service adds later is
+            Case WSG2B.StandardAuthFieldEnum.ServiceAddressPhone : Return ichilds.StandardAuthFieldEnum.m_ServiceAddressPhone
+            Case WSG2B.StandardAuthFieldEnum.DateOfBirth : Return ichilds.StandardAuthFieldEnum.m_DateOfBirth
+            Case WSG2B.StandardAuthFieldEnum.FirstName : Return ichilds.StandardAuthFieldEnum.m_FirstName
+            Case WSG2B.StandardAuthFieldEnum.SSN : Return ichilds.StandardAuthFieldEnum.m_SSN
+            Case WSG2B.StandardAuthFieldEnum.ServiceAddress : Return ichilds.StandardAuthFieldEnum.m_ServiceAddress
+            Case WSG2B.StandardAuthFieldEnum.LastName : Return ichilds.StandardAuthFieldEnum.m_LastName
+            Case WSG2B.StandardAuthFieldEnum.DriversLicenseState : Return ichilds.StandardAuthFieldEnum.m_DriversLicenseState
+            Case WSG2B.StandardAuthFieldEnum.SSN4 : Return ichilds.StandardAuthFieldEnum.m_SSN4
+            Case WSG2B.StandardAuthFieldEnum.DriversLicense : Return ichilds.StandardAuthFieldEnum.m_DriversLicense
+            Case WSG2B.StandardAuthFieldEnum.CreditCard : Return ichilds.StandardAuthFieldEnum.m_CreditCard
+            ' Any value not listed here maps to ServiceAddress, so a value the service adds later is
             ' read as an address line.
             Case Else
-                Return ichilds.StandardAuthFieldEnum.ADDRESSLINE1
+                Return ichilds.StandardAuthFieldEnum.m_ServiceAddress
         End Select
 
     End Function
@@ -121,10 +121,10 @@ Partial Public Class ProviderManager
         If pobjWELRAVIOSpace IsNot Nothing Then
             lobjSpace.Value = pobjWELRAVIOSpace.Value
             Select Case pobjWELRAVIOSpace.Unit
-                Case WSG2B.DiskSpaceEnum.TB : lobjSpace.Unit = ichilds.DiskSpaceEnum.TB
-                Case WSG2B.DiskSpaceEnum.GB : lobjSpace.Unit = ichilds.DiskSpaceEnum.GB
-                ' Any unit other than TB or GB is read as TB.
-                Case Else : lobjSpace.Unit = ichilds.DiskSpaceEnum.TB
+                Case WSG2B.DiskSpaceEnum.MB : lobjSpace.Unit = ichilds.DiskSpaceEnum.m_MB
+                Case WSG2B.DiskSpaceEnum.GB : lobjSpace.Unit = ichilds.DiskSpaceEnum.m_GB
+                ' Any unit other than MB or GB is read as MB.
+                Case Else : lobjSpace.Unit = ichilds.DiskSpaceEnum.m_MB
             End Select
         End If
         Return lobjSpace
@@ -135,7 +135,7 @@ Partial Public Class ProviderManager
             ' Matching is exact and case sensitive, so "hsi" or "Voice" gives Undefined.
             Select Case description
                 Case "HSI", "HSD", "High Speed Data"
-                    Return DraviVio.CommonEntities.Library.Enumerations.GWYCategory.HighSpeedData
+                    Return DraviVio.CommonEntities.Library.Enumerations.GWYCategory.Data
                 Case "Cable", "Digital", "Digital Cable", "Basic", "VOD", "DVR", "HDTV", "Analog Video"
                     Return DraviVio.CommonEntities.Library.Enumerations.GWYCategory.Video
                 Case "Telephony"

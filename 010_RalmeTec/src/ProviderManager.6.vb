@@ -7,7 +7,7 @@ Imports System.Data.Common
 Imports System.Data.SqlClient
 Imports System.Web
 Partial Public Class ProviderManager
-    Implements DraviVio.CommonEntities.Library.IRalmeTec
+    Inherits DraviVio.CommonEntities.Library.IRalmeTec
 
 #Region "declarations"
 
@@ -306,10 +306,10 @@ Partial Public Class ProviderManager
                 End If
 
                 Dim ftr As Feature
-                ' Category 1 plans take prices from the video a la carte offer, and category 2
-                ' plans from the data a la carte offer. Other categories are left as built.
+                ' Video plans take prices from the video a la carte offer, and Data plans from
+                ' the data a la carte offer. Other categories are left as built.
                 Select Case objService.Category
-                    Case 1 'video alacarte
+                    Case GWYCategory.Video 'video alacarte
                         If Not objVideoAlaCarte Is Nothing AndAlso Not objVideoAlaCarte.Customization Is Nothing Then
                             For Each tmpCustomization As RalmeTec.WSG2B.CustomizationType In objVideoAlaCarte.Customization
                                 ' Only the first item of each customization is checked. It is used
@@ -334,7 +334,7 @@ Partial Public Class ProviderManager
                                 End If
                             Next
                         End If
-                    Case 2 'data alacarte
+                    Case GWYCategory.Data 'data alacarte
                         If Not objDataAlaCarte Is Nothing AndAlso Not objDataAlaCarte.Customization Is Nothing Then
                             For Each tmpCustomization As RalmeTec.WSG2B.CustomizationType In objDataAlaCarte.Customization
                                 objChoiceID = tmpCustomization.Items(0)

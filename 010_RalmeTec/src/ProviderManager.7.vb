@@ -11,7 +11,7 @@ Imports System.Web.Services
 Imports System.Web.Services.Protocols
 
 Partial Public Class ProviderManager
-    Implements IRalmeTec
+    Inherits IRalmeTec
 
 #Region "new"
 
@@ -90,7 +90,7 @@ Partial Public Class ProviderManager
                                            enumCategory, _
                                            ServiceType.Feature, _
                                            enumItemType, _
-                                           GWYFeatureType.Customization, _
+                                           GWYFeatureType.IsCustomization, _
                                            lSelectionItem.Choice(r).Price.Value, _
                                            lSelectionItem.Choice(r).Price.Value, _
                                            enumPriceFrequency, _
@@ -192,7 +192,7 @@ Partial Public Class ProviderManager
                                     enumCategory, _
                                     ServiceType.Feature, _
                                     includedItemsCategory, _
-                                    GWYFeatureType.IncludedItem, _
+                                    GWYFeatureType.IsIncluded, _
                                     0, _
                                     0, _
                                     0, _
@@ -518,13 +518,13 @@ Partial Public Class ProviderManager
 
             ' A LengthRate other than these four leaves the rate class at 0.
             If item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Days Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.DAYS
+                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Days
             ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Months Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.MONTHS
+                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Months
             ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Weeks Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.WEEKS
+                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Weeks
             ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Years Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.YEARS
+                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Years
             End If
 
 

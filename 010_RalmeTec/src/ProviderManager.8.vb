@@ -14,8 +14,6 @@ Partial Public Class ProviderManager
 
 #Region "Private properties"
 
-    Private Property DB As Database
-    Private Property CMD As System.Data.Common.DbCommand
 
 #End Region
 
@@ -125,11 +123,11 @@ Partial Public Class ProviderManager
         End If
 
         If [String].Compare(pobjOffer.[GetType]().FullName, GetType(DataOfferType).FullName, True) = 0 Then
-            Return Enumerations.GWYCategory.Internet
+            Return Enumerations.GWYCategory.Data
         End If
 
         If [String].Compare(pobjOffer.[GetType]().FullName, GetType(VoiceOfferType).FullName, True) = 0 Then
-            Return Enumerations.GWYCategory.Phone
+            Return Enumerations.GWYCategory.Voice
         End If
 
         Return Enumerations.GWYCategory.Other

@@ -94,18 +94,18 @@ Public Class ProviderManager
                     ' The comparison is exact and case-sensitive, so "Application/PDF" is treated
                     ' as a web link.
                     If sParentMimeType = "application/pdf" Then
-                        s.MimeType = EntitySearch.MimeType.BinaryPDF
+                        s.MimeType = EntitySearch.MimeType.PDF
                         ' All binary types share one download link, e.g. DocumentID 42 gives
                         ' "GETBINARY.xbin?ID=42".
                         s.URL = "GETBINARY.xbin?ID=" & s.DocumentID.ToString
                     ElseIf sParentMimeType = "text/plain" Then
-                        s.MimeType = EntitySearch.MimeType.BinaryTEXT
+                        s.MimeType = EntitySearch.MimeType.TXT
                         s.URL = "GETBINARY.xbin?ID=" & s.DocumentID.ToString
                     ElseIf sParentMimeType = "application/msword" Then
-                        s.MimeType = EntitySearch.MimeType.BinaryMSWORD
+                        s.MimeType = EntitySearch.MimeType.DOC
                         s.URL = "GETBINARY.xbin?ID=" & s.DocumentID.ToString
                     ElseIf sParentMimeType = "CONTENT" Then
-                        s.MimeType = EntitySearch.MimeType.UserControl
+                        s.MimeType = EntitySearch.MimeType.CONTENT_ARTICLE_FROM_DB
                         If reader.Item("USERCONTROLID") IsNot DBNull.Value Then
                             ' The document id follows the control id with no separator, e.g.
                             ' control "X", document 7, owner 3, type 2 gives "X7,3,2".
@@ -114,7 +114,7 @@ Public Class ProviderManager
                             s.URL = reader.Item("USERCONTROLID") & "," & reader.Item("OWNERID") & "," & reader.Item("OWNERTYPEID")
                         End If
                     Else
-                        s.MimeType = EntitySearch.MimeType.WebLink
+                        s.MimeType = EntitySearch.MimeType.SUPPORT_ARTICLE_FROM_DB
                         ' This path goes up one folder, while SearchSupport builds a path relative
                         ' to the current folder.
                         s.URL = "../Visitors/Support.aspx?SupportArticleID=" & s.DocumentID.ToString
@@ -130,7 +130,7 @@ Public Class ProviderManager
                         Case 0
                             s.resultType = EntitySearch.SearchResultType.Support
                         Case 1
-                            s.resultType = EntitySearch.SearchResultType.HTMLDocument
+                            s.resultType = EntitySearch.SearchResultType.Site
                     End Select
 
                     ' Results keep the row order returned by the procedure; nothing is sorted
@@ -191,16 +191,16 @@ Public Class ProviderManager
 
                     Dim sParentMimeType As String = HttpUtility.HtmlDecode(reader.Item("MIMETYPE").ToString)
                     If sParentMimeType = "application/pdf" Then
-                        s.MimeType = EntitySearch.MimeType.BinaryPDF
+                        s.MimeType = EntitySearch.MimeType.PDF
                         s.URL = "GETBINARY.xbin?ID=" & s.DocumentID.ToString
                     ElseIf sParentMimeType = "text/plain" Then
-                        s.MimeType = EntitySearch.MimeType.BinaryTEXT
+                        s.MimeType = EntitySearch.MimeType.TXT
                         s.URL = "GETBINARY.xbin?ID=" & s.DocumentID.ToString
                     ElseIf sParentMimeType = "application/msword" Then
-                        s.MimeType = EntitySearch.MimeType.BinaryMSWORD
+                        s.MimeType = EntitySearch.MimeType.DOC
                         s.URL = "GETBINARY.xbin?ID=" & s.DocumentID.ToString
                     Else
-                        s.MimeType = EntitySearch.MimeType.WebLink
+                        s.MimeType = EntitySearch.MimeType.SUPPORT_ARTICLE_FROM_DB
                         s.URL = "Support.aspx?SupportArticleID=" & s.DocumentID.ToString
                     End If
                     s.Score = CType(HttpUtility.HtmlDecode(reader.Item("SCORE")), Single)
@@ -210,7 +210,7 @@ Public Class ProviderManager
                         Case 0
                             s.resultType = EntitySearch.SearchResultType.Support
                         Case 1
-                            s.resultType = EntitySearch.SearchResultType.HTMLDocument
+                            s.resultType = EntitySearch.SearchResultType.Site
                     End Select
 
                     oResponse.SearchResultCollection.results.Add(s)

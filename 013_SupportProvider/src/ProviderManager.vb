@@ -505,7 +505,30 @@ Public Class ProviderManager
 
 #Region "Document"
     Public Overrides Function GetDistinctKeyWords() As System.Collections.Generic.Dictionary(Of String, Object)
-        Return Nothing
+        Dim cmd As DbCommand
+        Dim Results As Dictionary(Of String, Object)
+        Dim dr As IDataReader
+
+        Try
+            Results = New Dictionary(Of String, Object)
+            cmd = DB.GetStoredProcCommand("SUPPORT.GET_DISTINCT_KEYWORDS")
+            dr = DB.ExecuteReader(cmd)
+            Dim col As Integer = 0
+            Do While dr.Read()
+                Dim record As New Dictionary(Of String, Object)
+                record.Add("KEYWORDS", HtmlDecode(CStr(dr("KEYWORDS"))))
+                Results.Add(col, record)
+                col = col + 1
+            Loop
+            dr.Close()
+            Return Results
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If Not dr Is Nothing Then
+                dr.Dispose()
+            End If
+        End Try
     End Function
 
     Public Overrides Function GetDocumentByKeyword(Keyword As String) As Dictionary(Of String, Object)

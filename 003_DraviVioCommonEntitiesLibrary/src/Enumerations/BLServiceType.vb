@@ -13,5 +13,6 @@ Public Enum BLServiceType
     HSD = 6
     Telephony = 7
     NotSpecified = 8
+    Data = 9
 End Enum
 End Namespace

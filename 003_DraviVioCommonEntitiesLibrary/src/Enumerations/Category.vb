@@ -9,5 +9,11 @@ Public Enum Category
     UnSpecified = 4
     ' Analog prefixes service plan IDs (BLServicePlan.ID), which callers look up as ItemType.ServicePlan & ID.
     Analog = 2
+    Data = 5
+    DigitalCable = 6
+    Internet = 7
+    Video = 8
+    Voice = 9
+    Telephony = 3
 End Enum
 End Namespace

@@ -8,5 +8,9 @@ Public Enum CreditCardType
     AmericanExpress = 3
     Discover = 4
     Debit = 5
+    DC = 6
+    MC = 7
+    VS = 8
+    DinersClub = 9
 End Enum
 End Namespace

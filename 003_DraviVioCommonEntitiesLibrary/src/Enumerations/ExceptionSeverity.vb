@@ -10,5 +10,20 @@ Public Enum ExceptionSeverity
     Medium = 4
     Low = 5
     CanIgnore = 6
+    Pager = 1
+    Critical = 2
+    CriticalError = 2
+    Severe = 2
+    Failure = 2
+    HighError = 3
+    [Error] = 3
+    Exception = 3
+    Standard = 4
+    Moderate = 4
+    Normal = 4
+    Warning = 5
+    LowError = 5
+    Handled = 6
+    Informational = 6
 End Enum
 End Namespace

@@ -4,5 +4,6 @@ Namespace Enumerations
 ''' </summary>
 Public Enum ExceptionalAction
     OnePerOrder = 1
+    Behavior = 2
 End Enum
 End Namespace

@@ -20,5 +20,12 @@ Public Enum FeatureCategory
     Extras = 14
     ExtraHours = 15
     HDPackage = 16
+    PhoneEquipment = 17
+    UNDEFINED = 18
+    Video = 19
+    PhoneHomeServices = 20
+    Internet = 21
+    HBO = 22
+    DVR = 23
 End Enum
 End Namespace

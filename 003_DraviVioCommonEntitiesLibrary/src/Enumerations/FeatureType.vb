@@ -8,5 +8,14 @@ Public Enum FeatureType
     IsPlaceholder = 3
     IsCustomization = 4
     NotSpecified = 5
+    Equipment = 6
+    ItemGroup = 7
+    [Option] = 8
+    Package = 9
+    Placeholder = 10
+    Promotion = 11
+    RateCard = 12
+    ServicePlan = 13
+    Feature = 14
 End Enum
 End Namespace

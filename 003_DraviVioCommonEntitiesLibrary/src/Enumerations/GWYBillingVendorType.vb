@@ -5,5 +5,7 @@ Namespace Enumerations
 Public Enum GWYBillingVendorType
     ICOM = 1
     CSG = 2
+    CBSS = 3
+    Kenan = 4
 End Enum
 End Namespace

@@ -8,5 +8,13 @@ Public Enum GWYFeatureType
     IsPlaceholder = 3
     IsCustomization = 4
     NotSpecified = 5
+    Equipment = 6
+    ItemGroup = 7
+    Package = 8
+    Promotion = 9
+    RateCard = 10
+    UNDEFINED = 11
+    NonCustomization = 12
+    Required = 13
 End Enum
 End Namespace

@@ -8,5 +8,10 @@ Public Enum GWYOwnerType
     Feature = 4
     Other = 3
     RennotorMessages = 5
+    Affiliate = 6
+    Rennotor = 7
+    Shopper = 8
+    Store = 9
+    Subscriber = 10
 End Enum
 End Namespace

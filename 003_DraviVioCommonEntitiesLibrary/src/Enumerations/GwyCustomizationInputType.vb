@@ -7,5 +7,7 @@ Public Enum GwyCustomizationInputType
     Number = 2
     Text = 4
     Other = 8
+    UNDEFINED = 16
+    NONE = 0
 End Enum
 End Namespace

@@ -10,5 +10,8 @@ Public Enum GwyItemType
     Feature = 4
     Customization = 5
     Choice = 6
+    Item = 7
+    ItemGroup = 8
+    [Option] = 9
 End Enum
 End Namespace

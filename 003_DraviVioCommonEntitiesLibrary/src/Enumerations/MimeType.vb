@@ -8,6 +8,10 @@ Public Enum MimeType
     DOC = 2
     SUPPORT_ARTICLE_FROM_DB = 3
     CONTENT_ARTICLE_FROM_DB = 4
+    bing = 5
+    powerpoint = 6
+    word = 7
+    xls = 8
 End Enum
 
 End Namespace

@@ -12,5 +12,13 @@ Public Enum NotificationCode
     RemoveCustomizationByServicePlan = 64
     CannotAddCustomization = 128
     LocalizationChanged = 256
+    Dobule = 512
+    RemovedServicePlanDueToConflict = 1024
+    SelectedBundle = 2048
+    SelectedBundleServicePlan = 4096
+    TvOptionsExceeded = 8192
+    UpdatedBundle = 16384
+    ItemAddedIntoCart = 32768
+    NotificationNotApplicable = 65536
 End Enum
 End Namespace

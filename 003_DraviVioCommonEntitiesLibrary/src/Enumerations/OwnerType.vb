@@ -10,5 +10,14 @@ Public Enum OwnerType
     Other = 3
     RennotorMessages = 5
     ZipCode = 6
+    Affiliate = 7
+    Agent = 8
+    EPGID = 9
+    OCID = 10
+    Rennotor = 11
+    SCID = 12
+    Shopper = 13
+    Store = 14
+    Subscriber = 15
 End Enum
 End Namespace

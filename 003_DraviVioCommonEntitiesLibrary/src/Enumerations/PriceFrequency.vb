@@ -5,5 +5,6 @@ Namespace Enumerations
 Public Enum PriceFrequency
     OneTime = 1
     Monthly = 2
+    RECURRING = 3
 End Enum
 End Namespace

@@ -5,5 +5,7 @@ Namespace Enumerations
 Public Enum SearchResultType
     Support = 0
     Site = 1
+    Document = 2
+    Web = 3
 End Enum
 End Namespace

@@ -11,5 +11,10 @@ Public Enum ServiceType
     HSD = 6
     Telephony = 7
     NotSpecified = 8
+    Data = 9
+    UNDEDINED = 10
+    UnKnown = 11
+    Feature = 12
+    Plan = 13
 End Enum
 End Namespace

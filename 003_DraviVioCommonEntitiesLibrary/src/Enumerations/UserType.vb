@@ -6,5 +6,7 @@ Public Enum UserType
     Visitor = 1
     Administrator = 2
     Author = 4
+    NationalAccount = 8
+    ThirdPartyVendor = 16
 End Enum
 End Namespace

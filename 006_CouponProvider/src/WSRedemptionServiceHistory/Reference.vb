@@ -956,4 +956,69 @@ Namespace WSRedemptionServiceHistory
             End Get
         End Property
     End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://couponhistory.example/CouponRedemptionService/RedemptionHistoryService.asmx")>  _
+    Public Enum ChannelType
+        
+        CSR
+        
+        DraviVio
+    End Enum
+    
+    ''' <summary>
+    ''' Same order as the site's ResultReturnCodeCoupon, so the numeric copy into it keeps the
+    ''' meaning.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://couponhistory.example/CouponRedemptionService/RedemptionHistoryService.asmx")>  _
+    Public Enum ResultReturnCode
+        
+        Success
+        
+        NoDataFound
+        
+        InvalidXml
+        
+        BusinessRuleNotMet
+        
+        Exception
+        
+        DatabaseError
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://couponhistory.example/CouponRedemptionService/RedemptionHistoryService.asmx")>  _
+    Public Enum ResultType
+        
+        Informational
+        
+        [Error]
+    End Enum
+    
+    ''' <summary>
+    ''' The numbers match the site's CouponServices.CouponStatus, which is assigned from this
+    ''' enum by number. On the wire the member names are sent.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://couponhistory.example/CouponRedemptionService/RedemptionHistoryService.asmx")>  _
+    Public Enum CouponStatus
+        
+        Active = 1
+        
+        Expired = 2
+        
+        Inactive = 4
+        
+        Redeemed = 8
+        
+        Future = 16
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetCouponRemptionHistoryCompletedEventHandler(ByVal sender As Object, ByVal e As GetCouponRemptionHistoryCompletedEventArgs)
 End Namespace

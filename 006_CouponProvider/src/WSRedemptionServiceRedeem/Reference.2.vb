@@ -19,7 +19,7 @@ Namespace WSRedemptionServiceRedeem
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/RedemptionService.asmx")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
     Public Class RedeemedEvent
         
         Private eventCodeField As String
@@ -84,7 +84,7 @@ Namespace WSRedemptionServiceRedeem
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/RedemptionService.asmx")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
     Public Class GiftCardRedemptionResponse
         
         Private resultField As Result
@@ -114,7 +114,7 @@ Namespace WSRedemptionServiceRedeem
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/RedemptionService.asmx")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
     Public Class GiftCardLookupResult
         
         Private accountIdField As String
@@ -159,7 +159,7 @@ Namespace WSRedemptionServiceRedeem
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/RedemptionService.asmx")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
     Public Class GiftCardLookupResponse
         
         Private resultField As Result
@@ -193,7 +193,7 @@ Namespace WSRedemptionServiceRedeem
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/RedemptionService.asmx")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
     Public Class CouponRedemptionResult
         
         Private accountIdField As String
@@ -378,7 +378,7 @@ Namespace WSRedemptionServiceRedeem
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/RedemptionService.asmx")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
     Public Class CouponRedemptionResponse
         
         Private resultField As Result
@@ -412,7 +412,7 @@ Namespace WSRedemptionServiceRedeem
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/RedemptionService.asmx")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
     Public Class GiftCardRedemptionRequest
         Inherits CouponRedemptionRequest
         
@@ -575,4 +575,58 @@ Namespace WSRedemptionServiceRedeem
         End Property
     End Class
     
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
+    Public Enum ChannelType
+        
+        CSR
+        
+        DraviVio
+    End Enum
+    
+    ''' <summary>
+    ''' Same order as the site's ResultReturnCodeCoupon, so the numeric copy into it keeps the
+    ''' meaning.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
+    Public Enum ResultReturnCode
+        
+        Success
+        
+        NoDataFound
+        
+        InvalidXml
+        
+        BusinessRuleNotMet
+        
+        Exception
+        
+        DatabaseError
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemption-server.example/CouponRedemptionService/RedemptionService.asmx")>  _
+    Public Enum ResultType
+        
+        Informational
+        
+        [Error]
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub RedeemCouponCompletedEventHandler(ByVal sender As Object, ByVal e As RedeemCouponCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GiftCardLookupCompletedEventHandler(ByVal sender As Object, ByVal e As GiftCardLookupCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub RedeemGiftCardCompletedEventHandler(ByVal sender As Object, ByVal e As RedeemGiftCardCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetCustomerAddressCompletedEventHandler(ByVal sender As Object, ByVal e As GetCustomerAddressCompletedEventArgs)
 End Namespace

@@ -798,4 +798,231 @@ Namespace WSRedemptionServiceStatus
         End Property
     End Class
     
+    
+    ''' <summary>
+    ''' Result carries the outcome of the call and CouponStatusResult the one coupon asked for.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/CouponStatusService.asmx")>  _
+    Public Class CouponStatusResponse
+        
+        Private resultField As Result
+        
+        Private couponStatusResultField As CouponStatusResult
+        
+        Public Property Result() As Result
+            Get
+                Return Me.resultField
+            End Get
+            Set
+                Me.resultField = value
+            End Set
+        End Property
+        
+        Public Property CouponStatusResult() As CouponStatusResult
+            Get
+                Return Me.couponStatusResultField
+            End Get
+            Set
+                Me.couponStatusResultField = value
+            End Set
+        End Property
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/CouponStatusService.asmx")>  _
+    Public Class Result
+        
+        Private returnCodeField As ResultReturnCode
+        
+        Private referenceCodeField As String
+        
+        Private typeField As ResultType
+        
+        Private descriptionField As String
+        
+        Private dateTimeField As Date
+        
+        Private sourceField As String
+        
+        Private serverField As String
+        
+        Private exceptionInfoField As ResultExceptionInfo
+        
+        Private statusMessagesField() As CsgStatusMessage
+        
+        Public Property ReturnCode() As ResultReturnCode
+            Get
+                Return Me.returnCodeField
+            End Get
+            Set
+                Me.returnCodeField = value
+            End Set
+        End Property
+        
+        Public Property ReferenceCode() As String
+            Get
+                Return Me.referenceCodeField
+            End Get
+            Set
+                Me.referenceCodeField = value
+            End Set
+        End Property
+        
+        Public Property Type() As ResultType
+            Get
+                Return Me.typeField
+            End Get
+            Set
+                Me.typeField = value
+            End Set
+        End Property
+        
+        Public Property Description() As String
+            Get
+                Return Me.descriptionField
+            End Get
+            Set
+                Me.descriptionField = value
+            End Set
+        End Property
+        
+        Public Property DateTime() As Date
+            Get
+                Return Me.dateTimeField
+            End Get
+            Set
+                Me.dateTimeField = value
+            End Set
+        End Property
+        
+        Public Property Source() As String
+            Get
+                Return Me.sourceField
+            End Get
+            Set
+                Me.sourceField = value
+            End Set
+        End Property
+        
+        Public Property Server() As String
+            Get
+                Return Me.serverField
+            End Get
+            Set
+                Me.serverField = value
+            End Set
+        End Property
+        
+        Public Property ExceptionInfo() As ResultExceptionInfo
+            Get
+                Return Me.exceptionInfoField
+            End Get
+            Set
+                Me.exceptionInfoField = value
+            End Set
+        End Property
+        
+        <System.Xml.Serialization.XmlElementAttribute("StatusMessages")>  _
+        Public Property StatusMessages() As CsgStatusMessage()
+            Get
+                Return Me.statusMessagesField
+            End Get
+            Set
+                Me.statusMessagesField = value
+            End Set
+        End Property
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class GetCouponStatusCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As CouponStatusResponse
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),CouponStatusResponse)
+            End Get
+        End Property
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/CouponStatusService.asmx")>  _
+    Public Enum ChannelType
+        
+        CSR
+        
+        DraviVio
+    End Enum
+    
+    ''' <summary>
+    ''' Same order as the site's ResultReturnCodeCoupon, so the numeric copy into it keeps the
+    ''' meaning.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/CouponStatusService.asmx")>  _
+    Public Enum ResultReturnCode
+        
+        Success
+        
+        NoDataFound
+        
+        InvalidXml
+        
+        BusinessRuleNotMet
+        
+        Exception
+        
+        DatabaseError
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/CouponStatusService.asmx")>  _
+    Public Enum ResultType
+        
+        Informational
+        
+        [Error]
+    End Enum
+    
+    ''' <summary>
+    ''' The numbers match the site's CouponServices.CouponStatus, which is assigned from this
+    ''' enum by number. On the wire the member names are sent.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://redemptionserver.example/CouponRedemptionService/CouponStatusService.asmx")>  _
+    Public Enum CouponStatus
+        
+        Active = 1
+        
+        Expired = 2
+        
+        Inactive = 4
+        
+        Redeemed = 8
+        
+        Future = 16
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetCouponStatusCompletedEventHandler(ByVal sender As Object, ByVal e As GetCouponStatusCompletedEventArgs)
 End Namespace

@@ -14,7 +14,7 @@ Namespace WSCLU
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/CLU")>  _
     Partial Public Class ResultExceptionInfo
         
         ''' <summary>
@@ -80,7 +80,7 @@ Namespace WSCLU
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/CLU")>  _
     Partial Public Class Result
         
         ''' <summary>
@@ -215,7 +215,7 @@ Namespace WSCLU
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/CLU")>  _
     Partial Public Class SystemInfo
         
         Private systemCodeField As String
@@ -278,7 +278,7 @@ Namespace WSCLU
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://talravio/enterprise/CLU")>  _
     Partial Public Class GetLineupBySystemFTARequest
         
         ''' <summary>
@@ -303,7 +303,7 @@ Namespace WSCLU
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://talravio/enterprise/CLU")>  _
     Partial Public Class LineupResponse
         
         ''' <summary>
@@ -340,7 +340,7 @@ Namespace WSCLU
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://talravio/enterprise/CLU")>  _
     Partial Public Class GetLineupByIDRequest
         
         ''' <summary>
@@ -365,7 +365,7 @@ Namespace WSCLU
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://talravio/enterprise/CLU")>  _
     Partial Public Class GetLineupByZipZip4Request
         
         ''' <summary>
@@ -381,81 +381,6 @@ Namespace WSCLU
             Set
                 Me.zipInfoField = value
             End Set
-        End Property
-    End Class
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
-     System.Diagnostics.DebuggerStepThroughAttribute(),  _
-     System.ComponentModel.DesignerCategoryAttribute("code")>  _
-    Partial Public Class GetLineupBySystemFTACompletedEventArgs
-        Inherits System.ComponentModel.AsyncCompletedEventArgs
-        
-        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
-            MyBase.New(exception, cancelled, userState)
-            ' This keeps the caller's array reference, not a copy, so later changes to that array
-            ' show through Result.
-            Me.results = results
-        End Sub
-        
-        '''<remarks/>
-        Public ReadOnly Property Result() As LineupResponse
-            Get
-                ' RaiseExceptionIfNecessary must run before results is read. It throws a
-                ' TargetInvocationException wrapping Error when the call failed, or an
-                ' InvalidOperationException when it was cancelled, so callers see the real cause
-                ' instead of a cast of whatever the array holds.
-                Me.RaiseExceptionIfNecessary
-                ' The response is the first element. With Option Strict Off, CType turns Nothing
-                ' into Nothing, but any other element type throws InvalidCastException.
-                Return CType(Me.results(0),LineupResponse)
-            End Get
-        End Property
-    End Class
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
-     System.Diagnostics.DebuggerStepThroughAttribute(),  _
-     System.ComponentModel.DesignerCategoryAttribute("code")>  _
-    Partial Public Class GetLineupByIDCompletedEventArgs
-        Inherits System.ComponentModel.AsyncCompletedEventArgs
-        
-        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
-            MyBase.New(exception, cancelled, userState)
-            Me.results = results
-        End Sub
-        
-        '''<remarks/>
-        Public ReadOnly Property Result() As LineupResponse
-            Get
-                ' Same guard as the other completion arguments: a failed or cancelled call throws
-                ' here before results is touched.
-                Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),LineupResponse)
-            End Get
-        End Property
-    End Class
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
-     System.Diagnostics.DebuggerStepThroughAttribute(),  _
-     System.ComponentModel.DesignerCategoryAttribute("code")>  _
-    Partial Public Class GetLineupByZipZip4CompletedEventArgs
-        Inherits System.ComponentModel.AsyncCompletedEventArgs
-        
-        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
-            MyBase.New(exception, cancelled, userState)
-            Me.results = results
-        End Sub
-        
-        '''<remarks/>
-        Public ReadOnly Property Result() As LineupResponse
-            Get
-                ' Same guard as the other completion arguments: a failed or cancelled call throws
-                ' here before results is touched.
-                Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),LineupResponse)
-            End Get
         End Property
     End Class
 End Namespace

@@ -26,7 +26,7 @@ Namespace WSCLU
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Serializable(),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/CLU")>  _
     Public Enum DataSourceOverrideType
         
         NoOverride
@@ -38,7 +38,7 @@ Namespace WSCLU
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Serializable(),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/CLU")>  _
     Public Enum ResultReturnCode
         
         ''' <summary>
@@ -60,7 +60,7 @@ Namespace WSCLU
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Serializable(),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/CLU")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/CLU")>  _
     Public Enum ResultType
         
         Informational

@@ -19,7 +19,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class VerifyResult
         
         Private pINTypeField As String
@@ -67,7 +67,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class MultiCallResult
         
         Private wasAttemptedField As Boolean
@@ -105,7 +105,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ResultExceptionInfo
         
         Private typeField As String
@@ -164,7 +164,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Verify
         
         Private pINTypeField As String
@@ -194,7 +194,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class PricePlanType
         
         Private identifierField As String
@@ -220,7 +220,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class OfferDisplay
         
         Private identifierField As String
@@ -336,7 +336,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class OfferDisplayDisplay
         
         Private sequenceField As String
@@ -380,7 +380,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Total
         
         Private descriptionField As String
@@ -414,7 +414,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Billing
         
         ''' <summary>
@@ -448,7 +448,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class StatementSummary
         
         Private dateField As String
@@ -568,7 +568,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Prorate
         
         Private oldRateEndDateField As Date
@@ -699,7 +699,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Usage
         
         Private beginDateField As Date
@@ -778,7 +778,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class BillingDetail
         
         Private transactionCodeField As String
@@ -948,7 +948,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Statement
         
         Private statementIdField As String
@@ -1210,7 +1210,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountStatementAllInfo
         
         Private accountIdField As String
@@ -1281,7 +1281,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ServicesResult
         
         Private codeField As String
@@ -1389,7 +1389,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ServicesResultReasons
         
         Private codeField As String
@@ -1423,7 +1423,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ServicePriceUpdateResult
         
         Private customerNumberField As String
@@ -1640,7 +1640,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ServicePriceServices
         
         Private codeField As String
@@ -1737,7 +1737,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ServicePriceComments
         
         Private textField As String
@@ -1756,7 +1756,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://accounts.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ServicePriceReasons
         
         Private codeField As String

@@ -21,7 +21,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class ServicePriceUpdateRequest
         
         ''' <summary>
@@ -150,7 +150,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class CustomField
         
         ''' <summary>
@@ -187,7 +187,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class LineOfBusiness
         
         ''' <summary>
@@ -224,7 +224,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class PaymentHistory
         
         ''' <summary>
@@ -276,7 +276,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Identification
         
         Private taxTypeField As String
@@ -321,7 +321,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class BillingInfo
         
         Private currentStatementIdField As String
@@ -506,7 +506,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Account
         
         Private accountIdField As String
@@ -1156,7 +1156,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountResponsibleParty
         
         ''' <summary>
@@ -1205,7 +1205,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountRemittance
         
         ''' <summary>
@@ -1254,7 +1254,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountTransfer
         
         Private accountIDField As String
@@ -1299,7 +1299,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountBillToAddress
         
         ''' <summary>
@@ -1372,7 +1372,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountBillToName
         
         Private salutationField As String
@@ -1417,7 +1417,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class CsgStatusMessage
         
         Private codeField As String
@@ -1450,7 +1450,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class Result
         
         ''' <summary>
@@ -1586,7 +1586,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountCriteria
         
         ''' <summary>
@@ -1647,7 +1647,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountCriteriaCustomerAddress
         
         ''' <summary>
@@ -1720,7 +1720,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class AccountCriteriaName
         
         ''' <summary>
@@ -1756,7 +1756,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class CsgHeaderInfo
         
         Private regionField As String
@@ -1830,7 +1830,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class GetAccountsRequest
         
         Private csgHeaderInfoField As CsgHeaderInfo
@@ -1867,7 +1867,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class GetAccountsResponse
         
         ''' <summary>
@@ -1908,7 +1908,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class UpdateAccountRequest
         
         Private csgHeaderInfoField As CsgHeaderInfo
@@ -1945,7 +1945,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Public Class UpdateAccountResponse
         
         ''' <summary>

@@ -14,7 +14,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class UpdateAccountServicePriceRequest
         
         ''' <summary>
@@ -59,7 +59,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class UpdateAccountServicePriceResponse
         
         ''' <summary>
@@ -101,7 +101,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetCPNIVerificationRequest
         
         ''' <summary>
@@ -169,7 +169,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetCPNIVerificationResponse
         
         ''' <summary>
@@ -210,7 +210,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountStatementsAllRequest
         
         ''' <summary>
@@ -322,7 +322,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountStatementsAllResponse
         
         ''' <summary>
@@ -359,7 +359,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetCustomerStatementsRequest
         
         ''' <summary>
@@ -450,7 +450,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetCustomerStatementsResponse
         
         ''' <summary>
@@ -503,7 +503,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersRequest
         
         ''' <summary>
@@ -564,7 +564,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersRequestLedger
         
         ''' <summary>
@@ -589,7 +589,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersRequestSearchFilter
         
         ''' <summary>
@@ -703,7 +703,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponse
         
         ''' <summary>
@@ -767,7 +767,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedger
         
         Private nextIdentifierField As String
@@ -834,7 +834,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetail
         
         ''' <summary>
@@ -1046,7 +1046,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetailBilling
         
         ''' <summary>
@@ -1070,7 +1070,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetailTransfer
         
         Private accountIdField As String
@@ -1091,7 +1091,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetailAdjustment
         
         Private itemField As GetAccountLedgersResponseLedgerDetailAdjustmentItem
@@ -1140,7 +1140,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetailAdjustmentItem
         
         ''' <summary>
@@ -1176,7 +1176,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetailItem
         
         Private offerField As OfferDisplay
@@ -1398,7 +1398,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetailItemBilling
         
         ''' <summary>
@@ -1461,7 +1461,7 @@ Namespace WSCSG_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/csg/accounts")>  _
     Partial Public Class GetAccountLedgersResponseLedgerDetailItemProrate
         
         ''' <summary>

@@ -30,6 +30,16 @@ Namespace WSCSG_CustomerAccount
         ChargedOff
         
         NotAvailable
+        
+        Connected
+        
+        Disconnected
+        
+        Suspended
+        
+        Unknown
+        
+        Working
     End Enum
     
     ''' <summary>
@@ -81,6 +91,30 @@ Namespace WSCSG_CustomerAccount
         ChargedOff
         
         NotAvailable
+        
+        Credit
+        
+        Customer_Count
+        
+        Do_Not_Disconnect
+        
+        Excluded
+        
+        Fraud
+        
+        Inactive_No_Reconnect
+        
+        Medical_Hardship
+        
+        No_Collect
+        
+        Not_Delinquent
+        
+        Phone_Code_Resrtiction
+        
+        Possible_Early_Loss
+        
+        Pre_Disconnect
     End Enum
     
     ''' <summary>

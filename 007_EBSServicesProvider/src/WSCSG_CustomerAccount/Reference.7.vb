@@ -24,7 +24,7 @@ Namespace WSCSG_CustomerAccount
     ''' and the value accepted.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts", IncludeInSchema:=false),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts", IncludeInSchema:=false),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ItemChoiceType
         
@@ -54,7 +54,7 @@ Namespace WSCSG_CustomerAccount
     ''' matched case-sensitively.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts", IncludeInSchema:=false),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts", IncludeInSchema:=false),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ItemsChoiceType
         
@@ -78,7 +78,7 @@ Namespace WSCSG_CustomerAccount
     ''' assigned therefore reads as NotSpecified.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum LineOfBusinessStatus
         
@@ -95,6 +95,12 @@ Namespace WSCSG_CustomerAccount
         PendingDisconnect
         
         PendingConnectPrevConnected
+        
+        Connected
+        
+        Disconnected
+        
+        Suspended
     End Enum
     
     ''' <summary>
@@ -103,7 +109,7 @@ Namespace WSCSG_CustomerAccount
     ''' the two gives undefined values.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum LineOfBusinessType
         
@@ -122,10 +128,12 @@ Namespace WSCSG_CustomerAccount
         Neutral
         
         Wireless
+        
+        Unknown
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum MonetaryStatus
         
@@ -142,6 +150,16 @@ Namespace WSCSG_CustomerAccount
         OverLimitAndDelinquent
         
         NotAvailable
+        
+        Credit
+        
+        Deposit
+        
+        None
+        
+        Unknown
+        
+        Working
     End Enum
     
     ''' <summary>
@@ -149,7 +167,7 @@ Namespace WSCSG_CustomerAccount
     ''' real success.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultReturnCode
         
@@ -164,10 +182,26 @@ Namespace WSCSG_CustomerAccount
         Exception
         
         DatabaseError
+        
+        Blocked
+        
+        CustomerNotFound
+        
+        Failure
+        
+        InvalidInput
+        
+        PartialResults
+        
+        ServiceUnavailable
+        
+        TestAccount
+        
+        UnknownError
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultType
         
@@ -177,37 +211,41 @@ Namespace WSCSG_CustomerAccount
         ''' The brackets only escape the VB keyword; the XML value is Error.
         ''' </summary>
         [Error]
+        
+        Main
+        
+        SupportingData
     End Enum
     
     ''' <summary>
-    ''' Identifiers cannot start with a digit, so the members are named Item1 to Item7. XmlEnum maps
-    ''' them to the wire values "1" to "7"; for example, Item3 serializes as 3.
+    ''' The members carry the names the callers use. XmlEnum maps them to the wire values "1" to
+    ''' "7"; for example, Invoice serializes as 3.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum StatementType
         
         <System.Xml.Serialization.XmlEnumAttribute("1")>  _
-        Item1
+        CreditMemo
         
         <System.Xml.Serialization.XmlEnumAttribute("2")>  _
-        Item2
+        EarlyArreas
         
         <System.Xml.Serialization.XmlEnumAttribute("3")>  _
-        Item3
+        Invoice
         
         <System.Xml.Serialization.XmlEnumAttribute("4")>  _
-        Item4
+        Proforma
         
         <System.Xml.Serialization.XmlEnumAttribute("5")>  _
-        Item5
+        Statement
         
         <System.Xml.Serialization.XmlEnumAttribute("6")>  _
-        Item6
+        SubBillActivity
         
         <System.Xml.Serialization.XmlEnumAttribute("7")>  _
-        Item7
+        SubPayment
     End Enum
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _

@@ -12,7 +12,7 @@ Namespace WSCSG_Order
      System.SerializableAttribute(), _
      System.Diagnostics.DebuggerStepThroughAttribute(), _
      System.ComponentModel.DesignerCategoryAttribute("code"), _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders")> _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders")> _
     Public Class getAvailableNumbersRequest
 
         Private csgHeaderInfoField As CsgHeaderInfo
@@ -81,7 +81,7 @@ Namespace WSCSG_Order
     ''' Specified flag that must be set for the date to be sent.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -476,7 +476,7 @@ Namespace WSCSG_Order
     ''' from the reply, so check each before use.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -510,7 +510,7 @@ Namespace WSCSG_Order
     ''' the String members are sent only when not Nothing.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -597,7 +597,7 @@ Namespace WSCSG_Order
     ''' no such element.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -631,7 +631,7 @@ Namespace WSCSG_Order
     ''' elements because of declaration order.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -691,7 +691,7 @@ Namespace WSCSG_Order
     ''' Reply to DeleteOrderRequest. It carries only Result.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -714,7 +714,7 @@ Namespace WSCSG_Order
     ''' AddOrderJob under the same element name.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -775,7 +775,7 @@ Namespace WSCSG_Order
     ''' order, and the array can be Nothing when none arrive.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -811,7 +811,7 @@ Namespace WSCSG_Order
     ''' carry over to the other.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -986,7 +986,7 @@ Namespace WSCSG_Order
     ''' kept as its own type.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1154,7 +1154,7 @@ Namespace WSCSG_Order
     ''' each written as repeated unwrapped elements, in that order.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1265,7 +1265,7 @@ Namespace WSCSG_Order
     ''' Reply to UpdateTroubleOrderRequest. It carries only Result.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1288,7 +1288,7 @@ Namespace WSCSG_Order
     ''' member, as a separate type.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1392,7 +1392,7 @@ Namespace WSCSG_Order
     End Class
 
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1415,7 +1415,7 @@ Namespace WSCSG_Order
     ''' no such element.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1449,7 +1449,7 @@ Namespace WSCSG_Order
     ''' CsgHeaderInfo member, and two of its three elements are unqualified.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1504,7 +1504,7 @@ Namespace WSCSG_Order
     ''' though the Product element that holds it is unqualified.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1523,7 +1523,7 @@ Namespace WSCSG_Order
     End Class
 
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _
@@ -1590,7 +1590,7 @@ Namespace WSCSG_Order
     ''' Status block of the product-list reply. ReturnCode is read before the Message elements.
     ''' </summary>
     <Serializable(), _
-     XmlType(AnonymousType:=True, [Namespace]:="http://telecom-provider.example/enterprise/billing/csg/orders"), _
+     XmlType(AnonymousType:=True, [Namespace]:="http://rennotor.com/enterprise/billing/csg/orders"), _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.233"), _
      DesignerCategoryAttribute("code"), _
      DebuggerStepThroughAttribute()> _

@@ -24,7 +24,7 @@ Namespace WSCSG_Order
     ''' NoOverride is 0, so a field left unset carries NoOverride.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DataSourceOverrideType
         
@@ -43,7 +43,7 @@ Namespace WSCSG_Order
     ''' appears on the wire; only the member names do.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum EquipmentModel
         
@@ -55,7 +55,7 @@ Namespace WSCSG_Order
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum EquipmentOwnership
         
@@ -71,7 +71,7 @@ Namespace WSCSG_Order
     ''' so a new value from the service makes deserialization fail until a matching member is added.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum EquipmentType
         
@@ -98,7 +98,7 @@ Namespace WSCSG_Order
     ''' NotSpecified is 0, so an unassigned order class reads as NotSpecified.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum GetOrdersOrderClass
         
@@ -109,10 +109,16 @@ Namespace WSCSG_Order
         ServiceRequest
         
         TroubleCall
+        
+        Other
+        
+        Repair_Service
+        
+        Telephone_Technical_Support
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum GetOrdersOrderStatus
         
@@ -123,6 +129,12 @@ Namespace WSCSG_Order
         Completed
         
         Cancelled
+        
+        Completed_Pending_Billing
+        
+        Invalid
+        
+        Closed
     End Enum
     
     ''' <summary>
@@ -130,7 +142,7 @@ Namespace WSCSG_Order
     ''' name. Code that imports both namespaces must qualify it.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders", IncludeInSchema:=false),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders", IncludeInSchema:=false),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ItemChoiceType
         
@@ -146,7 +158,7 @@ Namespace WSCSG_Order
     ''' Wireless value from that enum has no counterpart here.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum LineOfBusinessType
         
@@ -159,6 +171,8 @@ Namespace WSCSG_Order
         Telephony
         
         VideoData
+        
+        Product_Bundle
     End Enum
     
     ''' <summary>
@@ -166,7 +180,7 @@ Namespace WSCSG_Order
     ''' names, so reordering affects only code that stores or casts the integers.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum OrderInfoLineOfBusinessAction
         
@@ -185,10 +199,20 @@ Namespace WSCSG_Order
         Disconnect
         
         Cancelled
+        
+        Reconnect
+        
+        Add
+        
+        Change
+        
+        Continuing
+        
+        Suspend
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum RequestedFunction
         
@@ -206,7 +230,7 @@ Namespace WSCSG_Order
     ''' Success is 0, so a field never assigned reads as Success.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultReturnCode
         
@@ -221,16 +245,28 @@ Namespace WSCSG_Order
         Exception
         
         DatabaseError
+        
+        [Error]
+        
+        Failure
+        
+        UnprocessableRequest
+        
+        SecurityError
+        
+        MissingData
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultType
         
         Informational
         
         [Error]
+        
+        Warn
     End Enum
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
@@ -241,7 +277,7 @@ Namespace WSCSG_Order
     ''' unassigned status reads as Open.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://rennotor.com/enterprise/billing/csg/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum UpdateOrderResponseOrderResultOrderStatus
         

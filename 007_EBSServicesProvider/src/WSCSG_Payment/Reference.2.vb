@@ -16,7 +16,7 @@ Namespace WSCSG_Payment
     ''' is AmericanExpress here but Debit there.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/payments"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/csg/payments"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum CardPaymentRequestCreditCardType
         
@@ -37,7 +37,7 @@ Namespace WSCSG_Payment
     ''' NotSpecified (0) is what an unassigned field holds.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/payments"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/csg/payments"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum CardPaymentRequestECommerceIdentifier
         
@@ -49,7 +49,7 @@ Namespace WSCSG_Payment
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/payments"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://provider.example/enterprise/billing/csg/payments"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DataSourceOverrideType
         
@@ -65,7 +65,7 @@ Namespace WSCSG_Payment
     ''' Checking.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/csg/payments"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/csg/payments"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum EFTPaymentRequestBankAccountType
         
@@ -77,7 +77,7 @@ Namespace WSCSG_Payment
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/payments"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://provider.example/enterprise/billing/csg/payments"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultReturnCode
         
@@ -95,16 +95,28 @@ Namespace WSCSG_Payment
         Exception
         
         DatabaseError
+        
+        Fail
+        
+        OutOfMemory
+        
+        SessionExpired
+        
+        Warning
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/csg/payments"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://provider.example/enterprise/billing/csg/payments"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultType
         
         Informational
         
         [Error]
+        
+        Exception
+        
+        Success
     End Enum
     
 End Namespace

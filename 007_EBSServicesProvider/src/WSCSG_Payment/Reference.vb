@@ -19,7 +19,7 @@ Namespace WSCSG_Payment
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://cableco.example/enterprise/billing/csg/payments")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/billing/csg/payments")>  _
     Public Class CardPaymentRequest
         
         Private csgHeaderInfoField As CsgHeaderInfo
@@ -116,7 +116,7 @@ Namespace WSCSG_Payment
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableco.example/enterprise/billing/csg/payments")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/payments")>  _
     Public Class CardPaymentRequestCreditCard
         
         ''' <summary>
@@ -208,7 +208,7 @@ Namespace WSCSG_Payment
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableco.example/enterprise/billing/csg/payments")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/payments")>  _
     Public Class AddCardPaymentRequest
         
         ''' <summary>
@@ -246,7 +246,7 @@ Namespace WSCSG_Payment
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableco.example/enterprise/billing/csg/payments")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/payments")>  _
     Public Class AddCardPaymentResponse
         
         ''' <summary>
@@ -284,7 +284,7 @@ Namespace WSCSG_Payment
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableco.example/enterprise/billing/csg/payments")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/payments")>  _
     Public Class AddEFTPaymentRequest
         
         ''' <summary>
@@ -322,7 +322,7 @@ Namespace WSCSG_Payment
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableco.example/enterprise/billing/csg/payments")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/csg/payments")>  _
     Public Class AddEFTPaymentResponse
         
         ''' <summary>

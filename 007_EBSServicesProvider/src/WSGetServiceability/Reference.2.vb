@@ -13,7 +13,7 @@ Namespace WSGetServiceability
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/serviceability")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableco.example/enterprise/serviceability")>  _
     Public Class GetServiceabilityResponseServiceabilityResultLocationResidentServicesService
         
         ''' <summary>

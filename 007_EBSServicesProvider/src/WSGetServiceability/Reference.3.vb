@@ -12,7 +12,7 @@ Namespace WSGetServiceability
     ''' AccountNumber, Address or TelephoneNumber changes what goes over the wire.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/serviceability", IncludeInSchema:=false),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://cableco.example/enterprise/serviceability", IncludeInSchema:=false),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ItemChoiceType
         
@@ -27,7 +27,7 @@ Namespace WSGetServiceability
     ''' Success is 0, so an unassigned result code reads as Success.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/serviceability"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://cableco.example/enterprise/serviceability"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultReturnCode
         
@@ -45,7 +45,7 @@ Namespace WSGetServiceability
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/serviceability"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://cableco.example/enterprise/serviceability"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultType
         

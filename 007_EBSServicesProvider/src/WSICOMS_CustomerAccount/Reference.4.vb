@@ -18,7 +18,7 @@ Namespace WSICOMS_CustomerAccount
     Public Delegate Sub AddEFTPaymentCompletedEventHandler(ByVal sender As Object, ByVal e As AddEFTPaymentCompletedEventArgs)
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum BankAccountType
         
@@ -35,7 +35,7 @@ Namespace WSICOMS_CustomerAccount
     ''' Bill".
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum BillHandlingCode
         
@@ -50,6 +50,14 @@ Namespace WSICOMS_CustomerAccount
         ePayWithNoPaperBill
         
         CheckFree
+        
+        Archive
+        
+        Purge
+        
+        Unknown
+        
+        Unspecified
     End Enum
     
     ''' <summary>
@@ -57,7 +65,7 @@ Namespace WSICOMS_CustomerAccount
     ''' WSCSG_Payment.CardPaymentRequestCreditCardType lands on Debit here.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum CreditCardType
         
@@ -77,7 +85,7 @@ Namespace WSICOMS_CustomerAccount
     ''' the 0 value an unassigned field holds.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum CustomerCategory
         
@@ -104,7 +112,7 @@ Namespace WSICOMS_CustomerAccount
     ''' deserialize.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum CustomerType
         
@@ -162,17 +170,21 @@ Namespace WSICOMS_CustomerAccount
     ''' as RemoteSystem.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DataSource
         
         RemoteSystem
         
         Database
+        
+        ICOMS
+        
+        OTHER
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DataSourceOverrideType
         
@@ -207,7 +219,7 @@ Namespace WSICOMS_CustomerAccount
     ''' "Calling Card" and "Special Circuit".
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum LineOfBusinessType
         
@@ -230,7 +242,7 @@ Namespace WSICOMS_CustomerAccount
     Public Delegate Sub PingCompletedEventHandler(ByVal sender As Object, ByVal e As PingCompletedEventArgs)
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultReturnCode
         
@@ -248,16 +260,40 @@ Namespace WSICOMS_CustomerAccount
         Exception
         
         DatabaseError
+        
+        Fail
+        
+        OutOfMemory
+        
+        [Partial]
+        
+        PendingResolution
+        
+        SessionExpired
+        
+        Unknown
+        
+        Unspecified
+        
+        Warning
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum ResultType
         
         Informational
         
         [Error]
+        
+        Customer
+        
+        Exception
+        
+        Success
+        
+        Unspecified
     End Enum
     
     ''' <summary>
@@ -265,7 +301,7 @@ Namespace WSICOMS_CustomerAccount
     ''' its integer value is 3.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum SiteId
         
@@ -288,7 +324,7 @@ Namespace WSICOMS_CustomerAccount
     ''' The underscore in Video_Data is part of the wire value.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum StatementCode
         
@@ -305,6 +341,18 @@ Namespace WSICOMS_CustomerAccount
         Misc2
         
         All
+        
+        CoreStatement
+        
+        FinalStatement
+        
+        OpenStatement
+        
+        PriorStatement
+        
+        RegularStatement
+        
+        TypeUnknown
     End Enum
     
     ''' <summary>
@@ -312,7 +360,7 @@ Namespace WSICOMS_CustomerAccount
     ''' Matching is exact, so "Pending install" in lower case would fail to deserialize.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum StatementStatus
         
@@ -342,6 +390,24 @@ Namespace WSICOMS_CustomerAccount
         
         <System.Xml.Serialization.XmlEnumAttribute("Pending Change")>  _
         PendingChange
+        
+        A9200
+        
+        B0
+        
+        B1
+        
+        B2
+        
+        B55
+        
+        B6
+        
+        B7
+        
+        Null
+        
+        TEMP
     End Enum
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _

@@ -9,8 +9,8 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts"),  _
-     System.Xml.Serialization.XmlRootAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts", IsNullable:=false)>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts"),  _
+     System.Xml.Serialization.XmlRootAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts", IsNullable:=false)>  _
     Public Class RennotorHeaderInfo
         Inherits System.Web.Services.Protocols.SoapHeader
 
@@ -86,7 +86,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class VerifyResult
 
         Private pINTypeField As String
@@ -138,7 +138,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class MultiCallResult
 
         ''' <summary>
@@ -180,7 +180,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class ExceptionInfo
 
         Private typeField As String
@@ -235,7 +235,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class Verify
 
         Private pINTypeField As String
@@ -269,7 +269,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class DeleteRecurringPaymentSingleResult
 
         Private accountIdField As String
@@ -348,7 +348,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class DeleteCardPayment
 
         Private accountIdField As String
@@ -404,7 +404,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class ServicesResult
 
         Private accountIdField As String
@@ -607,7 +607,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class ServiceCodeInfo
 
         Private codeField As String
@@ -671,7 +671,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class ServicePriceUpdate
 
         Private accountIdField As String
@@ -783,7 +783,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class CardPaymentSingleResult
 
         Private accountIdField As String
@@ -899,7 +899,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class CardPayment
 
         Private accountIdField As String
@@ -1032,7 +1032,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class EFTPaymentSingleResult
 
         Private accountIdField As String
@@ -1077,7 +1077,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class EFTPayment
 
         Private accountIdField As String
@@ -1187,7 +1187,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class EquipmentDetail
 
         ''' <summary>
@@ -1250,7 +1250,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class OutletService
 
         Private codeField As String
@@ -1296,7 +1296,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class LineOfBusinessOutletEquipment
 
         ''' <summary>
@@ -1498,7 +1498,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class AccountDetailsLineOfBusiness
 
         ''' <summary>
@@ -1609,7 +1609,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class AccountInfo
 
         Private accountIdField As String
@@ -1863,7 +1863,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class AccountDetailsResult
 
         ''' <summary>
@@ -1901,7 +1901,7 @@ Namespace WSICOMS_CustomerAccount
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing.example/enterprise/billing/icoms/accounts")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/accounts")>  _
     Public Class SearchFilters
 
         ''' <summary>

@@ -19,7 +19,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class TelephoneDetail
         
         ''' <summary>
@@ -294,7 +294,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class Campaign
         
         Private groupCodeField As String
@@ -328,7 +328,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class OneTimeCharge
         
         Private codeField As String
@@ -403,7 +403,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class IcomsHeaderInfo
         
         Private siteIdField As SiteId
@@ -426,7 +426,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class AddOrderRequest
         
         ''' <summary>
@@ -842,7 +842,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class AddOrderResponse
         
         Private resultField As Result
@@ -876,7 +876,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class GetOrderScheduleRequest
         
         Private icomsHeaderInfoField As IcomsHeaderInfo
@@ -997,7 +997,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class GetOrderScheduleResponse
         
         Private resultField As Result
@@ -1030,7 +1030,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class AddOrderScheduleRequest
         
         Private icomsHeaderInfoField As IcomsHeaderInfo
@@ -1112,7 +1112,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class AddOrderScheduleResponse
         
         Private resultField As Result
@@ -1145,7 +1145,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class DeleteOrderRequest
         
         Private icomsHeaderInfoField As IcomsHeaderInfo
@@ -1203,7 +1203,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class DeleteOrderResponse
         
         Private resultField As Result
@@ -1225,7 +1225,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class GetOrdersRequest
         
         Private icomsHeaderInfoField As IcomsHeaderInfo
@@ -1280,7 +1280,7 @@ Namespace WSICOMS_Order
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://rennotor.com/enterprise/billing/icoms/orders")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://provider.example/enterprise/billing/icoms/orders")>  _
     Public Class GetOrdersResponse
         
         Private resultField As Result

@@ -15,7 +15,7 @@ Namespace WSICOMS_Order
     ''' NotSpecified is 0, so an unassigned retain code reads as NotSpecified rather than No.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum AddOrderRequestRetainCode
         
@@ -33,7 +33,7 @@ Namespace WSICOMS_Order
     ''' so a member renamed to mixed case no longer matches the service's values.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum AddOrderRequestTaskCode
         
@@ -81,7 +81,7 @@ Namespace WSICOMS_Order
     ''' in only one of them breaks that.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum CarrierLPICChgReason
         
@@ -101,7 +101,7 @@ Namespace WSICOMS_Order
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum CarrierPICChgReason
         
@@ -121,7 +121,7 @@ Namespace WSICOMS_Order
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DataSourceOverrideType
         
@@ -140,7 +140,7 @@ Namespace WSICOMS_Order
     ''' CancelByInternet, whether it was assigned or not.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DeleteOrderRequestCancelCode
         
@@ -152,7 +152,7 @@ Namespace WSICOMS_Order
     ''' Residential.
     ''' </summary>
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DirectoryListingClassOfService
         
@@ -164,7 +164,7 @@ Namespace WSICOMS_Order
     End Enum
     
     <System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://billingco.example/enterprise/billing/icoms/orders"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://provider.example/enterprise/billing/icoms/orders"),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233")>  _
     Public Enum DirectoryListingListType
         

@@ -15,7 +15,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class Identification
 
         Private taxIDField As String
@@ -121,7 +121,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class CustomerAddress
 
         Private line1Field As String
@@ -199,7 +199,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class CustomerPhone
 
         Private homeField As String
@@ -233,7 +233,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class CustomerName
 
         Private titleField As String
@@ -315,7 +315,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class CsgHeaderInfo
 
         Private regionField As String
@@ -389,7 +389,7 @@ Namespace WS_Customer
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.233"),  _
      System.SerializableAttribute(),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code")>  _
     Public Class AddCustomerRequest
@@ -548,7 +548,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class AddCustomerRequestResponsibleParty
 
         Private salutationField As String
@@ -593,7 +593,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class AddCustomerResponse
 
         Private resultField As Result
@@ -734,7 +734,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class AddCustomerResponseResponsibleParty
 
         Private salutationField As String
@@ -779,7 +779,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class AddInteractionRequest
 
         Private csgHeaderInfoField As CsgHeaderInfo
@@ -846,7 +846,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class AddInteractionRequestInteraction
 
         Private typeField As String
@@ -987,7 +987,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class AddInteractionRequestInteractionActivity
 
         Private referenceField As String
@@ -1046,7 +1046,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class AddInteractionResponse
 
         Private resultField As Result
@@ -1069,7 +1069,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class GetCustomerRequest
 
         Private csgHeaderInfoField As CsgHeaderInfo
@@ -1105,7 +1105,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class GetCustomerResponse
 
         Private resultField As Result
@@ -1393,7 +1393,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class GetCustomerResponseEmail
 
         Private addressField As String
@@ -1412,7 +1412,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class GetCustomerResponseBalance
 
         ''' <summary>
@@ -1434,7 +1434,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class GetCustomerResponseBilling
 
         Private cycleDayField As String
@@ -1461,7 +1461,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class GetCustomerResponseAudit
 
         Private creationField As audit
@@ -1495,7 +1495,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class UpdateCustomFieldRequest
 
         Private csgHeaderInfoField As CsgHeaderInfo
@@ -1539,7 +1539,7 @@ Namespace WS_Customer
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://cableprovider.example/enterprise/billing/csg/customers")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://billing-provider.example/enterprise/billing/csg/customers")>  _
     Public Class UpdateCustomFieldResponse
 
         Private resultField As Result

@@ -16,7 +16,7 @@ Namespace WS_ELOA
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://telco.example/enterprise/TPV")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://telecom.example/enterprise/TPV")>  _
     Public Class GetTPVRequest
         
         Private userIDField As String
@@ -274,7 +274,7 @@ Namespace WS_ELOA
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://telco.example/enterprise/TPV")>  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://telecom.example/enterprise/TPV")>  _
     Public Class GetTPVResponse
         
         Private resultField As Result

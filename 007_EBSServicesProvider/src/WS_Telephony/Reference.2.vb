@@ -9,7 +9,7 @@ Namespace WS_Telephony
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/telephony")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://telco.example/enterprise/telephony")>  _
     Partial Public Class LergItem
         
         ''' <summary>
@@ -492,7 +492,7 @@ Namespace WS_Telephony
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/telephony/Lerg")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://telco.example/enterprise/telephony/lerg")>  _
     Partial Public Class CsgStatusMessage
         
         ''' <summary>
@@ -529,7 +529,7 @@ Namespace WS_Telephony
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/telephony/Lerg")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://telco.example/enterprise/telephony/lerg")>  _
     Partial Public Class ResultExceptionInfo
         
         ''' <summary>
@@ -590,7 +590,7 @@ Namespace WS_Telephony
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/telephony/Lerg")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://telco.example/enterprise/telephony/lerg")>  _
     Partial Public Class Result
         
         ''' <summary>
@@ -725,7 +725,7 @@ Namespace WS_Telephony
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/telephony", AnonymousType:=true)>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://telco.example/enterprise/telephony", AnonymousType:=true)>  _
     Partial Public Class GetLerg6ByNpaNxxRequest
         
         ''' <summary>
@@ -766,7 +766,7 @@ Namespace WS_Telephony
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://talravio/enterprise/telephony/Lerg", AnonymousType:=true)>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://telco.example/enterprise/telephony/lerg", AnonymousType:=true)>  _
     Partial Public Class GetLerg6ByNpaNxxResponse
         
         ''' <summary>

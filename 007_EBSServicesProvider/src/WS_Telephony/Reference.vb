@@ -83,8 +83,8 @@ Namespace WS_Telephony
         ''' exactly.
         ''' </summary>
         <System.Web.Services.Protocols.SoapHeaderAttribute("RennotorHeaderInfoValue"),  _
-         System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://telco.example/enterprise/telephony/Lerg:getLerg6ByNpaNxxIn", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
-        Public Function GetLerg6ByNpaNxx(<System.Xml.Serialization.XmlElementAttribute([Namespace]:="http://telco.example/enterprise/telephony")> ByVal GetLerg6ByNpaNxxRequest As GetLerg6ByNpaNxxRequest) As <System.Xml.Serialization.XmlElementAttribute("GetLerg6ByNpaNxxResponse", [Namespace]:="http://telco.example/enterprise/telephony/Lerg")> GetLerg6ByNpaNxxResponse
+         System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://telco.example/enterprise/telephony/lerg:getLerg6ByNpaNxxIn", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
+        Public Function GetLerg6ByNpaNxx(<System.Xml.Serialization.XmlElementAttribute([Namespace]:="http://telco.example/enterprise/telephony")> ByVal GetLerg6ByNpaNxxRequest As GetLerg6ByNpaNxxRequest) As <System.Xml.Serialization.XmlElementAttribute("GetLerg6ByNpaNxxResponse", [Namespace]:="http://telco.example/enterprise/telephony/lerg")> GetLerg6ByNpaNxxResponse
             Dim results() As Object = Me.Invoke("GetLerg6ByNpaNxx", New Object() {GetLerg6ByNpaNxxRequest})
             Return CType(results(0),GetLerg6ByNpaNxxResponse)
         End Function

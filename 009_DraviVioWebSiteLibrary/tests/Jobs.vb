@@ -1,0 +1,40 @@
+Imports System.Web
+Imports DraviVio.CommonEntities.Library
+
+''' <summary>What the site's pages do with the managers; run inside the hosted site by Site.Run.</summary>
+Public Module Jobs
+
+    Public Function AddImage(ByVal name As String, ByVal data As Byte()) As List(Of String)
+        ContentManager.Instance().AddImage(name, data)
+        Return ContentManager.Instance().GetImages()
+    End Function
+
+    Public Function WebConfigSettings(ByVal location As String) As String
+        Dim settings As IWebConfigSettingsCollection = SiteManager.Instance().GetWebConfigSettings(location)
+        Return String.Join("|", settings.WebConfigSetting.Select(Function(s) s.key & "=" & s.XMLData))
+    End Function
+
+    Public Function AddAndGetDocument(ByVal title As String) As String
+        Dim site As SiteManager = SiteManager.Instance()
+        Dim document As New BLHTMLDocument
+        document.Title = title
+        document.Summary = title
+        document.HTML = "<p>" & title & "</p>"
+        document.KeyWords = title
+        Dim id As Integer = site.AddDocument(1, document)
+        Return site.GetDocument(id).Title
+    End Function
+
+    Public Function LogError(ByVal text As String) As String
+        Common.LogException(New Exception(text), Enumerations.ExceptionSeverity.High)
+        Return Environment.MachineName & CStr(HttpContext.Current.Application("ErrorQueueLocation"))
+    End Function
+
+    Public Function PostForm(ByVal url As String, ByVal form As String) As Integer
+        Dim response As Net.HttpWebResponse = CType(New HTTPWebFormRequest().sendHTTPPost(url, form), Net.HttpWebResponse)
+        If response Is Nothing Then Return 0
+        response.Close()
+        Return response.StatusCode
+    End Function
+
+End Module

@@ -1,0 +1,127 @@
+Imports System.Messaging
+Imports System.Net
+Imports MySqlConnector
+Imports Xunit
+
+''' <summary>The web site library's jobs, through the WebSite application.</summary>
+Public Class SiteTests
+
+    Private Shared Function Arrange(ByVal sql As String, ParamArray values() As Object) As Integer
+        Using connection As New MySqlConnection(Gateway.Db), command As New MySqlCommand(sql & "; SELECT LAST_INSERT_ID();", connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            connection.Open()
+            Return CInt(command.ExecuteScalar())
+        End Using
+    End Function
+
+    Private Shared Function Unique(ByVal prefix As String) As String
+        Return prefix & Guid.NewGuid.ToString("N").Substring(0, 12)
+    End Function
+
+    <Fact>
+    Public Sub ContentImageComesFromTheContentProvider()
+        Dim name As String = Unique("img")
+        Dim data() As Byte = {71, 73, 70, 56, 57, 97, 1, 0, 1, 0}
+        Site.Run("AddImage", name, data)
+        Using response As HttpWebResponse = Site.Get(name & ".ccom")
+            Assert.Equal("image/gif", response.ContentType)
+            Assert.Equal(data, Site.Body(response))
+        End Using
+        Using unknown As HttpWebResponse = Site.Get(Unique("none") & ".ccom")
+            Assert.Empty(Site.Body(unknown))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContentBinaryFileComesWithItsType()
+        Dim name As String = Unique("file")
+        Dim data() As Byte = Text.Encoding.ASCII.GetBytes("<menu/>")
+        Arrange("INSERT INTO CONTENT.BINARYFILE (BINARYFILEDATA, BinaryFileName, BinaryFileExtension) VALUES (@p0, @p1, '.xml')", data, name)
+        Using response As HttpWebResponse = Site.Get("flash/" & name & ".ccxml")
+            Assert.Equal("text/xml", response.ContentType)
+            Assert.Equal(data, Site.Body(response))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SupportBinaryDocumentComesWithItsMimeType()
+        Dim data() As Byte = Text.Encoding.ASCII.GetBytes("%PDF-1.4 test")
+        Dim id As Integer = Arrange("INSERT INTO SUPPORT.HtmlDocument (TITLE, BINARYDOCUMENT, BINARYDOCUMENTMIMETYPE) VALUES ('binary', @p0, 'application/pdf')", data)
+        Using response As HttpWebResponse = Site.Get("GETBINARY.xbin?ID=" & id)
+            Assert.Equal("application/pdf", response.ContentType)
+            Assert.Equal("attachment;filename=SupportArticle" & id & ".pdf", response.Headers("content-disposition"))
+            Assert.Equal(data, Site.Body(response))
+        End Using
+        Using wrong As HttpWebResponse = Site.Get("GETBINARY.xbin?ID=abc")
+            Assert.Empty(Site.Body(wrong))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OldUrlsAreRedirected()
+        Using response As HttpWebResponse = Site.Get("visitors/OldSupport.aspx")
+            Assert.Equal(HttpStatusCode.MovedPermanently, response.StatusCode)
+            Assert.Equal("/visitors/Support.aspx", response.Headers("Location"))
+        End Using
+        Using handler As HttpWebResponse = Site.Get("legacy/index.asp")
+            Assert.Equal(HttpStatusCode.MovedPermanently, handler.StatusCode)
+            Assert.Equal("/visitors/Support.aspx", handler.Headers("Location"))
+        End Using
+        Using none As HttpWebResponse = Site.Get("visitors/NoSuchPage.html")
+            Assert.NotEqual(HttpStatusCode.MovedPermanently, none.StatusCode)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContentManagerAddsImages()
+        Dim name As String = Unique("cms")
+        Dim images As List(Of String) = CType(Site.Run("AddImage", name, New Byte() {1, 2, 3}), List(Of String))
+        Assert.Contains(name, images)
+    End Sub
+
+    <Fact>
+    Public Sub SiteManagerKeepsSupportDocuments()
+        Dim title As String = Unique("doc")
+        Assert.Equal(title, Site.Run("AddAndGetDocument", title))
+    End Sub
+
+    <Fact>
+    Public Sub WebConfigSettingsAreThoseOfTheRequestLocation()
+        Dim location As String = "/" & Unique("page") & ".aspx"
+        Arrange("INSERT INTO ADMIN.WebConfigSetting (REQUESTLOCATION, `KEY`, XMLDATA) VALUES (@p0, 'menu', '<menu/>')", location)
+        Assert.Equal("menu=<menu/>", Site.Run("WebConfigSettings", location))
+        Assert.Equal("", Site.Run("WebConfigSettings", "/nowhere.aspx"))
+    End Sub
+
+    <Fact>
+    Public Sub ErrorsAreLoggedToTheQueue()
+        Environment.SetEnvironmentVariable("MONO_MESSAGING_PROVIDER", "Mono.Messaging.RabbitMQ.RabbitMQMessagingProvider,Mono.Messaging.RabbitMQ")
+        Dim text As String = Unique("error")
+        Dim queue As New MessageQueue(CStr(Site.Run("LogError", text)))
+        queue.Formatter = New XmlMessageFormatter(New Type() {GetType(String)})
+        Dim body As String
+        Do
+            body = CStr(queue.Receive(TimeSpan.FromSeconds(10)).Body)
+        Loop Until body = text
+    End Sub
+
+    <Fact>
+    Public Sub FormIsPostedToTheUrl()
+        Dim listener As New HttpListener
+        Dim url As String = "http://127.0.0.1:" & New Random().Next(20000, 30000) & "/form/"
+        listener.Prefixes.Add(url)
+        listener.Start()
+        Dim received As Task(Of String) = Task.Run(Function()
+                                                      Dim context As HttpListenerContext = listener.GetContext()
+                                                      Dim form As String = New IO.StreamReader(context.Request.InputStream).ReadToEnd()
+                                                      context.Response.Close()
+                                                      Return form
+                                                  End Function)
+        Assert.Equal(200, Site.Run("PostForm", url, "name=value&x=1"))
+        Assert.Equal("name=value&x=1", received.Result)
+        listener.Stop()
+    End Sub
+
+End Class

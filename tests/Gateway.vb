@@ -1,0 +1,25 @@
+Imports System.Runtime.Remoting.Channels
+Imports System.Runtime.Remoting.Channels.Http
+
+''' <summary>
+''' Reaches the running gateway as the web site does: the HTTP channel with the binary formatter
+''' and Activator.GetObject on the provider's .rem URL. Linked into each VB test project.
+''' </summary>
+Public NotInheritable Class Gateway
+    Public Const Url As String = "http://127.0.0.1:8081/"
+    Public Const Db As String = "Server=127.0.0.1;Port=3307;User ID=root;Password=;Allow User Variables=true"
+    Public Const MailFolder As String = "/tmp/backend/mail"
+    Private Shared ReadOnly Registered As New Object
+
+    Public Shared Function Provider(Of T)(ByVal name As String) As T
+        SyncLock Registered
+            If ChannelServices.GetChannel("http") Is Nothing Then
+                ' Mono's remoting client keeps its HTTP connections open: allow more than the default two.
+                Net.ServicePointManager.DefaultConnectionLimit = 100
+                Dim props As New Hashtable From {{"name", "http"}}
+                ChannelServices.RegisterChannel(New HttpChannel(props, New BinaryClientFormatterSinkProvider(), New BinaryServerFormatterSinkProvider()), False)
+            End If
+        End SyncLock
+        Return CType(Activator.GetObject(GetType(T), Url & name & ".rem"), T)
+    End Function
+End Class
