@@ -47,6 +47,7 @@ start() {
   (mariadbd --datadir=$RUN/data --socket=$RUN/mysql.sock --port=$DB_PORT --bind-address=127.0.0.1 \
      --lower-case-table-names=1 --user=root --pid-file=$RUN/mariadb.pid >$RUN/mariadb.log 2>&1 &)
   wait_port $DB_PORT
+  for i in $(seq 1 60); do [ -S $RUN/mysql.sock ] && break; sleep 0.5; done
   for f in "$ROOT"/db/*.sql; do
     mariadb --socket=$RUN/mysql.sock -u root < "$f" || { echo "db: $f failed" >&2; return 1; }
   done
@@ -91,8 +92,10 @@ stop() {
     kill $(cat "$p") 2>/dev/null || true
     rm -f "$p"
   done
-  pkill -f "fastcgi-mono-server4.*$RUN" 2>/dev/null || true
-  sleep 1
+  pkill -f "nginx -c $RUN/nginx.conf" 2>/dev/null || true
+  pkill -f "fastcgi-mono-server4.*/logfile=$RUN" 2>/dev/null || true
+  pkill -f "mariadbd --datadir=$RUN" 2>/dev/null || true
+  for i in $(seq 1 60); do pgrep -f "mariadbd --datadir=$RUN" >/dev/null || break; sleep 0.5; done
 }
 
 case "$1" in
@@ -102,6 +105,7 @@ case "$1" in
   stop) stop ;;
   test)
     install
+    stop >/dev/null 2>&1 || true
     rm -rf $RUN
     start
     status=0

@@ -14,8 +14,8 @@ Public NotInheritable Class Gateway
     Public Shared Function Provider(Of T)(ByVal name As String) As T
         SyncLock Registered
             If ChannelServices.GetChannel("http") Is Nothing Then
-                ' Mono's remoting client keeps its HTTP connections open: allow more than the default two.
-                Net.ServicePointManager.DefaultConnectionLimit = 100
+                ' Mono's remoting client never gives its HTTP connections back: let it open as many as it needs.
+                Net.ServicePointManager.DefaultConnectionLimit = Integer.MaxValue
                 Dim props As New Hashtable From {{"name", "http"}}
                 ChannelServices.RegisterChannel(New HttpChannel(props, New BinaryClientFormatterSinkProvider(), New BinaryServerFormatterSinkProvider()), False)
             End If

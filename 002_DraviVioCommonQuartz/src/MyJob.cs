@@ -94,7 +94,7 @@ namespace DraviVio.Common.Quartz
 
 			sbLogFileText.AppendLine("--- Done Transfering Files ---");
 		}
-		public void Execute(IJobExecutionContext context)
+		public System.Threading.Tasks.Task Execute(IJobExecutionContext context)
 		{
 			transferDir = Logger.GetLogFilePath("serviceLogFile");
 			archiveDir = Path.Combine(transferDir, "archive");
@@ -104,6 +104,7 @@ namespace DraviVio.Common.Quartz
 			FtpFiles();
 			sbLogFileText.AppendLine("Quartz Job finished.");
 			Logger.QuartzLog(sbLogFileText.ToString());
+			return System.Threading.Tasks.Task.CompletedTask;
 		}
 	}
 }

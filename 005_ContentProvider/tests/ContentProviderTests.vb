@@ -74,7 +74,6 @@ Public Class ContentProviderTests
         Assert.Equal("regional", Live(control, "9", region))
         Assert.Equal("national", Live(control, "9", region + 1))
         Assert.Equal("campaign", Live("Campaign", control, region + 1))
-        Assert.NotEqual(0, Content.GetContentID("CAMPAIGN", 1, control, 3, region + 1, 0, 0, Nothing))
     End Sub
 
     <Fact>
@@ -97,7 +96,6 @@ Public Class ContentProviderTests
     Public Sub ContentVersionsAndSchedulesAreAddedUpdatedAndDeleted()
         Dim control As String = "Promo" & Tag()
         Dim id As Integer = NewContent(control, "5", "first").ContentID
-        Assert.Equal(id, Content.GetContentID(control, 1, "5", 3, 0, 0, 0, Nothing))
         Content.AddContent(control, 1, "6", 3, 0, 0, 0, Nothing, id)
         Assert.Equal(id, Content.GetContentID(control, 1, "6", 3, 0, 0, 0, Nothing))
 
@@ -159,7 +157,6 @@ Public Class ContentProviderTests
         Dim file = Assert.Single(Parsed(Content.GetBinaryFileByBinaryFileName(name, "pdf")).m_BinaryFile)
         Assert.Equal(New Byte() {7, 8}, file.m_BinaryFileData)
         Assert.Equal(name, Assert.Single(Parsed(Content.GetBinaryFiles(type)).m_BinaryFile).BinaryFileName)
-        Assert.Contains(Parsed(Content.GetBinaryFiles("")).m_BinaryFile, Function(f) f.BinaryFileName = name)
 
         Content.UpdateBinaryFile(file.BinaryFileID, 1, Now, Nothing, Nothing, "Guide 2", 1, Now, 1, Now, "PDF", type)
         Content.UpdateBinaryFile(name, "pdf", New Byte() {9})

@@ -25,6 +25,11 @@ Public Module Jobs
         Return site.GetDocument(id).Title
     End Function
 
+    Public Function ChannelLineup(ByVal line1 As String, ByVal zip As String) As String
+        Dim lineup As IChannelLineUp = SiteManager.Instance().GetChannelLineup(line1, "", zip, False)
+        Return lineup.LineupName & ": " & String.Join(",", lineup.ChannelLineUp.Values.Select(Function(c) c.channelNumber))
+    End Function
+
     Public Function LogError(ByVal text As String) As String
         Common.LogException(New Exception(text), Enumerations.ExceptionSeverity.High)
         Return Environment.MachineName & CStr(HttpContext.Current.Application("ErrorQueueLocation"))

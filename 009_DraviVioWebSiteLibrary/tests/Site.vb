@@ -52,6 +52,8 @@ Public Class Site
                 File.Copy(f, target)
             Next
             File.Copy(GetType(Site).Assembly.Location, Path.Combine(copy, "bin", Path.GetFileName(GetType(Site).Assembly.Location)), True)
+            ' Mono's System.Messaging (the error queue) works over RabbitMQ.
+            Environment.SetEnvironmentVariable("MONO_MESSAGING_PROVIDER", "Mono.Messaging.RabbitMQ.RabbitMQMessagingProvider,Mono.Messaging.RabbitMQ")
             _host = CType(ApplicationHost.CreateApplicationHost(GetType(Site), "/", copy), Site)
         End If
         Return _host.Invoke(job, args)

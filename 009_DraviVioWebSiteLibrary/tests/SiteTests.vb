@@ -96,8 +96,12 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Public Sub ChannelLineupOfAnAddress()
+        Assert.Equal("Springfield Digital: 2,35,120", Site.Run("ChannelLineup", "12 Elm St", "62701"))
+    End Sub
+
+    <Fact>
     Public Sub ErrorsAreLoggedToTheQueue()
-        Environment.SetEnvironmentVariable("MONO_MESSAGING_PROVIDER", "Mono.Messaging.RabbitMQ.RabbitMQMessagingProvider,Mono.Messaging.RabbitMQ")
         Dim text As String = Unique("error")
         Dim queue As New MessageQueue(CStr(Site.Run("LogError", text)))
         queue.Formatter = New XmlMessageFormatter(New Type() {GetType(String)})

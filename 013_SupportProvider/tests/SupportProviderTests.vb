@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports DraviVio.CommonEntities.Library
-Imports Microsoft.Practices.EnterpriseLibrary.Data.Sql
+Imports MySqlConnector
 Imports Xunit
 
 Public Class SupportProviderTests
@@ -81,10 +81,12 @@ Public Class SupportProviderTests
         Dim id As Integer = NewDocument(1, "Rated", "c")
         Dim request As New EntitySupport.AddDocumentCommentsRequest With {.DocumentID = id, .Helpful = True, .Rating = 4, .Comments = " Clear steps "}
         Support.AddDocumentComments(request, 99)
-        Dim db As New SqlDatabase(Gateway.Db)
-        Dim cmd = db.GetSqlStringCommand("SELECT Comments FROM SUPPORT.DocumentComment WHERE DocumentID = @id AND Rating = 4 AND Helpful = 1")
-        db.AddInParameter(cmd, "@id", DbType.Int32, id)
-        Assert.Equal("Clear steps", db.ExecuteScalar(cmd))
+        Using db As New MySqlConnection(Gateway.Db)
+            db.Open()
+            Dim cmd As New MySqlCommand("SELECT Comments FROM SUPPORT.DocumentComment WHERE DocumentID = @id AND Rating = 4 AND Helpful = 1", db)
+            cmd.Parameters.AddWithValue("@id", id)
+            Assert.Equal("Clear steps", cmd.ExecuteScalar())
+        End Using
     End Sub
 
     <Fact>
@@ -101,7 +103,7 @@ Public Class SupportProviderTests
     Public Sub MailReachesTheReceiver()
         Dim subject As String = "Your ticket " & Tag()
         Support.SendEMail("support@example.com", "customer@example.com", subject, "<b>Solved</b>", True)
-        Assert.Contains(Directory.GetFiles("/tmp/backend/mail"), Function(f) File.ReadAllText(f).Contains(subject) AndAlso File.ReadAllText(f).Contains("customer@example.com"))
+        Assert.Contains(Directory.GetFiles(Gateway.MailFolder), Function(f) File.ReadAllText(f).Contains(subject) AndAlso File.ReadAllText(f).Contains("customer@example.com"))
     End Sub
 
     <Fact>

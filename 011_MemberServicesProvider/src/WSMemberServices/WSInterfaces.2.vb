@@ -10,17 +10,6 @@ Imports System.Xml.Serialization
 
 Namespace WSMemberServices
     
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
-     System.Diagnostics.DebuggerStepThroughAttribute(),  _
-     System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Web.Services.WebServiceBindingAttribute(Name:="WSInterfacesPort", [Namespace]:="http://www.bea.com/servers/wls/webservices"),  _
-     System.Xml.Serialization.SoapIncludeAttribute(GetType(VoiceLine)),  _
-     System.Xml.Serialization.SoapIncludeAttribute(GetType(PackageDetailInfo)),  _
-     System.Xml.Serialization.SoapIncludeAttribute(GetType(PackageInfo)),  _
-     System.Xml.Serialization.SoapIncludeAttribute(GetType(EmailInfo)),  _
-     System.Xml.Serialization.SoapIncludeAttribute(GetType(LogInfo)),  _
-     System.Xml.Serialization.SoapIncludeAttribute(GetType(ProductAttributeInfo)),  _
-     System.Xml.Serialization.SoapIncludeAttribute(GetType(ProductOptionInfo))>  _
     Partial Public Class WSInterfaces
         Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
         
