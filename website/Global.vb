@@ -13,5 +13,9 @@ Public Class [Global]
         Next
         Application("Receivers") = ConfigurationManager.GetSection("Receivers")
         DraviVio.WebSite.Library.Common.RegisterChannels()
+        ' 002: MyJob sends the older log files by FTP on the schedule of QUARTZ_SCHEDULE (a cron expression).
+        Dim scheduler As Quartz.IScheduler = New Quartz.Impl.StdSchedulerFactory().GetScheduler().Result
+        scheduler.ScheduleJob(Quartz.JobBuilder.Create(Of DraviVio.Common.Quartz.MyJob)().Build(), Quartz.TriggerBuilder.Create().WithSchedule(Quartz.CronScheduleBuilder.CronSchedule(CStr(Application("QUARTZ_SCHEDULE")))).Build()).Wait()
+        scheduler.Start().Wait()
     End Sub
 End Class

@@ -1,8 +1,6 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
-using System.Linq;
-using System.Threading;
 using System.Web;
 using System.Web.Hosting;
 using System.Web.SessionState;
@@ -13,7 +11,7 @@ namespace DraviVio.Common.Logging.Tests
 {
     public class LoggerTests
     {
-        const string Logs = "/tmp/backend/logs", Mail = "/tmp/backend/mail";
+        const string Logs = "/tmp/backend/logs";
 
         // A page's request in the WebSite, with the session a sign-in leaves (AccountManager's state).
         static void Request(BLAccount account)
@@ -28,16 +26,6 @@ namespace DraviVio.Common.Logging.Tests
         static string Today(string log) =>
             File.ReadAllText(Path.Combine(Logs, log + DateTime.Now.ToString("yyyy-MM-dd") + ".log"));
 
-        static string MailWith(string text)
-        {
-            for (int i = 0; i < 50; i++, Thread.Sleep(100))
-            {
-                var found = Directory.GetFiles(Mail).Select(File.ReadAllText).FirstOrDefault(m => m.Contains(text));
-                if (found != null) return found;
-            }
-            return null;
-        }
-
         [Fact]
         public void EachLogLandsInItsTarget()
         {
@@ -51,18 +39,20 @@ namespace DraviVio.Common.Logging.Tests
                 Logger.QuartzLog("quartz " + id);
             }
             finally { HttpContext.Current = null; }
+            NLog.LogManager.Flush();
 
             Assert.Contains("|web " + id + "|Ann|8155" + id, Today("web"));
             Assert.Contains("|[Service],service " + id, Today("service"));
-            Assert.Contains("|Ann" + id + "|Lee|1 Main St|Denver|CO|80202|3035550100", Today("idtheft"));
-            Assert.Contains("Last Name:  Lee", MailWith("Ann" + id));
-            Assert.Contains("Subject: Log transfer", MailWith("[quartz],quartz " + id));
+            Assert.Contains("|127.0.0.1|Ann" + id + "|Lee|1 Main St|Denver|CO|80202|3035550100", Today("idtheft"));
+            Assert.Contains("Last Name:  Lee", Mail.With("Ann" + id));
+            Assert.Contains("Subject: Log transfer", Mail.With("[quartz],quartz " + id));
         }
 
         [Fact]
         public void GetLogFilePathGivesTheFolderOfANamedFileTarget()
         {
             Logger.ServiceLog("folder");
+            NLog.LogManager.Flush();
             Assert.Equal(Logs, Logger.GetLogFilePath("serviceLogFile"));
             Assert.Equal("Could not find target named: nosuchLog", Assert.Throws<Exception>(() => Logger.GetLogFilePath("nosuchLog")).Message);
         }
