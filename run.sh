@@ -2,7 +2,7 @@
 # The back end's start: ./run.sh install | build | start | stop | test
 #   install  Debian packages the build, the hosts and the tests need (as root)
 #   build    builds every project of BackEnd.slnx
-#   start    builds, then starts MariaDB (schema from db/), the SMTP sink, the gateway, the web site
+#   start    builds, then starts MariaDB (schema from db/), the SMTP and FTP sinks, the gateway, the web site
 #            and the SOAP stand-ins behind nginx on 127.0.0.1, and prints where they listen
 #   stop     stops what start started
 #   test     install, start, dotnet test of BackEnd.slnx, stop
@@ -16,7 +16,7 @@ APPS="gateway:$GATEWAY_PORT:9081:$ROOT/gateway website:$WEBSITE_PORT:9082:$ROOT/
 
 install() {
   local need=""
-  for p in mono-complete mono-fastcgi-server4 nginx mariadb-server; do
+  for p in mono-complete mono-fastcgi-server4 nginx mariadb-server python3-pyftpdlib; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
   done
   if [ -n "$need" ]; then
@@ -52,6 +52,11 @@ start() {
     mariadb --socket=$RUN/mysql.sock -u root < "$f" || { echo "db: $f failed" >&2; return 1; }
   done
   (python3 "$ROOT/stubs/smtp_sink.py" $RUN/mail 25 >$RUN/smtp.log 2>&1 & echo $! > $RUN/smtp.pid)
+  # The log transfer job's FTP host, mapped to this machine.
+  grep -q ' files.example$' /etc/hosts || echo '127.0.0.1 files.example' >> /etc/hosts
+  mkdir -p $RUN/logs/archive
+  (/usr/bin/python3 "$ROOT/stubs/ftp_server.py" $RUN/ftp 21 >$RUN/ftp.log 2>&1 & echo $! > $RUN/ftp.pid)
+  wait_port 21
   local servers=""
   for app in $APPS; do
     IFS=: read name port fcgi dir <<< "$app"

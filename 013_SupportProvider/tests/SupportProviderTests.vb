@@ -71,7 +71,7 @@ Public Class SupportProviderTests
         Dim keyword As String = "kw" & Tag()
         NewDocument(1, "One", keyword)
         NewDocument(1, "Two", keyword)
-        Assert.Single(Support.GetDistinctKeyWords().Values, Function(r) r("KEYWORDS") = keyword)
+        Assert.Single(Support.GetDistinctKeyWords().Values, Function(r) CStr(r("KEYWORDS")) = keyword)
         Assert.Equal(2, Support.GetDocumentByKeyword(keyword).Count)
         Assert.Empty(Support.GetDocumentByKeyword("none" & Tag()))
     End Sub
