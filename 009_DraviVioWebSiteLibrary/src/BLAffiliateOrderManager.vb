@@ -124,13 +124,13 @@ Public Class BLAffiliateOrderManager
         offers = PopulateGwyOrderOffers(accountObj.SSN)
 
         Dim emailAddress As String
-        If accountObj.User.Email Is Nothing OrElse accountObj.User.Email.Count = 0 Then
+        If accountObj.Person.Email Is Nothing OrElse accountObj.Person.Email.Count = 0 Then
             emailAddress = Nothing
         Else
 
             ' When there are several addresses, the last entry in the list wins. The primary flag
             ' is not consulted here.
-            For Each email As IAccount.IMember.IEmail In accountObj.User.Email
+            For Each email As IAccount.IMember.IEmail In accountObj.Person.Email
                 emailAddress = email.MailID
             Next
         End If
@@ -162,8 +162,8 @@ Public Class BLAffiliateOrderManager
             End If
         End If
 
-        newOrderRequest = New WelravioSubmitOrderRequest(offers, accountObj.User.FirstName, accountObj.User.LastName, _
-                                                      accountObj.HomePhone, accountObj.HomePhone, emailAddress, Nothing, _
+        newOrderRequest = New WelravioSubmitOrderRequest(offers, accountObj.Person.FirstName, accountObj.Person.LastName, _
+                                                      accountObj.Phone, accountObj.Phone, emailAddress, Nothing, _
                                                       Nothing, shipAddr, Nothing, accountObj.TrackingID, accountObj.MSOID, _
                                                       accountObj.AddressID, Nothing, accountObj.IsMoving, New List(Of CustomerHardwareType)())
 
@@ -185,7 +185,7 @@ Public Class BLAffiliateOrderManager
         If LIVE Then
             If gatewayOrderProviderResponse.Exception Then
                 BLCommon.LogException(New ApplicationException("Order Manager: Submit Order failed for " & "" _
-                    & accountObj.User.FirstName & " , " & accountObj.User.LastName & " for address " _
+                    & accountObj.Person.FirstName & " , " & accountObj.Person.LastName & " for address " _
                     & accountObj.Address.Zip, New ApplicationException(gatewayOrderProviderResponse.ExceptionStackTrace)), Enumerations.ExceptionSeverity.Major)
                 Return False
             End If
@@ -286,7 +286,7 @@ Public Class BLAffiliateOrderManager
                     actualIDList = New List(Of String)
                     ' All selected choices are sent. If none is selected, the selection list is
                     ' empty but is still sent.
-                    For Each choice As BLFeature In cz.Choices.Values
+                    For Each choice As BLFeature In cz.Children.Values
                         If choice.ISSelected Then
                             actualIDList.Add(ConvertToActualChoiceID(choice.ID))
                         End If
@@ -533,7 +533,7 @@ Public Class BLAffiliateOrderManager
                             isPhoneSelected = False
 
                             bundleServices = catalogManagerObj.ProductCatalog.Bundles(itmID)
-                            For Each itm As BLServicePlan In bundleServices.ServicePlans.Values
+                            For Each itm As BLServicePlan In bundleServices.Children.Values
                                 Select Case itm.Category
                                     Case 1
                                         isInternetSelected = True
@@ -754,12 +754,12 @@ Public Class BLAffiliateOrderManager
 
                     itemsChoice = New List(Of EntityWELRAVIOServices.ItemsChoiceType)
 
-                    ' One ScheduleTime marker is added per selected slot, so the two lists stay
+                    ' One InstallWindowID marker is added per selected slot, so the two lists stay
                     ' parallel. For example, two slots give two markers.
                     For count As Integer = 0 To schedule1.Count - 1
 
-                        'SET ITEM CHOICE TO SCHEDULETIME
-                        itemsChoice.Add(ItemsChoiceType.ScheduleTime)
+                        'SET ITEM CHOICE TO INSTALLWINDOWID
+                        itemsChoice.Add(EntityWELRAVIOServices.ItemsChoiceType.InstallWindowID)
 
                     Next
 
@@ -779,8 +779,8 @@ Public Class BLAffiliateOrderManager
 
                     For count As Integer = 0 To schedule2.Count - 1
 
-                        'SET ITEM CHOICE TO SCHEDULETIME
-                        itemsChoice.Add(ItemsChoiceType.ScheduleTime)
+                        'SET ITEM CHOICE TO INSTALLWINDOWID
+                        itemsChoice.Add(EntityWELRAVIOServices.ItemsChoiceType.InstallWindowID)
 
                     Next
 
@@ -1083,7 +1083,7 @@ Public Class BLAffiliateOrderManager
                                     itemslist = bundle.Name
                                     ' {0:C} formats with the current thread's culture.
                                     confirmTable.Append("<tr><td align=right>" & itemslist & "</td> <td align=right>" & String.Format("{0:C}", bundle.Price) & "</td></tr>")
-                                    For Each sp As BLServicePlan In bundle.ServicePlans.Values
+                                    For Each sp As BLServicePlan In bundle.Children.Values
                                         FindCustomizations(sp, confirmTable)
                                     Next
 
@@ -1158,7 +1158,7 @@ Public Class BLAffiliateOrderManager
 
         For Each feature As BLFeature In sp.Features.Values
 
-            If feature.Choices Is Nothing OrElse feature.Choices.Count = 0 Then
+            If feature.Children Is Nothing OrElse feature.Children.Count = 0 Then
 
                 'Only if the selected array ONLY has groupother and UnitSP
                 If feature.ISSelected AndAlso feature.FeatureType = Enumerations.FeatureType.GroupOther Then
@@ -1167,7 +1167,7 @@ Public Class BLAffiliateOrderManager
             Else
 
 
-                For Each choice As BLFeature In feature.Choices.Values
+                For Each choice As BLFeature In feature.Children.Values
 
                     If choice.ISSelected AndAlso choice.PriceFrequency <> Enumerations.BLPriceFrequency.OneTime Then
                         If choice.FeatureType = Enumerations.FeatureType.GroupOther Then

@@ -1,6 +1,5 @@
 Imports DraviVio.CommonEntities.Library
 Imports DraviVio.CommonEntities.Library.Enumerations
-Imports DraviVio.CommonEntities.Library.IOrder
 Imports DraviVio.CommonEntities.Library.EntityWELRAVIOServices
 Imports DraviVio.CommonEntities.Library.EntityEBSServices
 Imports System.Text
@@ -159,12 +158,12 @@ Public Class BLOrderManager
         End If
         gwyFramework = PopulateGwyOrderOffers(objAcct.SSN, blnAffliate)
 
-        If objAcct.User.Email Is Nothing OrElse objAcct.User.Email.Count = 0 Then
+        If objAcct.Person.Email Is Nothing OrElse objAcct.Person.Email.Count = 0 Then
             strEmailAddress = Nothing
         Else
             ' When several addresses are on file, the last one in the list is sent. With none,
             ' Nothing is sent.
-            For Each emailItem As IAccount.IMember.IEmail In objAcct.User.Email
+            For Each emailItem As IAccount.IMember.IEmail In objAcct.Person.Email
                 strEmailAddress = emailItem.MailID
             Next
         End If
@@ -192,10 +191,10 @@ Public Class BLOrderManager
 
         'Assign data members onto gwy
         gwyType = New WELRAVIOSubmitOrderRequest(gwyFramework, _
-                                            objAcct.User.FirstName, _
-                                            objAcct.User.LastName, _
-                                            objAcct.HomePhone, _
-                                            objAcct.HomePhone, _
+                                            objAcct.Person.FirstName, _
+                                            objAcct.Person.LastName, _
+                                            objAcct.Phone, _
+                                            objAcct.Phone, _
                                             strEmailAddress, _
                                             CStr(Nothing), _
                                             Nothing, _
@@ -235,7 +234,7 @@ Public Class BLOrderManager
         ' PopulateOrderFromResonse replaces the response with fixed confirmations.
         If LIVE Then
             If gwyResponse.Exception Then
-                BLCommon.LogException(New ApplicationException("Order Manager: Submit Order failed for " & objAcct.User.FirstName & " , " & objAcct.User.LastName & " for address " & objAcct.Address.Zip, New ApplicationException(gwyResponse.ExceptionStackTrace)), ExceptionSeverity.Failure)
+                BLCommon.LogException(New ApplicationException("Order Manager: Submit Order failed for " & objAcct.Person.FirstName & " , " & objAcct.Person.LastName & " for address " & objAcct.Address.Zip, New ApplicationException(gwyResponse.ExceptionStackTrace)), ExceptionSeverity.Failure)
                 Return False
             End If
         End If
@@ -324,7 +323,7 @@ Public Class BLOrderManager
                 'Select will transmit as Selecton customizations
                 Case InputType.One
                     Dim selections As New List(Of String)
-                    For Each selItem As BLFeature In cz.Choices.Values
+                    For Each selItem As BLFeature In cz.Children.Values
                         If selItem.ISSelected Then
                             ' Choice IDs are sent with their local prefix removed by
                             ' ConvertToActualChoiceID.
@@ -552,7 +551,7 @@ Public Class BLOrderManager
                             Dim premium = False
                             Dim equipment = False
                             'iterate through the bundle and collect the categories of its service plans to pick the combined schedule type
-                            For Each bspl As BLServicePlan In bdl.ServicePlans.Values
+                            For Each bspl As BLServicePlan In bdl.Children.Values
                                 Select Case bspl.Category
                                     Case CommonEntities.Library.Enumerations.Category.BasicCable
                                         basic = True
@@ -838,11 +837,11 @@ Public Class BLOrderManager
                 ' both booked into them.
                 Dim OrderConfirmations As List(Of BLOrderConfirmation) = IdentifyConfirmations(type1)
                 For Each oc As BLOrderConfirmation In OrderConfirmations
-                    Dim ocx As List(Of ItemsChoiceType) = New List(Of ItemsChoiceType)
+                    Dim ocx As List(Of EntityWELRAVIOServices.ItemsChoiceType) = New List(Of EntityWELRAVIOServices.ItemsChoiceType)
                     ' One Date entry per chosen window keeps the choice-type list the same
                     ' length as the window list.
                     For i As Integer = 0 To schedule1.Count - 1
-                        ocx.Add(ItemsChoiceType.Date)
+                        ocx.Add(EntityWELRAVIOServices.ItemsChoiceType.InstallWindowID)
                     Next
                     Dim offerwnd As OfferOrderTypeWELRAVIOScheduleInstall = New OfferOrderTypeWELRAVIOScheduleInstall(schedule1, ocx, ConvertToActualOfferID(oc.OfferID), oc.Confirmation.Number)
                     offerList.Add(offerwnd)
@@ -852,9 +851,9 @@ Public Class BLOrderManager
             If schedule2 IsNot Nothing AndAlso type2 IsNot Nothing Then
                 Dim OrderConfirmations As List(Of BLOrderConfirmation) = IdentifyConfirmations(type2)
                 For Each oc As BLOrderConfirmation In OrderConfirmations
-                    Dim ocx As List(Of ItemsChoiceType) = New List(Of ItemsChoiceType)
+                    Dim ocx As List(Of EntityWELRAVIOServices.ItemsChoiceType) = New List(Of EntityWELRAVIOServices.ItemsChoiceType)
                     For i As Integer = 0 To schedule2.Count - 1
-                        ocx.Add(ItemsChoiceType.Date)
+                        ocx.Add(EntityWELRAVIOServices.ItemsChoiceType.InstallWindowID)
                     Next
                     Dim offerwnd As OfferOrderTypeWELRAVIOScheduleInstall = New OfferOrderTypeWELRAVIOScheduleInstall(schedule2, ocx, ConvertToActualOfferID(oc.OfferID), oc.Confirmation.Number)
                     offerList.Add(offerwnd)
@@ -1155,7 +1154,7 @@ Public Class BLOrderManager
                                     ' Amounts are formatted as currency by the server's
                                     ' current culture.
                                     itemContent.Append("<tr><td valign=""top"">" & products & "</td><td valign=""top"">" & String.Format("{0:C}", bd.Price) & "</td></tr>")
-                                    For Each bspl As BLServicePlan In bd.ServicePlans.Values
+                                    For Each bspl As BLServicePlan In bd.Children.Values
                                         'Put this in a function to handle the SO CUstomization case
                                         FindCustomizations(bspl, itemContent)
                                     Next
@@ -1228,12 +1227,12 @@ Public Class BLOrderManager
     Private Sub FindCustomizations(ByVal sp As BLServicePlan, ByVal itemsContent As StringBuilder)
         'Loop through all the service plans features and retrieve all the selected features under this service
         For Each bfeat As BLFeature In sp.Features.Values
-            If bfeat.Choices Is Nothing OrElse bfeat.Choices.Count = 0 Then
+            If bfeat.Children Is Nothing OrElse bfeat.Children.Count = 0 Then
                 If bfeat.ISSelected = True AndAlso bfeat.FeatureType = FeatureType.LeafLevel Then
                     itemsContent.Append("<tr><td valign=""top"">" & bfeat.Name & "</td><td valign=""top"">" & String.Format("{0:C}", bfeat.Price) & "</td></tr>")
                 End If
             Else
-                For Each bt As BLFeature In bfeat.Choices.Values
+                For Each bt As BLFeature In bfeat.Children.Values
                     If bt.ISSelected = True AndAlso Not bt.PriceFrequency = BLPriceFrequency.OneTime Then
                         If bt.FeatureType = FeatureType.LeafLevel Then
                             itemsContent.Append("<tr><td valign=""top"">" & bt.Name & "</td><td valign=""top"">" & String.Format("{0:C}", bt.Price) & "</td></tr>")

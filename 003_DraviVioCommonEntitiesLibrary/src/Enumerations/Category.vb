@@ -15,5 +15,10 @@ Public Enum Category
     Video = 8
     Voice = 9
     Telephony = 3
+    BasicCable = 1
+    PremiumCable = 2
+    Equipment = 3
+    NoAppointment = 15
+    Bundle = 13
 End Enum
 End Namespace

@@ -25,5 +25,8 @@ Public Enum ExceptionSeverity
     LowError = 5
     Handled = 6
     Informational = 6
+    Major = 3
+    Minor = 5
+    Debug = 6
 End Enum
 End Namespace

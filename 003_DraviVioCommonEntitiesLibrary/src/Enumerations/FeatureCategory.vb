@@ -27,5 +27,13 @@ Public Enum FeatureCategory
     Internet = 21
     HBO = 22
     DVR = 23
+    BasicCableEquipment = 24
+    PremiumCableEquipment = 25
+    Phone = 26
+    HSI = 27
+    HardwareIS = 28
+    TVOptions = 29
+    SecondCordless = 30
+    ExtTV = 31
 End Enum
 End Namespace

@@ -17,5 +17,11 @@ Public Enum FeatureType
     RateCard = 12
     ServicePlan = 13
     Feature = 14
+    Ok2TransactService = 15
+    WELRAVIOOptOut = 16
+    LeafLevel = 17
+    Parent2 = 18
+    GroupOther = 19
+    ItemChoice = 20
 End Enum
 End Namespace

@@ -8,5 +8,12 @@ Public Enum InputType
     Number = 2
     Text = 4
     Other = 8
+    One = 1
+    [Single] = 1
+    UpDown = 2
+    Numeric = 2
+    TextBox = 4
+    Input = 4
+    Slider = 16
 End Enum
 End Namespace

@@ -19,5 +19,6 @@ Public Enum OwnerType
     Shopper = 13
     Store = 14
     Subscriber = 15
+    BusinessLogic = 16
 End Enum
 End Namespace

@@ -11,5 +11,18 @@ Public Enum ScheduleType
     CableAndTelephone = 5
     HSDAndTelephone = 6
     All = 7
+    Type1 = 1
+    Type2 = 2
+    Type3 = 3
+    Type4 = 4
+    Type5 = 5
+    Type6 = 6
+    Type7 = 7
+    Television = 1
+    Internet = 2
+    Phone = 3
+    InternetAndTelevision = 4
+    TelevisionAndPhone = 5
+    InternetAndPhone = 6
 End Enum
 End Namespace
