@@ -10,13 +10,17 @@ set -e
 ROOT="$(cd "$(dirname "$0")" && pwd)"
 RUN=/tmp/backend
 export MONO_IOMAP=all
+# Mono's System.Messaging (the web site's error queue) works over RabbitMQ.
+export MONO_MESSAGING_PROVIDER=Mono.Messaging.RabbitMQ.RabbitMQMessagingProvider,Mono.Messaging.RabbitMQ
+# Few inotify instances are allowed here: the ASP.NET applications watch their files by polling.
+export MONO_MANAGED_WATCHER=disabled
 DB_PORT=3307; GATEWAY_PORT=8081; WEBSITE_PORT=8082; STUBS_PORT=8083
 # name:port:fastcgi port:folder
 APPS="gateway:$GATEWAY_PORT:9081:$ROOT/gateway website:$WEBSITE_PORT:9082:$ROOT/website stubs:$STUBS_PORT:9083:$ROOT/stubs/Services"
 
 install() {
   local need=""
-  for p in mono-complete mono-fastcgi-server4 nginx mariadb-server python3-pyftpdlib; do
+  for p in mono-complete mono-fastcgi-server4 nginx mariadb-server python3-pyftpdlib rabbitmq-server libmono-messaging-rabbitmq4.0-cil; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
   done
   if [ -n "$need" ]; then
@@ -57,6 +61,13 @@ start() {
   mkdir -p $RUN/logs/archive
   (/usr/bin/python3 "$ROOT/stubs/ftp_server.py" $RUN/ftp 21 >$RUN/ftp.log 2>&1 & echo $! > $RUN/ftp.pid)
   wait_port 21
+  # The error queue's host is this machine's name, which need not resolve to the loopback address.
+  mkdir -p $RUN/rabbitmq && echo "loopback_users = none" > $RUN/rabbitmq/rabbitmq.conf
+  (HOME=$RUN/rabbitmq RABBITMQ_MNESIA_BASE=$RUN/rabbitmq/mnesia RABBITMQ_LOG_BASE=$RUN/rabbitmq/log \
+   RABBITMQ_NODENAME=rabbit@localhost RABBITMQ_CONFIG_FILE=$RUN/rabbitmq/rabbitmq \
+   RABBITMQ_ENABLED_PLUGINS_FILE=$RUN/rabbitmq/enabled_plugins RABBITMQ_PID_FILE=$RUN/rabbitmq.pid \
+   /usr/lib/rabbitmq/bin/rabbitmq-server >$RUN/rabbitmq.log 2>&1 &)
+  wait_port 5672
   local servers=""
   for app in $APPS; do
     IFS=: read name port fcgi dir <<< "$app"
@@ -101,6 +112,7 @@ stop() {
   pkill -f "fastcgi-mono-server4.*/logfile=$RUN" 2>/dev/null || true
   pkill -f "mariadbd --datadir=$RUN" 2>/dev/null || true
   for i in $(seq 1 60); do pgrep -f "mariadbd --datadir=$RUN" >/dev/null || break; sleep 0.5; done
+  epmd -kill >/dev/null 2>&1 || true
 }
 
 case "$1" in

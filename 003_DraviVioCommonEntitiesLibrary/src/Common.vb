@@ -38,19 +38,22 @@ Public Class Common
 #End Region
 #Region "Public methods"
     ''' <summary>
-    ''' Maps by member name. Any value outside the four listed members, such as a cast integer,
-    ''' throws ApplicationException instead of falling back to UnSpecified.
+    ''' Maps by member name; the offers service's Video, Data and Voice are Cable, HSD and
+    ''' Telephoney. Any other unlisted value, such as a cast integer, throws ApplicationException
+    ''' instead of falling back to UnSpecified.
     ''' </summary>
     Public Shared Function ConvertToUICategory(ByVal c As GWYCategory) As Category
         Select Case c
-            Case GWYCategory.Cable
+            Case GWYCategory.Cable, GWYCategory.Video
                 Return Category.Cable
-            Case GWYCategory.HSD
+            Case GWYCategory.HSD, GWYCategory.Data
                 Return Category.HSD
-            Case GWYCategory.Telephoney
+            Case GWYCategory.Telephoney, GWYCategory.Voice
                 Return Category.Telephoney
-            Case GWYCategory.UnSpecified
+            Case GWYCategory.UnSpecified, GWYCategory.UNDEFINED, GWYCategory.Other
                 Return Category.UnSpecified
+            Case GWYCategory.Bundle
+                Return Category.Bundle
             Case Else
                 Throw New ApplicationException("UnKnown Category")
         End Select
@@ -73,10 +76,13 @@ Public Class Common
         End Select
     End Function
     ''' <summary>
-    ''' Five members map one to one; an unlisted value throws rather than becoming NotSpecified.
+    ''' Five members map one to one, and the offers service's NonCustomization (the feature that
+    ''' holds the choices) is an Option; an unlisted value throws rather than becoming NotSpecified.
     ''' </summary>
     Public Shared Function ConvertTOUIFeatureType(ByVal fType As GWYFeatureType) As FeatureType
         Select Case fType
+            Case GWYFeatureType.NonCustomization
+                Return FeatureType.Option
             Case GWYFeatureType.IsCustomization
                 Return FeatureType.IsCustomization
             Case GWYFeatureType.IsIncluded

@@ -9,12 +9,14 @@ Imports DraviVio.CommonEntities.Library.Enumerations
     Private m_exceptionalFeatures As Dictionary(Of String, ExceptionalBehavior)
 
     ''' <summary>
-    ''' Only the conflict and priority tables are set here. Dependencies, conflicting choices,
-    ''' defaults and exceptional features stay Nothing.
+    ''' Only the conflict and priority tables come from the business rules; the defaults and
+    ''' exceptional features start empty. Dependencies and conflicting choices stay Nothing.
     ''' </summary>
     Public Sub New(ByVal conflictFeatureList As Dictionary(Of String, ConflictFeatureRule), ByVal priorityList As Dictionary(Of String, ServicePlanPriority))
         Me.m_conflictingFeatures = conflictFeatureList
         Me.m_servicePlansPriority = priorityList
+        Me.m_defaults = New List(Of String)
+        Me.m_exceptionalFeatures = New Dictionary(Of String, ExceptionalBehavior)
     End Sub
 
     'It represents the conflicting feautures of a given feature.

@@ -366,7 +366,7 @@ Public Class ProviderManager
                     results.CouponStatusResult.ActivationStartDate = wsResponse.CouponStatusResult.ActivationStartDate
                     results.CouponStatusResult.ActivationEndDate = wsResponse.CouponStatusResult.ActivationEndDate
                     results.CouponStatusResult.AllowedRedemptions = wsResponse.CouponStatusResult.AllowedRedemptions
-                    results.CouponStatusResult.NumberOfOrderedEvents = wsResponse.CouponStatusResult.AllowedRedemptions
+                    results.CouponStatusResult.NumberOfOrderedEvents = wsResponse.CouponStatusResult.NumberOfOrderedEvents
                     results.CouponStatusResult.ExclusionType = wsResponse.CouponStatusResult.ExclusionType
                     results.CouponStatusResult.RedemptionDate = wsResponse.CouponStatusResult.RedemptionDate
                     results.CouponStatusResult.RedemptionChannel = wsResponse.CouponStatusResult.RedemptionChannel
@@ -604,7 +604,7 @@ Public Class ProviderManager
                         results.CouponRedemptionHistoryResult(i).ActivationStartDate = wsResponse.CouponRedemptionHistoryResult(i).ActivationStartDate
                         results.CouponRedemptionHistoryResult(i).ActivationEndDate = wsResponse.CouponRedemptionHistoryResult(i).ActivationEndDate
                         results.CouponRedemptionHistoryResult(i).AllowedRedemptions = wsResponse.CouponRedemptionHistoryResult(i).AllowedRedemptions
-                        results.CouponRedemptionHistoryResult(i).NumberOfOrderedEvents = wsResponse.CouponRedemptionHistoryResult(i).AllowedRedemptions
+                        results.CouponRedemptionHistoryResult(i).NumberOfOrderedEvents = wsResponse.CouponRedemptionHistoryResult(i).NumberOfOrderedEvents
                         results.CouponRedemptionHistoryResult(i).ExclusionType = wsResponse.CouponRedemptionHistoryResult(i).ExclusionType
                         results.CouponRedemptionHistoryResult(i).RedemptionDate = wsResponse.CouponRedemptionHistoryResult(i).RedemptionDate
                         results.CouponRedemptionHistoryResult(i).RedemptionChannel = wsResponse.CouponRedemptionHistoryResult(i).RedemptionChannel

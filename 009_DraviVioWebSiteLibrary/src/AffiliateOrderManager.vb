@@ -9,9 +9,9 @@ Public Class AffiliateOrderManager
     Private _om As BLAffiliateOrderManager
 
     Private Sub New()
-        ' The key is "AffiliateOrderManagerKey", so whatever saves the state must use exactly this
-        ' name. The value must be a Dictionary(Of String, Object), or CType throws.
-        Dim o As Object = System.Web.HttpContext.Current.Session("AffiliateOrderManagerKey")
+        ' The key is the one BLAffiliateOrderManager saves its state under. The value must be a
+        ' Dictionary(Of String, Object), or CType throws.
+        Dim o As Object = System.Web.HttpContext.Current.Session(BLCommon.AffiliateOrderManagerKey)
         If Not o Is Nothing Then
             _om = New BLAffiliateOrderManager(CType(o, Dictionary(Of String, Object)))
         Else
@@ -91,7 +91,7 @@ Public Class AffiliateOrderManager
 
     Public Function SubmitSchedules(ByVal type1 As String, ByVal schedule1 As List(Of String), ByVal type2 As String, ByVal schedule2 As List(Of String)) As Boolean
         Try
-            OrderManagerProxy.SubmitSchedules(TrackingID, type1, schedule1, type2, schedule2)
+            Return OrderManagerProxy.SubmitSchedules(TrackingID, type1, schedule1, type2, schedule2)
         Catch ex As Exception
             Throw ex
         End Try

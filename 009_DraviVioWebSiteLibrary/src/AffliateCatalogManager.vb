@@ -17,7 +17,7 @@ Public Class AffliateCatalogManager
     ''' Common.CatalogManagerKey, seeds the manager when present.
     ''' </summary>
     Private Sub New()
-        Dim dictionary = System.Web.HttpContext.Current.Session("AffiliateCatalogManagerKey")
+        Dim dictionary = System.Web.HttpContext.Current.Session(BLCommon.AffiliateCatalogManagerKey)
         If Not dictionary Is Nothing Then
             Me._cm = New BLAffliateCatalogManager(dictionary)
         Else

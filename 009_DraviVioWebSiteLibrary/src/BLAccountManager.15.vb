@@ -334,9 +334,9 @@ Partial Public Class BLAccountManager
                 ' which reduces to messages IsNot Nothing. The service's friendly text is kept
                 ' when present, and the fixed sentence is used otherwise.
                 If _ThrowWalkenException = (_res.DraviVio_Friendly_Messages Is Nothing) = False Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = _res.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = _res.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
 
                 SetSession("AccountManager", ValuesForSetSession)
@@ -410,9 +410,9 @@ Partial Public Class BLAccountManager
                 ' Same left-to-right reduction as in CreateWebSpaceAccount: the friendly text
                 ' is taken only when it is not Nothing.
                 If _ThrowWalkenException = (_res.DraviVio_Friendly_Messages Is Nothing) = False Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = _res.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = _res.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
 
                 SetSession("AccountManager", ValuesForSetSession)
@@ -560,9 +560,9 @@ Partial Public Class BLAccountManager
                 ' Reduces to DraviVio_Friendly_Messages IsNot Nothing, as in the create and
                 ' remove methods.
                 If _ThrowWalkenException = (_res2.DraviVio_Friendly_Messages Is Nothing) = False Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = _res2.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = _res2.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
 
                 SetSession("AccountManager", ValuesForSetSession)

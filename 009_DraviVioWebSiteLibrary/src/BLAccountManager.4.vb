@@ -29,11 +29,6 @@ Partial Public Class BLAccountManager
 
 #Region "Properties"
 
-    ''' <summary>
-    ''' This holds the user-facing text from the last failed step. It is overwritten on each
-    ''' failure and is not cleared on success.
-    ''' </summary>
-    Private _LastCYMETIADisplayFriendlyExceptionMessage As String
 
 #End Region
 
@@ -89,19 +84,19 @@ Partial Public Class BLAccountManager
                             Else
                                 ' The "3 - " and "4 - " prefixes tell apart a mismatched
                                 ' entered zip from a missing one.
-                                _LastCYMETIADisplayFriendlyExceptionMessage = "3 - The Service Address Zip Code provided does not match our records."
+                                _LastCCOMDisplayFriendlyExceptionMessage = "3 - The Service Address Zip Code provided does not match our records."
                                 Me.SetSession("AccountManager", ValuesForSetSession)
                                 Return False
                             End If
                         Else
-                            _LastCYMETIADisplayFriendlyExceptionMessage = "4 - The Service Address Zip Code provided does not match our records."
+                            _LastCCOMDisplayFriendlyExceptionMessage = "4 - The Service Address Zip Code provided does not match our records."
                             Me.SetSession("AccountManager", ValuesForSetSession)
                             Return False
                         End If
                     Else
                         ' If the record has no zip, validation cannot proceed and the login
                         ' fails.
-                        _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to validate your Service Address Zip Code at this time."
+                        _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to validate your Service Address Zip Code at this time."
                         Me.SetSession("AccountManager", ValuesForSetSession)
                         Return False
                     End If
@@ -128,9 +123,9 @@ Partial Public Class BLAccountManager
             ' a friendly message. If it did, that text is shown. Otherwise the fixed text
             ' below is used.
             If IsCYMETIAExceptionRetrievingMessageStatusByCYMETIA = (Not rsCredentials.DraviVio_Friendly_Messages Is Nothing) Then
-                _LastCYMETIADisplayFriendlyExceptionMessage = rsCredentials.DraviVio_Friendly_Messages
+                _LastCCOMDisplayFriendlyExceptionMessage = rsCredentials.DraviVio_Friendly_Messages
             Else
-                _LastCYMETIADisplayFriendlyExceptionMessage = "Could not authenticate username/Security question/Security answer combination at this time." ' Friendly Error Message
+                _LastCCOMDisplayFriendlyExceptionMessage = "Could not authenticate username/Security question/Security answer combination at this time." ' Friendly Error Message
             End If
             ' Every failure the service reports is logged at pager severity, including a wrong
             ' answer.
@@ -143,12 +138,12 @@ Partial Public Class BLAccountManager
             If (rsCredentials Is Nothing) = False Then
                 Dim IsCYMETIAExceptionRetrievingMessageStatusByCYMETIA As Boolean = True
                 If IsCYMETIAExceptionRetrievingMessageStatusByCYMETIA = (Not rsCredentials.DraviVio_Friendly_Messages Is Nothing) Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = rsCredentials.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = rsCredentials.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Could not authenticate username/Security question/Security answer combination at this time." ' Friendly Error Message
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Could not authenticate username/Security question/Security answer combination at this time." ' Friendly Error Message
                 End If
             Else
-                _LastCYMETIADisplayFriendlyExceptionMessage = "Could not authenticate username/Security question/Security answer combination at this time." ' Friendly Error Message
+                _LastCCOMDisplayFriendlyExceptionMessage = "Could not authenticate username/Security question/Security answer combination at this time." ' Friendly Error Message
             End If
         Finally
             ' This runs on every exit, including Return True and the zip returns that already

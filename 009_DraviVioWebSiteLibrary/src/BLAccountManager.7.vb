@@ -326,9 +326,9 @@ Partial Public Class BLAccountManager
                     ' Only a null message falls back to the generic text; an empty message
                     ' from the service is kept as it is.
                     If True = If(oRes.DraviVio_Friendly_Messages IsNot Nothing, True, False) Then
-                        _LastCYMETIADisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
+                        _LastCCOMDisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
                     Else
-                        _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                        _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                     End If
                     SetSession("AccountManager", ValuesForSetSession)
                     Return Nothing
@@ -371,9 +371,9 @@ Partial Public Class BLAccountManager
 
                 Else
                     If True = If(oRes.DraviVio_Friendly_Messages IsNot Nothing, True, False) Then
-                        _LastCYMETIADisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
+                        _LastCCOMDisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
                     Else
-                        _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                        _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                     End If
                     SetSession("AccountManager", ValuesForSetSession)
                     Return Nothing
@@ -411,9 +411,9 @@ Partial Public Class BLAccountManager
                 Return True
             Else
                 If True = If(oRes.DraviVio_Friendly_Messages IsNot Nothing, True, False) Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
                 SetSession("AccountManager", ValuesForSetSession)
                 BLCommon.LogException(New Exception(String.Concat("Account Manager -Change Account User ID failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
@@ -450,7 +450,7 @@ Partial Public Class BLAccountManager
             Else
                 ' not ok
                 blnAPIPASSWORDSERVICEWillUse = False
-                _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
             End If
 
             If blnAPIPASSWORDSERVICEWillUse Then
@@ -461,9 +461,9 @@ Partial Public Class BLAccountManager
                     blnReturnValue = True
                 Else
                     If True = If(oRes.DraviVio_Friendly_Messages IsNot Nothing, True, False) Then
-                        _LastCYMETIADisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
+                        _LastCCOMDisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
                     Else
-                        _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                        _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                     End If
                     SetSession("AccountManager", ValuesForSetSession)
                     BLCommon.LogException(New Exception(String.Concat("Account Manager -Change Account Password failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)
@@ -499,9 +499,9 @@ Partial Public Class BLAccountManager
                 Return True
             Else
                 If True = If(oRes.DraviVio_Friendly_Messages IsNot Nothing, True, False) Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = oRes.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
                 SetSession("AccountManager", ValuesForSetSession)
                 BLCommon.LogException(New Exception(String.Concat("Account Manager -Change Account Password failed as:", oRes.ExceptionMessage)), Enumerations.ExceptionSeverity.Critical)

@@ -82,9 +82,9 @@ Partial Public Class BLAccountManager
                 ' A friendly message from the back end takes precedence over the fixed
                 ' fallback text shown to the user.
                 If True = (Not getDataResponse.DraviVio_Friendly_Messages Is Nothing) Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = getDataResponse.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = getDataResponse.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                 End If
 
                 BLCommon.LogException(New Exception("Account Manager -Change contact Email Address failed as:" & getDataResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
@@ -144,16 +144,16 @@ Partial Public Class BLAccountManager
                     SetSession("AccountManager", ValuesForSetSession)
                     Return _SecurityCode
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, your account does not have a current security code."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, your account does not have a current security code."
                     Return Nothing
 
                 End If
 
             Else
                 If True = (Not getCustomerResponse.DraviVio_Friendly_Messages Is Nothing) Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = getCustomerResponse.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = getCustomerResponse.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your security code."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your security code."
                 End If
 
                 BLCommon.LogException(New Exception("Account Manager - Get Customer  failed as:" & getCustomerResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
@@ -216,15 +216,15 @@ Partial Public Class BLAccountManager
                     Return True
 
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to update your security code."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to update your security code."
                     Return False
                 End If
 
             Else
                 If True = (Not updateCustomFieldResponse.DraviVio_Friendly_Messages Is Nothing) Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = updateCustomFieldResponse.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = updateCustomFieldResponse.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to update your security code."
+                    _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to update your security code."
                 End If
 
                 BLCommon.LogException(New Exception("Account Manager - Update Security Code  failed as:" & updateCustomFieldResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
@@ -281,16 +281,16 @@ Partial Public Class BLAccountManager
                         SetSession("AccountManager", ValuesForSetSession)
                         Return True
                     Else
-                        _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, unable retrieve username for this account number."
+                        _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, unable retrieve username for this account number."
                         Return False
                     End If
 
                 Else
 
                     If True = (Not getLoginResponse.DraviVio_Friendly_Messages Is Nothing) Then
-                        _LastCYMETIADisplayFriendlyExceptionMessage = getLoginResponse.DraviVio_Friendly_Messages
+                        _LastCCOMDisplayFriendlyExceptionMessage = getLoginResponse.DraviVio_Friendly_Messages
                     Else
-                        _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your username."
+                        _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your username."
                     End If
 
                     BLCommon.LogException(New Exception("Account Manager - Get Login username  failed as:" & getLoginResponse.ExceptionMessage), Enumerations.ExceptionSeverity.Fatal)
@@ -305,7 +305,7 @@ Partial Public Class BLAccountManager
             BLCommon.LogException(ex, Enumerations.ExceptionSeverity.Fatal)
             ' The friendly message is set before rethrowing, so a caller that catches the
             ' exception still has text to display.
-            _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your username."
+            _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to retrieve your username."
             Throw ex
 
         End Try
@@ -368,9 +368,9 @@ Partial Public Class BLAccountManager
                 GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
 
                 If True = (Not _Response.DraviVio_Friendly_Messages Is Nothing) Then
-                    _LastCYMETIADisplayFriendlyExceptionMessage = _Response.DraviVio_Friendly_Messages
+                    _LastCCOMDisplayFriendlyExceptionMessage = _Response.DraviVio_Friendly_Messages
                 Else
-                    _LastCYMETIADisplayFriendlyExceptionMessage = "No accounts were found with the provided account number or phone number"
+                    _LastCCOMDisplayFriendlyExceptionMessage = "No accounts were found with the provided account number or phone number"
                 End If
             Else
 
@@ -445,12 +445,12 @@ Partial Public Class BLAccountManager
                         Else
                             'No Account Was Found, So, ZipMatchCnt=0
                             GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
-                            _LastCYMETIADisplayFriendlyExceptionMessage = "Our system is unable to provide the information necessary to obtain your username online at this time.  Please call 1-800-555-0100 for assistance."
+                            _LastCCOMDisplayFriendlyExceptionMessage = "Our system is unable to provide the information necessary to obtain your username online at this time.  Please call 1-800-555-0100 for assistance."
                         End If
                     Else
 
                         'No Account Was Found, So, ZipMatchCnt=0
-                        _LastCYMETIADisplayFriendlyExceptionMessage = "Our system is unable to provide the information necessary to obtain your username online at this time.  Please call 1-800-555-0100 for assistance."
+                        _LastCCOMDisplayFriendlyExceptionMessage = "Our system is unable to provide the information necessary to obtain your username online at this time.  Please call 1-800-555-0100 for assistance."
                         GetAccountsForRetrieveUsername = Enumerations.BLRetUsernameStatus.Error
 
                     End If
@@ -541,9 +541,9 @@ Partial Public Class BLAccountManager
                             BuildMSPackage_ForGetEmailAccounts(getEmailResponse)
                         Else
                             If True = (Not getEmailResponse.DraviVio_Friendly_Messages Is Nothing) Then
-                                _LastCYMETIADisplayFriendlyExceptionMessage = getEmailResponse.DraviVio_Friendly_Messages
+                                _LastCCOMDisplayFriendlyExceptionMessage = getEmailResponse.DraviVio_Friendly_Messages
                             Else
-                                _LastCYMETIADisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
+                                _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
                             End If
                             SetSession("AccountManager", ValuesForSetSession)
                         End If

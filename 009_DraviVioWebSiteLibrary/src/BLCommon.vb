@@ -211,6 +211,8 @@ Public Class BLCommon
             Return OwnerType.Affiliate
          Case OwnerType.Agent.ToString
             Return OwnerType.Agent
+         Case OwnerType.BusinessLogic.ToString
+            Return OwnerType.BusinessLogic
          Case Else
             Throw New ApplicationException("UnKnown Owner Type")
       End Select

@@ -481,10 +481,10 @@ Public Class BLOrderManager
             If Not (providerResponse.Confirmation Is Nothing) Then
 
                 'Loop through each confirmation object and create ongwy specific entity
-                Dim oc As Dictionary(Of Category, IOrderConfirmation)
+                Dim oc As Dictionary(Of Category, IOrder.IOrderConfirmation)
 
                 'create a new confirmation dict
-                oc = New Dictionary(Of Category, IOrderConfirmation)
+                oc = New Dictionary(Of Category, IOrder.IOrderConfirmation)
 
                 Dim pm As BLProductCatalog
                 Dim objSDict As Dictionary(Of String, Object)
@@ -505,7 +505,7 @@ Public Class BLOrderManager
                 Dim offerID As String 'Order ID 
                 Dim appScheduleType As CommonEntities.Library.Enumerations.ScheduleType 'Schedule Type of order confirmation
                 Dim appSchedule As BLSchedule
-                Dim appScheduleWindowDict As Dictionary(Of String, IScheduleWindow)
+                Dim appScheduleWindowDict As Dictionary(Of String, IOrder.IScheduleWindow)
 
                 'For Each order confirmation perform the below 
                 For Each ocon As ConfirmationType In providerResponse.Confirmation
@@ -576,7 +576,7 @@ Public Class BLOrderManager
 
                     'We have now got scheduletype
                     'Now lets Populate SchduleWindow dictionary and create ScheduleType based on the 
-                    appScheduleWindowDict = New Dictionary(Of String, IScheduleWindow)
+                    appScheduleWindowDict = New Dictionary(Of String, IOrder.IScheduleWindow)
                     ' Dictionary.Add throws on a repeated window ID within one confirmation.
                     ' Each category can hold only one confirmation, so a second confirmation
                     ' with the same category makes oc.Add throw. Both surface as "Cannot build
@@ -646,7 +646,7 @@ Public Class BLOrderManager
         End Try
     End Sub
 
-    Public Overrides Function GetOrderConfirmations(ByVal trackID As String) As Dictionary(Of Category, IOrderConfirmation)
+    Public Overrides Function GetOrderConfirmations(ByVal trackID As String) As Dictionary(Of Category, IOrder.IOrderConfirmation)
         Try
             PopulateLocalVariables(trackID)
             If Not order Is Nothing Then
@@ -675,8 +675,8 @@ Public Class BLOrderManager
             ' the category that comes first in the dictionary build it, so the other one adds
             ' nothing.
             If Not (order Is Nothing OrElse order.Confirmations Is Nothing) Then
-                Dim oSchedule As ISchedule
-                Dim oScheduleWindowDict As Dictionary(Of String, IScheduleWindow)
+                Dim oSchedule As IOrder.ISchedule
+                Dim oScheduleWindowDict As Dictionary(Of String, IOrder.IScheduleWindow)
 
                 ' Schedules fill schedule1 first and then schedule2, in the key order of
                 ' order.Confirmations. A third schedule overwrites schedule2. A caller that
@@ -687,10 +687,10 @@ Public Class BLOrderManager
                             oSchedule = order.Confirmations(Enumerations.Category.BasicCable).Schedules
                             If Not oSchedule Is Nothing Then
                                 'Reset the Schedule Window Dictionary each time
-                                oScheduleWindowDict = New Dictionary(Of String, IScheduleWindow)
+                                oScheduleWindowDict = New Dictionary(Of String, IOrder.IScheduleWindow)
                                 If blnSchedules = False Then
                                     If order.Confirmations.ContainsKey(Enumerations.Category.PremiumCable) Then
-                                        Dim dpremiumSchedules As ISchedule = order.Confirmations(Enumerations.Category.PremiumCable).Schedules
+                                        Dim dpremiumSchedules As IOrder.ISchedule = order.Confirmations(Enumerations.Category.PremiumCable).Schedules
                                         ' here confirm only the intersec
                                         For Each wnd As BLScheduleWindow In dpremiumSchedules.ScheduleWindow.Values
                                             If oSchedule.ScheduleWindow.ContainsKey(wnd.ID) Then
@@ -719,10 +719,10 @@ Public Class BLOrderManager
                             oSchedule = order.Confirmations(Enumerations.Category.PremiumCable).Schedules
                             If Not oSchedule Is Nothing Then
                                 'Reset the Schedule Window Dictionary each time
-                                oScheduleWindowDict = New Dictionary(Of String, IScheduleWindow)
+                                oScheduleWindowDict = New Dictionary(Of String, IOrder.IScheduleWindow)
                                 If blnSchedules = False Then
                                     If order.Confirmations.ContainsKey(Enumerations.Category.BasicCable) Then
-                                        Dim dbasicSchedules As ISchedule = order.Confirmations(Enumerations.Category.BasicCable).Schedules
+                                        Dim dbasicSchedules As IOrder.ISchedule = order.Confirmations(Enumerations.Category.BasicCable).Schedules
                                         ' here confirm only the intersec
                                         For Each wnd As BLScheduleWindow In dbasicSchedules.ScheduleWindow.Values
                                             If oSchedule.ScheduleWindow.ContainsKey(wnd.ID) Then
@@ -960,7 +960,7 @@ Public Class BLOrderManager
                         ' This throws KeyNotFoundException when the confirmed window is not in
                         ' the confirmation's schedule. The exception surfaces as "Error
                         ' populating Appointment object".
-                        Dim opx As IScheduleWindow = order.Confirmations(Category).Schedules.ScheduleWindow(op.InstallWindowID)
+                        Dim opx As IOrder.IScheduleWindow = order.Confirmations(Category).Schedules.ScheduleWindow(op.InstallWindowID)
                         appointment = New BLInstallation(op.InstallWindowID, op.InstallConfirmationID, op.FollowUpMessage, opx.ScheduleDate, opx.StartTime, opx.EndTime)
                     End If
                 End If
@@ -997,7 +997,7 @@ Public Class BLOrderManager
                 Else
                     For Each oc As BLOrderConfirmation In order.Confirmations.Values
                         If Not oc.Appointment Is Nothing Then
-                            list.Add(oc.Schedules.Type, DirectCast(oc.Appointment, IAppointment))
+                            list.Add(oc.Schedules.Type, DirectCast(oc.Appointment, IOrder.IAppointment))
                         End If
                     Next
                 End If
@@ -1135,7 +1135,7 @@ Public Class BLOrderManager
 
                 If Not order Is Nothing AndAlso Not order.Confirmations Is Nothing Then
                     Dim iCount As Integer = 1
-                    Dim orderConfirmation As IOrderConfirmation
+                    Dim orderConfirmation As IOrder.IOrderConfirmation
                     Dim itemContent As New StringBuilder("")
                     Dim products As String
 

@@ -108,7 +108,7 @@ Public Class OrderManager
 
     Public Function SubmitSchedules(ByVal type1 As String, ByVal schedule1 As List(Of String), ByVal type2 As String, ByVal schedule2 As List(Of String)) As Boolean
         Try
-            OrderManagerProxy.SubmitSchedules(TrackingID, type1, schedule1, type2, schedule2)
+            Return OrderManagerProxy.SubmitSchedules(TrackingID, type1, schedule1, type2, schedule2)
         Catch ex As Exception
             Throw ex
         End Try

@@ -35,8 +35,9 @@ Public Class Site
         End Using
     End Function
 
-    ''' <summary>Runs the Shared function named (of the Jobs module) inside the hosted site.</summary>
+    ''' <summary>Runs the Shared function named (of a jobs module) inside the hosted site.</summary>
     Public Shared Function Run(ByVal job As String, ParamArray args() As Object) As Object
+        SyncLock GetType(Site)
         If _host Is Nothing Then
             Dim website As String = AppDomain.CurrentDomain.BaseDirectory
             Do Until File.Exists(Path.Combine(website, "website", "Web.config"))
@@ -54,8 +55,11 @@ Public Class Site
             File.Copy(GetType(Site).Assembly.Location, Path.Combine(copy, "bin", Path.GetFileName(GetType(Site).Assembly.Location)), True)
             ' Mono's System.Messaging (the error queue) works over RabbitMQ.
             Environment.SetEnvironmentVariable("MONO_MESSAGING_PROVIDER", "Mono.Messaging.RabbitMQ.RabbitMQMessagingProvider,Mono.Messaging.RabbitMQ")
+            ' The copy is not watched for changes (each watch takes one of the few inotify instances).
+            Environment.SetEnvironmentVariable("MONO_MANAGED_WATCHER", "disabled")
             _host = CType(ApplicationHost.CreateApplicationHost(GetType(Site), "/", copy), Site)
         End If
+        End SyncLock
         Return _host.Invoke(job, args)
     End Function
 
@@ -68,7 +72,8 @@ Public Class Site
             New SessionStateItemCollection, New HttpStaticObjectsCollection, 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False))
         HttpContext.Current = context
         Try
-            Return GetType(Jobs).GetMethod(job).Invoke(Nothing, args)
+            ' The jobs are the Shared functions of the test modules (Jobs, AccountJobs, ...).
+            Return GetType(Jobs).Assembly.GetTypes().Select(Function(t) t.GetMethod(job)).First(Function(m) m IsNot Nothing AndAlso m.IsStatic).Invoke(Nothing, args)
         Catch ex As Reflection.TargetInvocationException
             Throw New Exception(ex.InnerException.GetType.Name & ": " & ex.InnerException.Message)
         Finally

@@ -88,16 +88,16 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Public Sub ChannelLineupComesFromTheServiceabilityOfTheAddress()
+        Assert.Equal("Springfield Digital: 2,35,120", Site.Run("ChannelLineup", "12 Elm St", "62701"))
+    End Sub
+
+    <Fact>
     Public Sub WebConfigSettingsAreThoseOfTheRequestLocation()
         Dim location As String = "/" & Unique("page") & ".aspx"
         Arrange("INSERT INTO ADMIN.WebConfigSetting (REQUESTLOCATION, `KEY`, XMLDATA) VALUES (@p0, 'menu', '<menu/>')", location)
         Assert.Equal("menu=<menu/>", Site.Run("WebConfigSettings", location))
         Assert.Equal("", Site.Run("WebConfigSettings", "/nowhere.aspx"))
-    End Sub
-
-    <Fact>
-    Public Sub ChannelLineupOfAnAddress()
-        Assert.Equal("Springfield Digital: 2,35,120", Site.Run("ChannelLineup", "12 Elm St", "62701"))
     End Sub
 
     <Fact>

@@ -15,10 +15,13 @@ Public Enum Category
     Video = 8
     Voice = 9
     Telephony = 3
+    ' The order managers' names: Cable, HSD and Telephoney plans get install schedules of their own;
+    ' bundles (always UnSpecified) and offers not in the cart are NoAppointment.
     BasicCable = 1
     PremiumCable = 2
     Equipment = 3
-    NoAppointment = 15
-    Bundle = 13
+    NoAppointment = 4
+    ' The affiliate order manager reads its list of confirmations at this position: a bundle's is the first.
+    Bundle = 0
 End Enum
 End Namespace

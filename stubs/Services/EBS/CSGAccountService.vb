@@ -28,6 +28,7 @@ Namespace EBS
                     .PrimaryPhone = a.@Phone, .AddressLine1 = a.@Line1, .City = a.@City, .State = a.@State, .ZipCode = a.@Zip, .PIN = a.@Pin,
                     .CurrentAccountBalance = CDec(a.@Balance), .ConnectStatus = ConnectStatus.Connected, .MonetaryStatus = If(CDec(a.@Balance) > 0, MonetaryStatus.Working, MonetaryStatus.None),
                     .DelinquencyStatus = DelinquencyStatus.Not_Delinquent, .LinesOfBusiness = {New LineOfBusiness With {.Type = LineOfBusinessType.Video, .Status = LineOfBusinessStatus.Connected}},
+                    .BillingInfo = New BillingInfo With {.ThruDate = Date.Today.AddDays(20).ToString("yyyy-MM-dd")},
                     .BillToAddress = New AccountBillToAddress With {.AddressLine1 = a.@Line1, .City = a.@City, .State = a.@State, .ZipCode = a.@Zip}}).ToArray()}
         End Function
 

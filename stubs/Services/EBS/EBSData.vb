@@ -39,7 +39,7 @@ Namespace EBS
             Return r
         End Function
 
-        ''' <summary>The reason a card is declined (expired by its MMYY or MM/YYYY date, or not passing the Luhn check), or Nothing.</summary>
+        ''' <summary>The reason a card is declined (expired by its MMYY or MM/YYYY date, or a whole date, or not passing the Luhn check), or Nothing.</summary>
         Public Function CardDeclined(ByVal number As String, ByVal expiration As String) As String
             Dim digits As String = New String((If(number, "")).Where(AddressOf Char.IsDigit).ToArray())
             Dim sum As Integer = 0
@@ -49,6 +49,8 @@ Namespace EBS
                 sum += d
             Next
             If digits.Length < 12 OrElse sum Mod 10 <> 0 Then Return "Declined: invalid card number"
+            Dim given As Date
+            If Date.TryParse(expiration, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, given) Then expiration = given.ToString("MMyyyy")
             Dim e As String = New String((If(expiration, "")).Where(AddressOf Char.IsDigit).ToArray())
             If e.Length <> 4 AndAlso e.Length <> 6 Then Return "Declined: invalid expiration date"
             Dim year As Integer = If(e.Length = 4, 2000 + CInt(e.Substring(2)), CInt(e.Substring(2)))

@@ -37,8 +37,8 @@ Namespace EBS
             Dim issued As Date = New Date(Date.Today.Year, Date.Today.Month, 1)
             Return New GetAccountStatementsAllResponse With {.Result = EBSData.NewResult(Of Result)(ResultReturnCode.Success, "1 statement"),
                 .AccountStatementAllInfo = New AccountStatementAllResult With {.AccountId = a.@Id, .SiteId = r.IcomsHeaderInfo.SiteId, .CurrentBalanceLessTaxes = a.@Balance,
-                    .Statement = {New StatementAll With {.StatementCode = StatementCode.RegularStatement, .StatementDescription = "Regular statement", .LastStatementDate = issued.ToString("yyyy-MM-dd"),
-                        .BalanceLastStatement = a.@Balance, .TotalStatementAmount = a.@Balance, .StatementDueDate = issued.AddDays(20).ToString("yyyy-MM-dd"),
+                    .Statement = {New StatementAll With {.StatementCode = StatementCode.RegularStatement, .StatementDescription = "Regular statement", .LastStatementDate = issued.ToString("yyyyMMdd"),
+                        .BalanceLastStatement = a.@Balance, .TotalStatementAmount = a.@Balance, .StatementDueDate = issued.AddDays(20).ToString("yyyyMMdd"),
                         .MOP = New MOP With {.Description = "Paper bill", .BillHandlingCode = BillHandlingCode.Unspecified, .BillingDay = 1},
                         .Credit = New DebitCredit(), .Debit = New DebitCredit With {.TransMasterAmount = CDec(a.@Balance)}}}}}
         End Function

@@ -24,7 +24,7 @@ Namespace EBS
             If items.Count = 0 Then Return New GetLerg6ByNpaNxxResponse With {.Result = EBSData.NewResult(Of Result)(ResultReturnCode.NoDataFound, "No LERG block for " & r.NPA & "-" & r.NXX)}
             Return New GetLerg6ByNpaNxxResponse With {.Result = EBSData.NewResult(Of Result)(ResultReturnCode.Success, items.Count & " block(s)"),
                 .LergItems = items.Select(Function(l) New LergItem With {.NPA = CInt(l.@Npa), .NXX = CInt(l.@Nxx), .Lata = l.@Lata, .Lata_Name = l.@LataName, .OCN = l.@Ocn,
-                    .LOC_NAME = l.@Locality, .LOC_COUNTY = l.@County, .LOC_STATE = l.@State, .RC_ABBRE = l.@RateCenter, .LINE_FR = CInt(l.@LineFrom), .LINE_TO = CInt(l.@LineTo), .Status = "A"}).ToArray()}
+                    .LOC_NAME = l.@Locality, .LOC_COUNTY = l.@County, .LOC_STATE = l.@State, .RC_ABBRE = l.@RateCenter, .Portable = l.@Portable, .LINE_FR = CInt(l.@LineFrom), .LINE_TO = CInt(l.@LineTo), .Status = "A"}).ToArray()}
         End Function
     End Class
 End Namespace

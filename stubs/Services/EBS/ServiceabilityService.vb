@@ -9,7 +9,7 @@ Imports EBSServicesProvider.WSGetServiceability
 ''' calls through its WSGetServiceability proxy, with that proxy's types, namespace and SOAP action.
 ''' The location is the account or telephone number's address, or the address asked about; video
 ''' is available where a lineup of App_Data/ebs.xml serves the zip, data and telephony as that zip
-''' says; the accounts living at the address are its residents.
+''' says; the accounts living at the address are its residents (their city, state and billing system are the location's).
 ''' </summary>
 Namespace EBS
 
@@ -38,9 +38,10 @@ Namespace EBS
             Return New GetServiceabilityResponse With {.Result = EBSData.NewResult(Of Result)(ResultReturnCode.Success, lineup.@Name),
                 .ServiceabilityResult = {New GetServiceabilityResponseServiceabilityResult With {
                     .LocationAvailableServices = New GetServiceabilityResponseServiceabilityResultLocationAvailableServices With {.AddressLine1 = line1, .ZipCode = zip, .ZipCode4 = zip4,
-                        .FTA = lineup.@Fta, .Sys = lineup.@SystemCode, .Status = "Serviceable",
-                        .Service = {New GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService With {.Description = "Video", .Available = True},
-                                    New GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService With {.Description = "Data", .Available = CBool(z.@Data)},
+                        .City = residents.FirstOrDefault()?.@City, .State = residents.FirstOrDefault()?.@State,
+                        .FTA = lineup.@Fta, .Sys = lineup.@SystemCode, .BillingSystem = lineup.@SystemCode, .BillingProvider = If(residents.FirstOrDefault()?.@System, "CSG"), .Status = "Serviceable",
+                        .Service = {New GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService With {.Description = "Basic", .Available = True},
+                                    New GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService With {.Description = "HSD", .Available = CBool(z.@Data)},
                                     New GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService With {.Description = "Telephony", .Available = CBool(z.@Telephony)}}},
                     .LocationResidentServices = residents.Select(Function(a) New GetServiceabilityResponseServiceabilityResultLocationResidentServices With {
                         .AccountNumber = a.@Id, .FirstName = a.@First, .LastName = a.@Last, .TelephoneNumber = a.@Phone}).ToArray()}}}
