@@ -1,11 +1,64 @@
+Imports MySqlConnector
 Imports Xunit
 
-''' <summary>The catalog and order jobs of the web site library, through the WebSite application.</summary>
+''' <summary>The catalog and order jobs of the web site library, through the WebSite application, the
+''' gateway's offers (RalmeTec), content, support and EBS providers and the offers service's stand-in
+''' (zip 10001 gets plans 100, 200, 300 and bundle 400; 99999 gets nothing).</summary>
 Public Class CatalogOrderTests
 
     <Fact>
-    Public Sub CatalogOfAnAddress()
-        IO.File.WriteAllText("/tmp/p3/out.txt", CStr(Site.Run("AffiliateOrder", "10001", "1400", 200100)))
+    Public Sub CatalogOfAnAddressHasThePlansAndBundlesOffered()
+        Assert.Equal("2100 Digital Cable: 41101,499111|2200 Internet: 41201,41202|2300 Phone: 499311|1400 Triple Play: 2200,2100,2300", Site.Run("Catalog", "10001"))
+        Assert.Null(Site.Run("Catalog", "99999"))
+    End Sub
+
+    <Fact>
+    Public Sub CartIsEditedByTheRulesAndPersisted()
+        Dim street As String = Guid.NewGuid.ToString("N").Substring(0, 8) & " Oak St"
+        Dim steps() As String = CStr(Site.Run("EditCart", street)).Split("|"c)
+        Assert.Equal("2100+499111=49.99", steps(0))
+        Assert.Equal("2100+499102+41101+499111=62.98", steps(1))
+        ' HBO conflicts with Showtime (gateway BUSINESSRULES): choosing it drops Showtime.
+        Assert.Equal("2100+499101+41101+499111=65.98", steps(2))
+        Assert.Equal("=0.00", steps(3))
+        Assert.Equal("2100+499101+41101+499111,2200+499201+41201=105.96", steps(4))
+        Assert.Equal("2100+499101+41101+499111,2200+41202=110.94", steps(5))
+        Assert.Equal("499101,499102,499111,499201,41202,499311", steps(6))
+        Assert.Equal("=0.00", steps(7))
+        Using connection As New MySqlConnection(Gateway.Db), command As New MySqlCommand("SELECT GROUP_CONCAT(p.ID ORDER BY p.ID) FROM CONTENT.VISITOR v JOIN CONTENT.VISITOR_SERVICEPLAN p ON p.VISITOR_TABLE_ID = v.VISITOR_ID WHERE v.ADDRESS1 = @p0", connection)
+            command.Parameters.AddWithValue("@p0", street)
+            connection.Open()
+            Assert.Equal("100,200", command.ExecuteScalar())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OptionPagesGetTheirXml()
+        Assert.Equal("<ChooseOptions><Option id=""100"" /><Option id=""200"" /><Option id=""300"" /></ChooseOptions>|<BuildYourOwn><Service id=""100"" /><Service id=""200"" /><Service id=""300"" /></BuildYourOwn>|100,200,300", Site.Run("OptionPages"))
+    End Sub
+
+    <Fact>
+    Public Sub OrderIsSubmittedScheduledConfirmedAndMailed()
+        Dim email As String = Guid.NewGuid.ToString("N").Substring(0, 8) & "@mail.example"
+        Dim steps() As String = CStr(Site.Run("Order", "1400", "Ann", email)).Split("|"c)
+        Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
+        Assert.Equal({"True", "Type7 6", "True", "Type7=" & tomorrow & " 08:00", "Triple Play", "True", "=0.00"}, steps.Take(1).Concat(steps.Skip(2)))
+        Dim number As String = steps(1).Split("="c)(1)
+        Dim mail As String = IO.Directory.GetFiles(Gateway.MailFolder).Select(Function(f) IO.File.ReadAllText(f)).Single(Function(t) t.Contains("To: " & email))
+        Dim body As String = Text.Encoding.UTF8.GetString(Convert.FromBase64String(mail.Substring(mail.IndexOf(vbLf & vbLf)).Trim()))
+        Assert.Contains("Dear Ann Doe", body)
+        Assert.Contains("Confirmation number: " & number & ". Installation: " & tomorrow & " 08:00", body)
+    End Sub
+
+    <Fact>
+    Public Sub OrderTheServiceRefusesIsNotConfirmed()
+        ' The offers service refuses an order without the customer's name.
+        Assert.Equal("False", Site.Run("Order", "1400", "", "x@mail.example"))
+    End Sub
+
+    <Fact>
+    Public Sub AffiliateOrdersFromItsOwnCatalog()
+        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7 6|=0.00", Site.Run("AffiliateOrder", "1400", 200100))
     End Sub
 
 End Class

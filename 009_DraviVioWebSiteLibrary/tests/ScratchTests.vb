@@ -17,4 +17,7 @@ Public Class ScratchTests
         Dim r As Boolean = am.LocalizeByPhone(p)
         Return r & " " & am.GetAccount().Address.Street1 & "/" & am.GetAccount().Address.Street2 & "/" & String.Join(",", am.GetAccount().AvailableServices) & "/" & am.GetAddresses()?.Count
     End Function
+    Public Shared Function Culture(ByVal x As String) As String
+        Return CStr(Today.AddYears(2)) & " " & Globalization.CultureInfo.CurrentCulture.Name
+    End Function
 End Class
