@@ -126,7 +126,7 @@ case "$1" in
     rm -rf $RUN
     start
     status=0
-    dotnet test "$ROOT/BackEnd.slnx" --no-build -nologo || status=$?
+    dotnet test "$ROOT/BackEnd.slnx" --no-build -nologo -m:1 || status=$?
     stop
     exit $status ;;
   *) echo "usage: $0 install|build|start|stop|test" >&2; exit 2 ;;

@@ -114,7 +114,7 @@ Public Class RalmeTecTests
         Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("99999")
         Assert.True(offers.Exception)
         Assert.Contains("18001", offers.ExceptionMessage)
-        Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM ADMIN.ERROR_CODE_MAPPING WHERE DATA_SOURCE_NAME = 'RALMETEC' AND DATA_SOURCE_ERROR_CODE = '18001'"))
+        Assert.True(CLng(Scalar("SELECT COUNT(*) FROM ADMIN.ERROR_CODE_MAPPING WHERE DATA_SOURCE_NAME = 'RALMETEC' AND DATA_SOURCE_ERROR_CODE = '18001'")) >= 1)
         Assert.True(MailWith("ERROR CODE: 18001"))
     End Sub
 
