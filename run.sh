@@ -62,6 +62,7 @@ start() {
   (/usr/bin/python3 "$ROOT/stubs/ftp_server.py" $RUN/ftp 21 >$RUN/ftp.log 2>&1 & echo $! > $RUN/ftp.pid)
   wait_port 21
   # The error queue's host is this machine's name, which need not resolve to the loopback address.
+  service rabbitmq-server stop >/dev/null 2>&1 || true   # the one Debian's package may have started
   mkdir -p $RUN/rabbitmq && echo "loopback_users = none" > $RUN/rabbitmq/rabbitmq.conf
   (HOME=$RUN/rabbitmq RABBITMQ_MNESIA_BASE=$RUN/rabbitmq/mnesia RABBITMQ_LOG_BASE=$RUN/rabbitmq/log \
    RABBITMQ_NODENAME=rabbit@localhost RABBITMQ_CONFIG_FILE=$RUN/rabbitmq/rabbitmq \

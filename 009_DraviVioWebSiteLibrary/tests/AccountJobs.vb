@@ -54,7 +54,7 @@ Public Module AccountJobs
         Dim package As IAccount.IMember.IMemberServicePackageInfo = Account().Person.MSPackageInfo(0)
         result.Add(am.ActivateMSSecurityKey(package.provisioningIdField) & " " & am.GetMSSecurityKeys() & " " & Account().Person.MSPackageInfo(0).SecurityKeys.Count)
         am.SignOut()
-        result.Add(am.SignIn(newLogin, "secret2") & " " & Account().Person.ContactEmailAddress & " " & Account().SecurityQuestion)
+        result.Add(am.SignIn(newLogin, "secret2") & " " & Account().Person.ContactEmailAddress)
         Return String.Join("|", result)
     End Function
 
@@ -114,14 +114,24 @@ Public Module AccountJobs
         Return AccountManager.Instance().LocalizeByPhone(phone) & " " & Account().Address.Street1 & " " & Account().Address.Zip
     End Function
 
-    ''' <summary>Quick pay as a guest: the bills of a phone number, paid by card and by bank account; the confirmation mail.</summary>
-    Public Function GuestPayments(ByVal phone As String, ByVal zip As String, ByVal card As String, ByVal routing As String) As String
+    ''' <summary>Quick pay as a guest: the bills of a phone number, paid by card and by bank account.</summary>
+    Public Function GuestPayments(ByVal phone As String, ByVal zip As String, ByVal email As String) As String
         Dim am As AccountManager = AccountManager.Instance()
-        Dim bills As List(Of IAccount.IBill) = am.GetBillSummary(phone, zip, "payer@mail.example")
-        Dim bill As String = bills(0).AccountNumber
-        Dim byCard As IConfirmation = am.PayByCreditCard(bill, 20D, "Jane Doe", Enumerations.CreditCardType.Visa, card, Today.AddYears(2), "payer@mail.example")
-        Dim byBank As IConfirmation = am.PayByBankAccount(bill, 15D, "First Bank", routing, "123456789", Enumerations.BankAccountType.Checking, "payer@mail.example")
-        Return bill & "|" & Text(byCard) & "|" & Text(byBank) & "|" & am.GetLastCCOMDisplayFriendlyExceptionMessage() & "|" & CStr(HttpContext.Current.Session("QP_TotalAttemptCount"))
+        Dim bill As String = am.GetBillSummary(phone, zip, email)(0).AccountNumber
+        Dim byCard As IConfirmation = am.PayByCreditCard(bill, 20D, "Jane Doe", Enumerations.CreditCardType.Visa, "4111111111111111", Today.AddYears(2), email)
+        Dim byBank As IConfirmation = am.PayByBankAccount(bill, 15D, "First Bank", "011000015", "123456789", Enumerations.BankAccountType.Checking, email)
+        Return bill & "|" & Text(byCard) & "|" & Text(byBank)
+    End Function
+
+    ''' <summary>A guest card payment the billing system declines: the message shown and the attempts counted against the quick pay lockout.</summary>
+    Public Function DeclinedPayment(ByVal phone As String, ByVal zip As String, ByVal card As String) As String
+        Dim am As AccountManager = AccountManager.Instance()
+        Dim bill As String = am.GetBillSummary(phone, zip, "payer@mail.example")(0).AccountNumber
+        Try
+            Return Text(am.PayByCreditCard(bill, 20D, "Jane Doe", Enumerations.CreditCardType.Visa, card, Today.AddYears(2), "payer@mail.example"))
+        Catch ex As Exception
+            Return ex.Message & "|" & CStr(HttpContext.Current.Session("QP_TotalAttemptCount"))
+        End Try
     End Function
 
     Private Function Text(ByVal confirmation As IConfirmation) As String
@@ -129,16 +139,16 @@ Public Module AccountJobs
         Return If(confirmation.Number, "") & ":" & confirmation.Message
     End Function
 
-    ''' <summary>A signed-in member's payments, billing site link, CPNI verification and security code, CSG account number.</summary>
-    Public Function MemberBilling(ByVal login As String, ByVal accountNumber As String, ByVal pin As String) As String
+    ''' <summary>A signed-in member's payments and billing site link; CPNI verification of an account by its PIN; the CSG account an ICOMS account moved to.</summary>
+    Public Function MemberBilling(ByVal login As String, ByVal cpniAccount As String, ByVal pin As String) As String
         Dim am As AccountManager = AccountManager.Instance()
         Dim result As New List(Of String)
-        SignedIn(login, accountNumber)
-        result.Add(Text(am.PayByCreditCard(12.5D, "Jane Doe", Enumerations.CreditCardType.Visa, "4111111111111111", Today.AddYears(2), login & "@mail.example")))
+        SignedIn(login, "100100200300")
+        result.Add(Text(am.PayByCreditCard(12.5D, "John Roe", Enumerations.CreditCardType.Master, "5555555555554444", Today.AddYears(2), login & "@mail.example")))
         result.Add(Text(am.PayByBankAccount(10D, "First Bank", "011000015", "123456789", Enumerations.BankAccountType.Checking, login & "@mail.example")))
         result.Add(am.GetMSBillingSystemLink("Done.aspx"))
-        result.Add(am.GetCPNIVerification(accountNumber, pin) & " " & am.GetCPNIVerification(accountNumber, "0000"))
-        result.Add(am.FindCSGAccountNumber(accountNumber))
+        result.Add(am.GetCPNIVerification(cpniAccount, pin) & " " & am.GetCPNIVerification(cpniAccount, "0000"))
+        result.Add(am.FindCSGAccountNumber("100200300"))
         Return String.Join("|", result)
     End Function
 

@@ -8,7 +8,7 @@ Imports EBSServicesProvider.WS_Customer
 ''' Stand-in for the CSG customer service (CustomerService) that 007_EBSServicesProvider calls
 ''' through its WS_Customer proxy, with that proxy's types, namespace and SOAP actions. A plain
 ''' stand-in: the customer of the CSG accounts of App_Data/ebs.xml, and its custom fields, which
-''' UpdateCustomField sets in memory.
+''' UpdateCustomField sets in memory (field 4 is the customer's security code).
 ''' </summary>
 Namespace EBS
 
@@ -17,6 +17,9 @@ Namespace EBS
         Inherits WebService
 
         Public Const Ns As String = "http://billing-provider.example/enterprise/billing/csg/customers"
+
+        ''' <summary>The custom field holding the customer's CPNI security code.</summary>
+        Private Const SecurityCodeField As String = "4"
 
         Private Shared Function Fields(ByVal customerId As String) As customField()
             SyncLock EBSData.CustomFields
@@ -33,6 +36,7 @@ Namespace EBS
                 .Name = New nameA With {.Items = {a.@First, a.@Last}, .ItemsElementName = {ItemsChoiceType.FirstName, ItemsChoiceType.LastName}},
                 .Phone = New phoneUpdate With {.Home = a.@Phone}, .Address = New address With {.Line1 = a.@Line1, .City = a.@City, .State = a.@State, .PostalCode = a.@Zip},
                 .Balance = New GetCustomerResponseBalance With {.Current = CDec(a.@Balance)}, .CustomField = Fields(a.@CustomerId),
+                .SecurityCode = Fields(a.@CustomerId).Where(Function(f) f.Index = SecurityCodeField).Select(Function(f) f.Value).FirstOrDefault(),
                 .AccountCount = CStr(EBSData.Data().<Account>.Count(Function(x) x.@CustomerId = a.@CustomerId))}
         End Function
 
