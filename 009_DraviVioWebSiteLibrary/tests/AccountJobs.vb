@@ -139,6 +139,12 @@ Public Module AccountJobs
         Return If(confirmation.Number, "") & ":" & confirmation.Message
     End Function
 
+    ''' <summary>The serviceability of a signed-in member's address.</summary>
+    Public Function MemberServiceability(ByVal login As String, ByVal accountNumber As String) As String
+        SignedIn(login, accountNumber)
+        Return AccountManager.Instance().MyAccount_GetServiceability() & " " & Account().Address.Street1 & " " & String.Join(",", Account().AvailableServices)
+    End Function
+
     ''' <summary>A signed-in member's payments and billing site link; CPNI verification of an account by its PIN; the CSG account an ICOMS account moved to.</summary>
     Public Function MemberBilling(ByVal login As String, ByVal cpniAccount As String, ByVal pin As String) As String
         Dim am As AccountManager = AccountManager.Instance()

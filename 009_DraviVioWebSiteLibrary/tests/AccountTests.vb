@@ -80,6 +80,15 @@ Public Class AccountTests
         Assert.Equal("True False", member(3))
         Assert.Equal("8000123", member(4))
         Assert.Equal({"True", "4455"}, Run("CPNISecurityCode", "8155100010001234", "C8155100", "4455"))
+        Dim icoms() As String = Run("GuestPayments", "2175550122", "62702", email)
+        Assert.Equal("10010040050011", icoms(0)) ' an ICOMS guest: site, account and statement code
+        Assert.EndsWith(":Approved 20.00", icoms(1))
+        Assert.Equal("1:Success", icoms(2))
+    End Sub
+
+    <Fact>
+    Public Sub SignedInMemberIsServiceable()
+        Assert.Equal("True 7 Pine Rd Basic,HSD", CStr(Site.Run("MemberServiceability", Unique("mary"), "1001004005000101")))
     End Sub
 
     <Fact>

@@ -27,7 +27,9 @@ Namespace EBS
                 Dim address As ServiceabilityCriteriaAddress = c.Item
                 line1 = address.AddressLine1 : zip = address.ZipCode : zip4 = address.ZipCode4
             Else
-                Dim a As XElement = EBSData.AccountBy(If(c.ItemElementName = ItemChoiceType.AccountNumber, "Id", "Phone"), CStr(c.Item))
+                Dim a As XElement = If(c.ItemElementName = ItemChoiceType.AccountNumber,
+                    EBSData.Data().<Account>.FirstOrDefault(Function(x) Number(x) = CStr(c.Item) OrElse (x.@System = "ICOMS" AndAlso CStr(c.Item).StartsWith(Number(x)))),
+                    EBSData.AccountBy("Phone", CStr(c.Item)))
                 If a Is Nothing Then Return New GetServiceabilityResponse With {.Result = EBSData.NewResult(Of Result)(ResultReturnCode.NoDataFound, "No location for " & CStr(c.Item))}
                 line1 = a.@Line1 : zip = a.@Zip : zip4 = a.@Zip4
             End If
@@ -44,7 +46,12 @@ Namespace EBS
                                     New GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService With {.Description = "HSD", .Available = CBool(z.@Data)},
                                     New GetServiceabilityResponseServiceabilityResultLocationAvailableServicesService With {.Description = "Telephony", .Available = CBool(z.@Telephony)}}},
                     .LocationResidentServices = residents.Select(Function(a) New GetServiceabilityResponseServiceabilityResultLocationResidentServices With {
-                        .AccountNumber = a.@Id, .FirstName = a.@First, .LastName = a.@Last, .TelephoneNumber = a.@Phone}).ToArray()}}}
+                        .AccountNumber = Number(a), .FirstName = a.@First, .LastName = a.@Last, .TelephoneNumber = a.@Phone}).ToArray()}}}
+        End Function
+
+        ''' <summary>The account number the location knows: an ICOMS account's is its site code followed by its ICOMS number (longer numbers add bill and customer type codes).</summary>
+        Private Shared Function Number(ByVal a As XElement) As String
+            Return If(a.@System = "ICOMS", a.@Site.Replace("Site", "") & a.@Id, a.@Id)
         End Function
     End Class
 End Namespace
