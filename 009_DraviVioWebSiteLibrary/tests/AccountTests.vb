@@ -1,5 +1,4 @@
 Imports System.IO
-Imports MySqlConnector
 Imports Xunit
 
 ''' <summary>The account jobs of the web site library, through the WebSite application, with the member
@@ -53,12 +52,8 @@ Public Class AccountTests
 
     <Fact>
     Public Sub VisitorIsLocatedByAddressAndByPhone()
-        Using connection As New MySqlConnection(Gateway.Db), command As New MySqlCommand(
-            "INSERT INTO CONTENT.AREA VALUES (9062, 1, 'Springfield') ON DUPLICATE KEY UPDATE AREA_NAME = 'Springfield';" &
-            "INSERT INTO CONTENT.ZIPCODE VALUES ('62701', 9062) ON DUPLICATE KEY UPDATE AREA_ID = 9062;", connection)
-            connection.Open()
-            command.ExecuteNonQuery()
-        End Using
+        MariaDb.Scalar("INSERT INTO CONTENT.AREA VALUES (9062, 1, 'Springfield') ON DUPLICATE KEY UPDATE AREA_NAME = 'Springfield';" &
+            "INSERT INTO CONTENT.ZIPCODE VALUES ('62701', 9062) ON DUPLICATE KEY UPDATE AREA_ID = 9062;")
         Assert.Equal({"True 9062@Springfield", "12 Elm St 62701", "True", "Basic,HSD,Telephony", "PO Box 7"}, Run("Locate", "12 Elm St", "62701"))
         Assert.Equal({"True 9 Oak Ave 62702"}, Run("LocateByPhone", "2175550111"))
     End Sub

@@ -1,4 +1,3 @@
-Imports MySqlConnector
 Imports Xunit
 
 ''' <summary>The catalog and order jobs of the web site library, through the WebSite application, the
@@ -25,11 +24,7 @@ Public Class CatalogOrderTests
         Assert.Equal("2100+499101+41101+499111,2200+41202=110.94", steps(5))
         Assert.Equal("499101,499102,499111,499201,41202,499311", steps(6))
         Assert.Equal("=0.00", steps(7))
-        Using connection As New MySqlConnection(Gateway.Db), command As New MySqlCommand("SELECT GROUP_CONCAT(p.ID ORDER BY p.ID) FROM CONTENT.VISITOR v JOIN CONTENT.VISITOR_SERVICEPLAN p ON p.VISITOR_TABLE_ID = v.VISITOR_ID WHERE v.ADDRESS1 = @p0", connection)
-            command.Parameters.AddWithValue("@p0", street)
-            connection.Open()
-            Assert.Equal("100,200", command.ExecuteScalar())
-        End Using
+        Assert.Equal("100,200", MariaDb.Scalar("SELECT GROUP_CONCAT(p.ID ORDER BY p.ID) FROM CONTENT.VISITOR v JOIN CONTENT.VISITOR_SERVICEPLAN p ON p.VISITOR_TABLE_ID = v.VISITOR_ID WHERE v.ADDRESS1 = @p0", street))
     End Sub
 
     <Fact>

@@ -1,19 +1,12 @@
 Imports System.Messaging
 Imports System.Net
-Imports MySqlConnector
 Imports Xunit
 
 ''' <summary>The web site library's jobs, through the WebSite application.</summary>
 Public Class SiteTests
 
     Private Shared Function Arrange(ByVal sql As String, ParamArray values() As Object) As Integer
-        Using connection As New MySqlConnection(Gateway.Db), command As New MySqlCommand(sql & "; SELECT LAST_INSERT_ID();", connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            connection.Open()
-            Return CInt(command.ExecuteScalar())
-        End Using
+        Return CInt(MariaDb.Scalar(sql & "; SELECT LAST_INSERT_ID();", values))
     End Function
 
     Private Shared Function Unique(ByVal prefix As String) As String

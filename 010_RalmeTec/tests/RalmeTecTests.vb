@@ -1,6 +1,5 @@
 Imports DraviVio.CommonEntities.Library
 Imports DraviVio.CommonEntities.Library.EntityWELRAVIOServices
-Imports MySqlConnector
 Imports Xunit
 
 ''' <summary>
@@ -11,11 +10,6 @@ Imports Xunit
 Public Class RalmeTecTests
 
     Private Shared ReadOnly RalmeTec As IRalmeTec = Gateway.Provider(Of IRalmeTec)("RalmeTec")
-
-    Shared Sub New()
-        ' Mono's remoting client keeps its HTTP connections, so more than two calls need more than the default two.
-        System.Net.ServicePointManager.DefaultConnectionLimit = 100
-    End Sub
 
     Private Shared Function QueryOffers(ByVal zip As String) As WELRAVIOQueryOffersResponse
         Return CType(RalmeTec.QueryOffers(New WELRAVIOQueryOffersRequest(New Address("1 Main St", "", "New York", "NY", zip), Nothing, 118700)), WELRAVIOQueryOffersResponse)
@@ -28,15 +22,6 @@ Public Class RalmeTecTests
             "ann@mail.example", "", Nothing, New Address("1 Main St", "", "New York", "NY", "10001"), "", offers.TrackingID, offers.MSOID, "1", 0, False, Nothing)), WELRAVIOSubmitOrderResponse)
     End Function
 
-    Private Shared Function Scalar(ByVal sql As String, ParamArray values() As Object) As Object
-        Using connection As New MySqlConnection(Gateway.Db), command As New MySqlCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            connection.Open()
-            Return command.ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Function MailWith(ByVal text As String) As Boolean
         Return IO.Directory.GetFiles(Gateway.MailFolder).Any(Function(f) IO.File.ReadAllText(f).Contains(text))
@@ -65,7 +50,7 @@ Public Class RalmeTecTests
         Dim confirmation As ConfirmationType = SubmitOrder(offers, "100").Confirmation.Single()
         Assert.Equal("100", confirmation.OfferID)
         Assert.Equal(6, confirmation.InstallWindow.Count)
-        Assert.Equal("101", Scalar("SELECT i.CHOICEID FROM `ORDER`.`ORDER` o JOIN `ORDER`.OFFERORDER f ON f.ORDER_TABLE_ID = o.ID " &
+        Assert.Equal("101", MariaDb.Scalar("SELECT i.CHOICEID FROM `ORDER`.`ORDER` o JOIN `ORDER`.OFFERORDER f ON f.ORDER_TABLE_ID = o.ID " &
             "JOIN `ORDER`.CUSTOMIZATION c ON c.OFFERORDER_TABLE_ID = f.ID JOIN `ORDER`.ITEM i ON i.CUSTOMIZATION_TABLE_ID = c.ID WHERE o.TRACKINGID = @p0 AND c.CUSTOMIZATIONID = '1101'", offers.TrackingID))
     End Sub
 
@@ -114,7 +99,7 @@ Public Class RalmeTecTests
         Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("99999")
         Assert.True(offers.Exception)
         Assert.Contains("18001", offers.ExceptionMessage)
-        Assert.True(CLng(Scalar("SELECT COUNT(*) FROM ADMIN.ERROR_CODE_MAPPING WHERE DATA_SOURCE_NAME = 'RALMETEC' AND DATA_SOURCE_ERROR_CODE = '18001'")) >= 1)
+        Assert.True(CLng(MariaDb.Scalar("SELECT COUNT(*) FROM ADMIN.ERROR_CODE_MAPPING WHERE DATA_SOURCE_NAME = 'RALMETEC' AND DATA_SOURCE_ERROR_CODE = '18001'")) >= 1)
         Assert.True(MailWith("ERROR CODE: 18001"))
     End Sub
 

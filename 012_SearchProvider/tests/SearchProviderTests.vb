@@ -1,5 +1,4 @@
 Imports DraviVio.CommonEntities.Library
-Imports MySqlConnector
 Imports Xunit
 
 ''' <summary>
@@ -11,32 +10,10 @@ Public Class SearchProviderTests
         Return Gateway.Provider(Of ISearchProvider)("SearchProvider")
     End Function
 
-    Private Shared Sub Run(ByVal sql As String, ParamArray values() As Object)
-        Using connection As New MySqlConnection(Gateway.Db)
-            connection.Open()
-            Using command As New MySqlCommand(sql, connection)
-                For i As Integer = 0 To values.Length - 1
-                    command.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String, ByVal value As Object) As Object
-        Using connection As New MySqlConnection(Gateway.Db)
-            connection.Open()
-            Using command As New MySqlCommand(sql, connection)
-                command.Parameters.AddWithValue("@p0", value)
-                Return command.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     <Fact>
     Public Sub SupportSearchFindsTheDocumentsWithTheirLinksAndTypes()
         Dim word As String = "zq" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Run("INSERT INTO SUPPORT.HtmlDocument (TITLE, SUMMARY, HTML, KEYWORDS, BINARYDOCUMENTMIMETYPE) VALUES (@p0, 'Setting up', '<p>Steps</p>', 'modem', NULL), ('Manual', @p1, NULL, NULL, 'application/pdf')",
+        MariaDb.Scalar("INSERT INTO SUPPORT.HtmlDocument (TITLE, SUMMARY, HTML, KEYWORDS, BINARYDOCUMENTMIMETYPE) VALUES (@p0, 'Setting up', '<p>Steps</p>', 'modem', NULL), ('Manual', @p1, NULL, NULL, 'application/pdf')",
             "Modem " & word, "The " & word & " manual")
 
         Dim response As EntitySearch.SearchSupportResponse = CType(Search().SearchSupport(word), EntitySearch.SearchSupportResponse)
@@ -72,7 +49,7 @@ Public Class SearchProviderTests
         Dim request As New EntitySearch.RegisterForUpdatesRequest("Lee", "Ann", "1 Main St", "", "Atlanta", "GA", "30301", "4045550100", "ann@example.com", tracking)
 
         Assert.True(Search().RegisterForUpdates(request))
-        Assert.Equal("ann@example.com", Scalar("SELECT Email FROM CUSTOMER.REGISTRATION WHERE TrackingID = @p0", tracking))
+        Assert.Equal("ann@example.com", MariaDb.Scalar("SELECT Email FROM CUSTOMER.REGISTRATION WHERE TrackingID = @p0", tracking))
         Assert.False(Search().RegisterForUpdates(Nothing))
     End Sub
 End Class

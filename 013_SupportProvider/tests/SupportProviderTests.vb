@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Text
 Imports DraviVio.CommonEntities.Library
-Imports MySqlConnector
 Imports Xunit
 
 Public Class SupportProviderTests
@@ -81,12 +80,7 @@ Public Class SupportProviderTests
         Dim id As Integer = NewDocument(1, "Rated", "c")
         Dim request As New EntitySupport.AddDocumentCommentsRequest With {.DocumentID = id, .Helpful = True, .Rating = 4, .Comments = " Clear steps "}
         Support.AddDocumentComments(request, 99)
-        Using db As New MySqlConnection(Gateway.Db)
-            db.Open()
-            Dim cmd As New MySqlCommand("SELECT Comments FROM SUPPORT.DocumentComment WHERE DocumentID = @id AND Rating = 4 AND Helpful = 1", db)
-            cmd.Parameters.AddWithValue("@id", id)
-            Assert.Equal("Clear steps", cmd.ExecuteScalar())
-        End Using
+        Assert.Equal("Clear steps", MariaDb.Scalar("SELECT Comments FROM SUPPORT.DocumentComment WHERE DocumentID = @p0 AND Rating = 4 AND Helpful = 1", id))
     End Sub
 
     <Fact>
