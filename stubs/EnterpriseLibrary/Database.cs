@@ -2,6 +2,8 @@
 // NuGet does not serve. It holds only the members the parts call and hands the work on to
 // MySqlConnector against MariaDB, where each SQL Server schema is a database of its own.
 using System;
+using System.Collections.Concurrent;
+using System.Collections.Generic;
 using System.Configuration;
 using System.Data;
 using System.Data.Common;
@@ -110,18 +112,28 @@ namespace Microsoft.Practices.EnterpriseLibrary.Data
       return connection;
     }
 
+    // Input parameter names of each procedure, read once.
+    static readonly ConcurrentDictionary<string, List<string>> inputParameters = new ConcurrentDictionary<string, List<string>>(StringComparer.OrdinalIgnoreCase);
+
     // SQL Server lets a call leave out a procedure parameter that has a default; MariaDB needs
     // every one. The procedure's input parameters the command leaves out are sent as NULL.
     static void AddOmittedParameters(MySqlConnection connection, MySqlCommand command)
     {
-      string[] name = command.CommandText.Replace("`", "").Split('.');
-      MySqlCommand query = new MySqlCommand("SELECT PARAMETER_NAME FROM information_schema.PARAMETERS WHERE SPECIFIC_SCHEMA = @schema AND SPECIFIC_NAME = @name AND PARAMETER_MODE = 'IN' AND ROUTINE_TYPE = 'PROCEDURE'", connection);
-      query.Parameters.AddWithValue("@schema", name.Length > 1 ? name[0] : connection.Database);
-      query.Parameters.AddWithValue("@name", name[name.Length - 1]);
-      using (MySqlDataReader reader = query.ExecuteReader())
-        while (reader.Read())
-          if (!command.Parameters.Contains("@" + reader.GetString(0)))
-            command.Parameters.AddWithValue("@" + reader.GetString(0), DBNull.Value);
+      List<string> names = inputParameters.GetOrAdd(command.CommandText, procedure =>
+      {
+        string[] name = procedure.Replace("`", "").Split('.');
+        MySqlCommand query = new MySqlCommand("SELECT PARAMETER_NAME FROM information_schema.PARAMETERS WHERE SPECIFIC_SCHEMA = @schema AND SPECIFIC_NAME = @name AND PARAMETER_MODE = 'IN' AND ROUTINE_TYPE = 'PROCEDURE'", connection);
+        query.Parameters.AddWithValue("@schema", name.Length > 1 ? name[0] : connection.Database);
+        query.Parameters.AddWithValue("@name", name[name.Length - 1]);
+        List<string> read = new List<string>();
+        using (MySqlDataReader reader = query.ExecuteReader())
+          while (reader.Read())
+            read.Add("@" + reader.GetString(0));
+        return read;
+      });
+      foreach (string name in names)
+        if (!command.Parameters.Contains(name))
+          command.Parameters.AddWithValue(name, DBNull.Value);
     }
   }
 }
