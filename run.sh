@@ -72,7 +72,6 @@ start() {
   local servers=""
   for app in $APPS; do
     IFS=: read name port fcgi dir <<< "$app"
-    [ -f "$dir/Web.config" ] || continue
     (cd "$dir" && fastcgi-mono-server4 /applications=/:"$dir" /socket=tcp:127.0.0.1:$fcgi \
        /logfile=$RUN/$name.log /printlog=false >$RUN/$name.out 2>&1 & echo $! > $RUN/$name.pid)
     servers="$servers
@@ -93,7 +92,6 @@ CONF
   nginx -c $RUN/nginx.conf
   for app in $APPS; do
     IFS=: read name port fcgi dir <<< "$app"
-    [ -f "$dir/Web.config" ] || continue
     wait_port $fcgi
     # The first request starts the application (Application_Start); wait for it.
     curl -s -o /dev/null -m 300 "http://127.0.0.1:$port/" || true
