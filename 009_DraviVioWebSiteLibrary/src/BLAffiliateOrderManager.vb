@@ -743,14 +743,14 @@ Public Class BLAffiliateOrderManager
             Dim offers As New List(Of EntityWELRAVIOServices.OfferOrderTypeWELRAVIOScheduleInstall)
             Dim itemsChoice As List(Of EntityWELRAVIOServices.ItemsChoiceType)
             Dim offer As EntityWELRAVIOServices.OfferOrderTypeWELRAVIOScheduleInstall
-            Dim confirms As List(Of BLOrderConfirmation)
+            Dim confirms As List(Of BLAffiliateOrderConfirmation)
 
 
             ' A schedule is sent only when both its type and its slot list are present. Either one
             ' missing skips that schedule entirely.
             If Not schedule1 Is Nothing AndAlso Not type1 Is Nothing Then
                 confirms = IdentifyConfirmations(type1)
-                For Each confirm As BLOrderConfirmation In confirms
+                For Each confirm As BLAffiliateOrderConfirmation In confirms
 
                     itemsChoice = New List(Of EntityWELRAVIOServices.ItemsChoiceType)
 
@@ -773,7 +773,7 @@ Public Class BLAffiliateOrderManager
 
             If Not schedule2 Is Nothing AndAlso Not type2 Is Nothing Then
                 confirms = IdentifyConfirmations(type2)
-                For Each confirm As BLOrderConfirmation In confirms
+                For Each confirm As BLAffiliateOrderConfirmation In confirms
 
                     itemsChoice = New List(Of EntityWELRAVIOServices.ItemsChoiceType)
 
@@ -806,8 +806,8 @@ Public Class BLAffiliateOrderManager
 
     End Function
 
-    Public Function IdentifyConfirmations(ByVal type As String) As List(Of BLOrderConfirmation)
-        Dim confirms As New List(Of BLOrderConfirmation)
+    Public Function IdentifyConfirmations(ByVal type As String) As List(Of BLAffiliateOrderConfirmation)
+        Dim confirms As New List(Of BLAffiliateOrderConfirmation)
 
         ' The type arrives as an enum name in text, such as "Internet". Any text that matches no
         ' case falls to Else and takes the Category.Bundle position.
@@ -817,30 +817,30 @@ Public Class BLAffiliateOrderManager
                 ' The order must hold each confirmation at the position that equals its
                 ' ScheduleType or Category value. A ScheduleType and a Category with the same
                 ' number refer to the same entry.
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Internet), BLOrderConfirmation))
+                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Internet), BLAffiliateOrderConfirmation))
 
             Case Enumerations.ScheduleType.Phone.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Phone), BLOrderConfirmation))
+                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Phone), BLAffiliateOrderConfirmation))
 
             Case Enumerations.ScheduleType.Television.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Television), BLOrderConfirmation))
+                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Television), BLAffiliateOrderConfirmation))
 
             ' Internet and television together yield two confirmations, one at each service
             ' position. Internet with phone, and television with phone, yield only the bundle
             ' entry.
             Case Enumerations.ScheduleType.InternetAndTelevision.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Internet), BLOrderConfirmation)) 'Bundle
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Television), BLOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Internet), BLAffiliateOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Television), BLAffiliateOrderConfirmation)) 'Bundle
 
             Case Enumerations.ScheduleType.InternetAndPhone.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
 
             Case Enumerations.ScheduleType.TelevisionAndPhone.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
 
             Case Else
 
-                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
 
         End Select
 
@@ -850,7 +850,7 @@ Public Class BLAffiliateOrderManager
     Private Sub PopulateAppointments(ByVal pResponse As EntityWELRAVIOServices.WELRAVIOScheduleInstallResponse)
         Dim accountmanagerObj As New BLAccountManager(Session("AccountManager"))
         Dim accountobj As BLAccount = accountmanagerObj.account
-        Dim appointment As BLInstallation
+        Dim appointment As BLAffiliateInstallation
         Dim schedule As IAffiliateOrder.IAffiliateScheduleWindow
         Dim category As Enumerations.Category
 
@@ -884,23 +884,23 @@ Public Class BLAffiliateOrderManager
                     If catalogManagerObj.ProductCatalog.Cart.CartItems.ContainsKey(String.Concat(CStr(Enumerations.ItemType.ServicePlan), .OfferID)) Then
                         category = CType(catalogManagerObj.ProductCatalog.Cart, BLShoppingCart).GetCartItemCategory(String.Concat(CStr(Enumerations.ItemType.ServicePlan), .OfferID))
                     ElseIf catalogManagerObj.ProductCatalog.Cart.CartItems.ContainsKey(String.Concat(CStr(Enumerations.ItemType.Bundle), .OfferID)) Then
-                        category = CType(catalogManagerObj.ProductCatalog.Cart, BLShoppingCart).GetCartItemCategory(String.Concat(CStr(Enumerations.ItemType.Bundle), .OfferID))
+                        category = Enumerations.Category.Bundle
                     End If
 
                     ' The category is a Category value and is used as a list position, the same
                     ' rule as in IdentifyConfirmations. When the offer ID matches neither a
                     ' service plan key nor a bundle key, category keeps the value from the
                     ' previous confirmation.
-                    appointment = CType(order.Confirmations(category).Appointment, BLInstallation)
+                    appointment = CType(order.Confirmations(category).Appointment, BLAffiliateInstallation)
 
                     'Get iAffiliate schedule
                     schedule = order.Confirmations(category).Schedules.ScheduleWindow(.InstallWindowID)
 
                     'Load confirmNumber and Type into the order object
-                    appointment = New BLInstallation(.InstallWindowID, .InstallConfirmationID, _
+                    appointment = New BLAffiliateInstallation(.InstallWindowID, .InstallConfirmationID, _
                         .FollowUpMessage, schedule.ScheduleDate, schedule.StartTime, schedule.EndTime)
 
-                    CType(order.Confirmations(category), BLOrderConfirmation).Appointment = appointment
+                    CType(order.Confirmations(category), BLAffiliateOrderConfirmation).Appointment = appointment
 
                 End With
 

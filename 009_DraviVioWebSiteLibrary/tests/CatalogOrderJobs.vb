@@ -112,6 +112,13 @@ Public Module CatalogOrderJobs
         steps.Add(CStr(om.SubmitOrder()))
         Dim confirmation As IAffiliateOrder.IAffiliateOrderConfirmation = om.GetOrderConfirmations().Single()
         steps.Add(confirmation.ConfirmationCategory.ToString() & " " & confirmation.Schedules.Type.ToString() & " " & confirmation.Schedules.ScheduleWindow.Count)
+        steps.Add(CStr(om.SubmitSchedules(confirmation.Schedules.Type.ToString(), New List(Of String) From {confirmation.Schedules.ScheduleWindow.Keys.First()}, Nothing, Nothing)))
+        Dim appointments As Dictionary(Of Enumerations.ScheduleType, IAffiliateOrder.IAffiliateAppointment) = Nothing
+        om.GetAppointments(appointments)
+        steps.Add(String.Join(",", appointments.Select(Function(a) a.Key.ToString() & "=" & a.Value.InstallDate & " " & a.Value.StartTime)))
+        Dim info As Dictionary(Of String, IConfirmation) = Nothing
+        om.GetConfirmationInfo(info)
+        steps.Add(String.Join(",", info.Keys))
         om.ClearShoppingCart()
         steps.Add(Cart(AffliateCatalogManager.Instance().GetCatalog().Cart))
         Return String.Join("|", steps)

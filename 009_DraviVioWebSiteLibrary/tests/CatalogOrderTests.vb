@@ -46,6 +46,13 @@ Public Class CatalogOrderTests
     End Sub
 
     <Fact>
+    Public Sub PlanOrderedAloneIsScheduledByItsCategory()
+        Dim steps() As String = CStr(Site.Run("Order", "2200", "Ann", "plan@mail.example")).Split("|"c)
+        Assert.StartsWith("HSD=", steps(1))
+        Assert.Equal("Internet=" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 08:00", steps(4))
+    End Sub
+
+    <Fact>
     Public Sub OrderTheServiceRefusesIsNotConfirmed()
         ' The offers service refuses an order without the customer's name.
         Assert.Equal("False", Site.Run("Order", "1400", "", "x@mail.example"))
@@ -53,7 +60,8 @@ Public Class CatalogOrderTests
 
     <Fact>
     Public Sub AffiliateOrdersFromItsOwnCatalog()
-        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7 6|=0.00", Site.Run("AffiliateOrder", "1400", 200100))
+        Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
+        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100))
     End Sub
 
 End Class
