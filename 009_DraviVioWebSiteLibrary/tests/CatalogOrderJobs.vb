@@ -102,9 +102,9 @@ Public Module CatalogOrderJobs
         Return String.Join("|", steps)
     End Function
 
-    Public Function AffiliateOrder(ByVal item As String, ByVal affiliate As Integer) As String
+    Public Function AffiliateOrder(ByVal item As String, ByVal affiliate As Integer, ByVal email As String) As String
         Locate("1 Main St", "10001", affiliate)
-        Customer("Bob", "bob@mail.example")
+        Customer("Bob", email)
         Dim catalog As ICatalog = AffliateCatalogManager.Instance().GetCatalog()
         Dim steps As New List(Of String) From {String.Join(",", catalog.ServicePlans.Keys.Concat(catalog.Bundles.Keys))}
         AffliateCatalogManager.Instance().AddCartItem(item, Sub(n) Return)
@@ -119,6 +119,7 @@ Public Module CatalogOrderJobs
         Dim info As Dictionary(Of String, IConfirmation) = Nothing
         om.GetConfirmationInfo(info)
         steps.Add(String.Join(",", info.Keys))
+        om.SendOrderConfirmationEmail()
         om.ClearShoppingCart()
         steps.Add(Cart(AffliateCatalogManager.Instance().GetCatalog().Cart))
         Return String.Join("|", steps)

@@ -39,8 +39,7 @@ Public Class CatalogOrderTests
         Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
         Assert.Equal({"True", "Type7 6", "True", "Type7=" & tomorrow & " 08:00", "Triple Play", "True", "=0.00"}, steps.Take(1).Concat(steps.Skip(2)))
         Dim number As String = steps(1).Split("="c)(1)
-        Dim mail As String = IO.Directory.GetFiles(Gateway.MailFolder).Select(Function(f) IO.File.ReadAllText(f)).Single(Function(t) t.Contains("To: " & email))
-        Dim body As String = Text.Encoding.UTF8.GetString(Convert.FromBase64String(mail.Substring(mail.IndexOf(vbLf & vbLf)).Trim()))
+        Dim body As String = MailTo(email)
         Assert.Contains("Dear Ann Doe", body)
         Assert.Contains("Confirmation number: " & number & ". Installation: " & tomorrow & " 08:00", body)
     End Sub
@@ -61,7 +60,16 @@ Public Class CatalogOrderTests
     <Fact>
     Public Sub AffiliateOrdersFromItsOwnCatalog()
         Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
-        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100))
+        Dim email As String = Guid.NewGuid.ToString("N").Substring(0, 8) & "@mail.example"
+        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100, email))
+        Assert.Contains("Dear Bob Doe", MailTo(email))
+        Assert.Contains("Installation: " & tomorrow & " 08:00", MailTo(email))
     End Sub
+
+    ''' <summary>The body of the one mail the SMTP sink took for the address.</summary>
+    Private Function MailTo(ByVal email As String) As String
+        Dim mail As String = IO.Directory.GetFiles(Gateway.MailFolder).Select(Function(f) IO.File.ReadAllText(f)).Single(Function(t) t.Contains("To: " & email))
+        Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(mail.Substring(mail.IndexOf(vbLf & vbLf)).Trim()))
+    End Function
 
 End Class
