@@ -62,8 +62,9 @@ Public Class CatalogOrderTests
         Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
         Dim email As String = Guid.NewGuid.ToString("N").Substring(0, 8) & "@mail.example"
         Assert.Equal("2100,2200,2300,1400|True|Bundle Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100, email))
-        Assert.Contains("Dear Bob Doe", MailTo(email))
-        Assert.Contains("Installation: " & tomorrow & " 08:00", MailTo(email))
+        Dim body As String = MailTo(email)
+        Assert.Contains("Dear Bob Doe", body)
+        Assert.Contains("Installation: " & tomorrow & " 08:00", body)
     End Sub
 
     ''' <summary>The body of the one mail the SMTP sink took for the address.</summary>
