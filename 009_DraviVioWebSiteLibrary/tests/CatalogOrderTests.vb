@@ -42,6 +42,7 @@ Public Class CatalogOrderTests
         Dim body As String = MailTo(email)
         Assert.Contains("Dear Ann Doe", body)
         Assert.Contains("Confirmation number: " & number & ". Installation: " & tomorrow & " 08:00", body)
+        Assert.Contains("Monthly: $", body)
     End Sub
 
     <Fact>
@@ -70,7 +71,8 @@ Public Class CatalogOrderTests
     ''' <summary>The body of the one mail the SMTP sink took for the address.</summary>
     Private Function MailTo(ByVal email As String) As String
         Dim mail As String = IO.Directory.GetFiles(Gateway.MailFolder).Select(Function(f) IO.File.ReadAllText(f)).Single(Function(t) t.Contains("To: " & email))
-        Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(mail.Substring(mail.IndexOf(vbLf & vbLf)).Trim()))
+        Dim body As String = mail.Substring(mail.IndexOf(vbLf & vbLf)).Trim()
+        Return If(mail.Contains("base64"), Text.Encoding.UTF8.GetString(Convert.FromBase64String(body)), body)
     End Function
 
 End Class

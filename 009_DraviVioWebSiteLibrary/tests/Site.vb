@@ -71,6 +71,9 @@ Public Class Site
         SessionStateUtility.AddHttpSessionStateToContext(context, New HttpSessionStateContainer(Guid.NewGuid.ToString("N"),
             New SessionStateItemCollection, New HttpStaticObjectsCollection, 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False))
         HttpContext.Current = context
+        ' As the request pipeline does for a page: the culture of the site's globalization settings.
+        Dim globalization As Configuration.GlobalizationSection = CType(Configuration.WebConfigurationManager.GetSection("system.web/globalization"), Configuration.GlobalizationSection)
+        Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(globalization.Culture)
         Try
             ' The jobs are the Shared functions of the test modules (Jobs, AccountJobs, ...).
             Return GetType(Jobs).Assembly.GetTypes().Select(Function(t) t.GetMethod(job)).First(Function(m) m IsNot Nothing AndAlso m.IsStatic).Invoke(Nothing, args)
