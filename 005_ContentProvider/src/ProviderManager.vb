@@ -506,6 +506,10 @@ Public Class ProviderManager
 
             ds.DataSetName = "CONTENT"
             ds.Tables(0).TableName = "VERSION"
+            If ds.Tables.Count = 2 Then
+                ds.Tables(1).TableName = "IMAGE"
+                ds.Relations.Add("FK_Version_Image", ds.Tables("VERSION").Columns("VERSIONID"), ds.Tables("IMAGE").Columns("VERSIONID")).Nested = True
+            End If
             Return ds.GetXml
 
 

@@ -292,6 +292,7 @@ Public Class BLContentManager
             Else
                 contentProvider.AddVersion(ContentID, ContentStatus.Editing, Now, VersionText, VersionName)
             End If
+            Return True
         Catch ex As Exception
             BLCommon.LogException(ex, ExceptionSeverity.Medium)
             Throw ex
@@ -461,7 +462,7 @@ Public Class BLContentManager
         Dim serializer As XmlSerializer
         root = New XmlRootAttribute("CONTENT")
         Try
-            Dim XMLData As String
+            Dim XMLData As String = contentProvider.GetContentVersionRecord(VersionID)
             Dim sr As StringReader = New StringReader(XMLData)
             serializer = New XmlSerializer(GetType(ContentSchema.CONTENT), root)
             content = CType(serializer.Deserialize(sr), ContentSchema.CONTENT)
@@ -545,6 +546,7 @@ Public Class BLContentManager
         Try
             PopulateLocalVariables(TrackingId)
             contentProvider.AddImage(ContentStatus.Editing, Now, ImageData, Nothing, Name, Name)
+            Return True
         Catch ex As Exception
             BLCommon.LogException(ex, ExceptionSeverity.Medium)
             Throw ex
@@ -578,6 +580,8 @@ Public Class BLContentManager
 
     Public Overrides Sub DeleteImage(ByVal trackingID As String, ByVal Name As String)
         Try
+            PopulateLocalVariables(trackingID)
+            contentProvider.DeleteImageByImageName(Name, Nothing)
         Catch ex As Exception
             BLCommon.LogException(ex, ExceptionSeverity.Medium)
             Throw ex

@@ -9,6 +9,30 @@ Public Module Jobs
         Return ContentManager.Instance().GetImages()
     End Function
 
+    Public Function VersionImages(ByVal versionID As Integer, ByVal name As String) As String
+        Dim cm As ContentManager = ContentManager.Instance()
+        cm.AddImage(name, New Byte() {1, 2, 3})
+        Dim image As ContentSchema.IMAGE = cm.GetImage(name)
+        image.VersionID = versionID
+        cm.AddVersionImage(image)
+        Return String.Join(",", cm.GetImageForVersion(versionID).Select(Function(i) i.ImageName))
+    End Function
+
+    Public Function AddAndDeleteImage(ByVal name As String) As Boolean
+        ContentManager.Instance().AddImage(name, New Byte() {1, 2, 3})
+        ContentManager.Instance().DeleteImage(name)
+        Return If(ContentManager.Instance().GetImages(), New List(Of String)).Contains(name)
+    End Function
+
+    ''' <summary>AddVersion without and with a locale, AddImage, and the names of the content's versions.</summary>
+    Public Function AddVersionAndImage(ByVal contentID As Integer, ByVal name As String) As String
+        Dim cm As ContentManager = ContentManager.Instance()
+        Dim withoutLocale As Boolean = cm.AddVersion(contentID, name, "text")
+        AccountManager.Instance().SetLocaleID("EN-US")
+        Return String.Join(",", withoutLocale, cm.AddVersion(contentID, name, "text"), cm.AddImage(name, New Byte() {1, 2, 3}),
+                           String.Join(" ", cm.GetVersions(contentID).Select(Function(v) v.VERSION_NAME)))
+    End Function
+
     Public Function WebConfigSettings(ByVal location As String) As String
         Dim settings As IWebConfigSettingsCollection = SiteManager.Instance().GetWebConfigSettings(location)
         Return String.Join("|", settings.WebConfigSetting.Select(Function(s) s.key & "=" & s.XMLData))

@@ -80,6 +80,28 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Public Sub ContentManagerGivesTheImagesOfAVersion()
+        Dim name As String = Unique("ver")
+        Dim versionID As Integer = Arrange("INSERT INTO CONTENT.CONTENT_VERSION (ContentID, VERSION_NAME) VALUES (@p0, @p1)", Arrange("INSERT INTO CONTENT.CONTENT (STATUS) VALUES (0)"), name)
+        Assert.Equal(name, Site.Run("VersionImages", versionID, name))
+    End Sub
+
+    <Fact>
+    Public Sub ContentManagerDeletesImages()
+        Dim name As String = Unique("del")
+        Assert.False(CBool(Site.Run("AddAndDeleteImage", name)))
+        Using response As HttpWebResponse = Site.Get(name & ".ccom")
+            Assert.Empty(Site.Body(response))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContentManagerAnswersTrueOnceStoredAndFalseWithoutLocale()
+        Dim name As String = Unique("add")
+        Assert.Equal("False,True,True," & name, Site.Run("AddVersionAndImage", Arrange("INSERT INTO CONTENT.CONTENT (STATUS) VALUES (0)"), name))
+    End Sub
+
+    <Fact>
     Public Sub SiteManagerKeepsSupportDocuments()
         Dim title As String = Unique("doc")
         Assert.Equal(title, Site.Run("AddAndGetDocument", title))
