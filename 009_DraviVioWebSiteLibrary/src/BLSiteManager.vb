@@ -82,27 +82,9 @@ Public Class BLSiteManager
                         cResult.CreateDate = rResult.CreateDate
                         cResult.DocumentID = rResult.DocumentID
                         cResult.HMTL = rResult.HMTL
-                        ' A mime type other than these five leaves the result at its default
-                        ' value. The result type switch below works the same way.
-                        Select Case rResult.MimeType
-                            Case EntitySearch.MimeType.bing
-                                cResult.MimeType = Enumerations.MimeType.bing
-                            Case EntitySearch.MimeType.pdf
-                                cResult.MimeType = Enumerations.MimeType.pdf
-                            Case EntitySearch.MimeType.powerpoint
-                                cResult.MimeType = Enumerations.MimeType.powerpoint
-                            Case EntitySearch.MimeType.word
-                                cResult.MimeType = Enumerations.MimeType.word
-                            Case EntitySearch.MimeType.xls
-                                cResult.MimeType = Enumerations.MimeType.xls
-                        End Select
+                        cResult.MimeType = rResult.MimeType
                         cResult.ParentFolderID = rResult.ParentFolderID
-                        Select Case rResult.resultType
-                            Case EntitySearch.SearchResultType.Document
-                                cResult.resultType = Enumerations.SearchResultType.Document
-                            Case EntitySearch.SearchResultType.Web
-                                cResult.resultType = Enumerations.SearchResultType.Web
-                        End Select
+                        cResult.resultType = rResult.resultType
                         cResult.Score = rResult.Score
                         cResult.Summary = rResult.Summary
                         cResult.Title = rResult.Title
@@ -135,25 +117,9 @@ Public Class BLSiteManager
                         cResult.CreateDate = rResult.CreateDate
                         cResult.DocumentID = rResult.DocumentID
                         cResult.HMTL = rResult.HMTL
-                        Select Case rResult.MimeType
-                            Case EntitySearch.MimeType.bing
-                                cResult.MimeType = Enumerations.MimeType.bing
-                            Case EntitySearch.MimeType.pdf
-                                cResult.MimeType = Enumerations.MimeType.pdf
-                            Case EntitySearch.MimeType.powerpoint
-                                cResult.MimeType = Enumerations.MimeType.powerpoint
-                            Case EntitySearch.MimeType.word
-                                cResult.MimeType = Enumerations.MimeType.word
-                            Case EntitySearch.MimeType.xls
-                                cResult.MimeType = Enumerations.MimeType.xls
-                        End Select
+                        cResult.MimeType = rResult.MimeType
                         cResult.ParentFolderID = rResult.ParentFolderID
-                        Select Case rResult.resultType
-                            Case EntitySearch.SearchResultType.Document
-                                cResult.resultType = Enumerations.SearchResultType.Document
-                            Case EntitySearch.SearchResultType.Web
-                                cResult.resultType = Enumerations.SearchResultType.Web
-                        End Select
+                        cResult.resultType = rResult.resultType
                         cResult.Score = rResult.Score
                         cResult.Summary = rResult.Summary
                         cResult.Title = rResult.Title

@@ -49,6 +49,12 @@ Public Module Jobs
         Return site.GetDocument(id).Title
     End Function
 
+    ''' <summary>Kind and type of each result of the site search, then of the support search.</summary>
+    Public Function SearchKinds(ByVal text As String) As String
+        Dim site As SiteManager = SiteManager.Instance()
+        Return String.Join("|", {site.SearchSite(text), site.SearchSupport(text)}.Select(Function(c) String.Join(",", c.results.Select(Function(r) r.MimeType.ToString() & " " & r.resultType.ToString()))))
+    End Function
+
     Public Function ChannelLineup(ByVal line1 As String, ByVal zip As String) As String
         Dim lineup As IChannelLineUp = SiteManager.Instance().GetChannelLineup(line1, "", zip, False)
         Return lineup.LineupName & ": " & String.Join(",", lineup.ChannelLineUp.Values.Select(Function(c) c.channelNumber))

@@ -108,6 +108,16 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Public Sub SearchResultsKeepTheKindAndTypeTheProviderSet()
+        Dim text As String = Unique("find")
+        Arrange("INSERT INTO SUPPORT.HtmlDocument (TITLE, SUMMARY, BINARYDOCUMENT, BINARYDOCUMENTMIMETYPE) VALUES (@p0, 'text', 'x', 'text/plain'), (@p0, 'html', NULL, NULL)", text)
+        Arrange("INSERT INTO CONTENT.CONTENT (STATUS) VALUES (0); SET @c = LAST_INSERT_ID();" &
+                "INSERT INTO CONTENT.CONTENT_KEY (ContentID, USERCONTROLID, LOCALEID, OWNERID, OWNERTYPEID) VALUES (@c, 'UC', 1, 'O', 1);" &
+                "INSERT INTO CONTENT.CONTENT_VERSION (ContentID, ContentText, VERSION_NAME, SearchResultDisplayable) VALUES (@c, 'page', @p0, 1)", text)
+        Assert.Equal("TXT Support,SUPPORT_ARTICLE_FROM_DB Support,CONTENT_ARTICLE_FROM_DB Site|TXT Support,SUPPORT_ARTICLE_FROM_DB Support", Site.Run("SearchKinds", text))
+    End Sub
+
+    <Fact>
     Public Sub ChannelLineupComesFromTheServiceabilityOfTheAddress()
         Assert.Equal("Springfield Digital: 2,35,120", Site.Run("ChannelLineup", "12 Elm St", "62701"))
     End Sub
