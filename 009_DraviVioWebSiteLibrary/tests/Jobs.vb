@@ -55,6 +55,12 @@ Public Module Jobs
         Return String.Join("|", {site.SearchSite(text), site.SearchSupport(text)}.Select(Function(c) String.Join(",", c.results.Select(Function(r) r.MimeType.ToString() & " " & r.resultType.ToString()))))
     End Function
 
+    Public Function ContactAndFollowUp(ByVal text As String) As String
+        Dim site As SiteManager = SiteManager.Instance()
+        Return site.ContactUsByEmail("Ann", "Lee", "", "", "", "", "5550100", "ann@mail.example", text, "Hello") & "," &
+            site.RequestForFollowUp("Ann", text, "1 Elm St", "", "Springfield", "IL", "62701", "5550100", "ann@mail.example", True, False, False)
+    End Function
+
     Public Function ChannelLineup(ByVal line1 As String, ByVal zip As String) As String
         Dim lineup As IChannelLineUp = SiteManager.Instance().GetChannelLineup(line1, "", zip, False)
         Return lineup.LineupName & ": " & String.Join(",", lineup.ChannelLineUp.Values.Select(Function(c) c.channelNumber))

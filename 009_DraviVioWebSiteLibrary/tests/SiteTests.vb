@@ -118,6 +118,15 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Public Sub ContactAndFollowUpMailsReachTheirReceivers()
+        Dim text As String = Unique("mail")
+        Assert.Equal("True,True", Site.Run("ContactAndFollowUp", text))
+        Dim mails() As String = IO.Directory.GetFiles(Gateway.MailFolder).Select(AddressOf IO.File.ReadAllText).Where(Function(m) m.Contains(text)).ToArray()
+        Assert.Contains(mails, Function(m) m.Contains("To: contact@website.example") AndAlso m.Contains("Subject: " & text))
+        Assert.Contains(mails, Function(m) m.Contains("To: followup@website.example") AndAlso m.Contains("Name:    Ann " & text))
+    End Sub
+
+    <Fact>
     Public Sub ChannelLineupComesFromTheServiceabilityOfTheAddress()
         Assert.Equal("Springfield Digital: 2,35,120", Site.Run("ChannelLineup", "12 Elm St", "62701"))
     End Sub
