@@ -9,6 +9,30 @@ Public Module Jobs
         Return ContentManager.Instance().GetImages()
     End Function
 
+    Public Function VersionImages(ByVal versionID As Integer, ByVal name As String) As String
+        Dim cm As ContentManager = ContentManager.Instance()
+        cm.AddImage(name, New Byte() {1, 2, 3})
+        Dim image As ContentSchema.IMAGE = cm.GetImage(name)
+        image.VersionID = versionID
+        cm.AddVersionImage(image)
+        Return String.Join(",", cm.GetImageForVersion(versionID).Select(Function(i) i.ImageName))
+    End Function
+
+    Public Function AddAndDeleteImage(ByVal name As String) As Boolean
+        ContentManager.Instance().AddImage(name, New Byte() {1, 2, 3})
+        ContentManager.Instance().DeleteImage(name)
+        Return If(ContentManager.Instance().GetImages(), New List(Of String)).Contains(name)
+    End Function
+
+    ''' <summary>AddVersion without and with a locale, AddImage, and the names of the content's versions.</summary>
+    Public Function AddVersionAndImage(ByVal contentID As Integer, ByVal name As String) As String
+        Dim cm As ContentManager = ContentManager.Instance()
+        Dim withoutLocale As Boolean = cm.AddVersion(contentID, name, "text")
+        AccountManager.Instance().SetLocaleID("EN-US")
+        Return String.Join(",", withoutLocale, cm.AddVersion(contentID, name, "text"), cm.AddImage(name, New Byte() {1, 2, 3}),
+                           String.Join(" ", cm.GetVersions(contentID).Select(Function(v) v.VERSION_NAME)))
+    End Function
+
     Public Function WebConfigSettings(ByVal location As String) As String
         Dim settings As IWebConfigSettingsCollection = SiteManager.Instance().GetWebConfigSettings(location)
         Return String.Join("|", settings.WebConfigSetting.Select(Function(s) s.key & "=" & s.XMLData))
@@ -23,6 +47,18 @@ Public Module Jobs
         document.KeyWords = title
         Dim id As Integer = site.AddDocument(1, document)
         Return site.GetDocument(id).Title
+    End Function
+
+    ''' <summary>Kind and type of each result of the site search, then of the support search.</summary>
+    Public Function SearchKinds(ByVal text As String) As String
+        Dim site As SiteManager = SiteManager.Instance()
+        Return String.Join("|", {site.SearchSite(text), site.SearchSupport(text)}.Select(Function(c) String.Join(",", c.results.Select(Function(r) r.MimeType.ToString() & " " & r.resultType.ToString()))))
+    End Function
+
+    Public Function ContactAndFollowUp(ByVal text As String) As String
+        Dim site As SiteManager = SiteManager.Instance()
+        Return site.ContactUsByEmail("Ann", "Lee", "", "", "", "", "5550100", "ann@mail.example", text, "Hello") & "," &
+            site.RequestForFollowUp("Ann", text, "1 Elm St", "", "Springfield", "IL", "62701", "5550100", "ann@mail.example", True, False, False)
     End Function
 
     Public Function ChannelLineup(ByVal line1 As String, ByVal zip As String) As String

@@ -80,9 +80,50 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Public Sub ContentManagerGivesTheImagesOfAVersion()
+        Dim name As String = Unique("ver")
+        Dim versionID As Integer = Arrange("INSERT INTO CONTENT.CONTENT_VERSION (ContentID, VERSION_NAME) VALUES (@p0, @p1)", Arrange("INSERT INTO CONTENT.CONTENT (STATUS) VALUES (0)"), name)
+        Assert.Equal(name, Site.Run("VersionImages", versionID, name))
+    End Sub
+
+    <Fact>
+    Public Sub ContentManagerDeletesImages()
+        Dim name As String = Unique("del")
+        Assert.False(CBool(Site.Run("AddAndDeleteImage", name)))
+        Using response As HttpWebResponse = Site.Get(name & ".ccom")
+            Assert.Empty(Site.Body(response))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContentManagerAnswersTrueOnceStoredAndFalseWithoutLocale()
+        Dim name As String = Unique("add")
+        Assert.Equal("False,True,True," & name, Site.Run("AddVersionAndImage", Arrange("INSERT INTO CONTENT.CONTENT (STATUS) VALUES (0)"), name))
+    End Sub
+
+    <Fact>
     Public Sub SiteManagerKeepsSupportDocuments()
         Dim title As String = Unique("doc")
         Assert.Equal(title, Site.Run("AddAndGetDocument", title))
+    End Sub
+
+    <Fact>
+    Public Sub SearchResultsKeepTheKindAndTypeTheProviderSet()
+        Dim text As String = Unique("find")
+        Arrange("INSERT INTO SUPPORT.HtmlDocument (TITLE, SUMMARY, BINARYDOCUMENT, BINARYDOCUMENTMIMETYPE) VALUES (@p0, 'text', 'x', 'text/plain'), (@p0, 'html', NULL, NULL)", text)
+        Arrange("INSERT INTO CONTENT.CONTENT (STATUS) VALUES (0); SET @c = LAST_INSERT_ID();" &
+                "INSERT INTO CONTENT.CONTENT_KEY (ContentID, USERCONTROLID, LOCALEID, OWNERID, OWNERTYPEID) VALUES (@c, 'UC', 1, 'O', 1);" &
+                "INSERT INTO CONTENT.CONTENT_VERSION (ContentID, ContentText, VERSION_NAME, SearchResultDisplayable) VALUES (@c, 'page', @p0, 1)", text)
+        Assert.Equal("TXT Support,SUPPORT_ARTICLE_FROM_DB Support,CONTENT_ARTICLE_FROM_DB Site|TXT Support,SUPPORT_ARTICLE_FROM_DB Support", Site.Run("SearchKinds", text))
+    End Sub
+
+    <Fact>
+    Public Sub ContactAndFollowUpMailsReachTheirReceivers()
+        Dim text As String = Unique("mail")
+        Assert.Equal("True,True", Site.Run("ContactAndFollowUp", text))
+        Dim mails() As String = IO.Directory.GetFiles(Gateway.MailFolder).Select(AddressOf IO.File.ReadAllText).Where(Function(m) m.Contains(text)).ToArray()
+        Assert.Contains(mails, Function(m) m.Contains("To: contact@website.example") AndAlso m.Contains("Subject: " & text))
+        Assert.Contains(mails, Function(m) m.Contains("To: followup@website.example") AndAlso m.Contains("Name:    Ann " & text))
     End Sub
 
     <Fact>
