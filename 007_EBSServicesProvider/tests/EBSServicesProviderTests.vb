@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The EBS provider's jobs through the gateway's remoting URL, against the EBS service stand-ins
-''' (stubs/Services/EBS, data in App_Data/ebs.xml): CSG account 8000123 (customer C8000123, PIN 1234,
+''' (stubs/Services/EBS, data in App_Data/ebs.xml): CSG account 8155100010000123 (customer C8000123, PIN 1234,
 ''' ICOMS account 100200300 at site 100 before), CSG account 8000456 of the same customer, and
 ''' lineup 101 serving zips 62701 and 62702.
 ''' </summary>
@@ -17,7 +17,7 @@ Public Class EBSServicesProviderTests
     End Function
 
     Private Shared Function CsgCard(ByVal expiration As String) As CardPaymentRequest
-        Return New CardPaymentRequest With {.AccountId = "8000123", .CreditCard = New CardPaymentRequestCreditCard With {.Number = "4111111111111111", .ExpirationDate = expiration, .Amount = 25D}}
+        Return New CardPaymentRequest With {.AccountId = "8155100010000123", .CreditCard = New CardPaymentRequestCreditCard With {.Number = "4111111111111111", .ExpirationDate = expiration, .Amount = 25D}}
     End Function
 
     Private Shared ReadOnly Site100 As New IcomsHeaderInfo With {.SiteId = SiteId.Site100}
@@ -46,7 +46,7 @@ Public Class EBSServicesProviderTests
 
     <Fact>
     Public Sub Accounts_FromCsgAndIcoms_DetailsAndCustomer()
-        Dim csg As GetAccountsResponseCSG = Provider.GetAccountsFromCSG(New GetAccountsRequestCSG(Nothing, AccountNumber("8000123")))
+        Dim csg As GetAccountsResponseCSG = Provider.GetAccountsFromCSG(New GetAccountsRequestCSG(Nothing, AccountNumber("8155100010000123")))
         Assert.False(csg.Exception, csg.ExceptionMessage)
         Assert.Equal("C8000123", Assert.Single(csg.Accounts).CustomerId)
 
@@ -75,14 +75,14 @@ Public Class EBSServicesProviderTests
 
     <Fact>
     Public Sub Statements_AndTransferredAccounts()
-        Dim statements As GetCustomerStatementsResponse = Provider.GetCustomerStatements(New GetCustomerStatementsRequest With {.AccountId = "8000123"})
+        Dim statements As GetCustomerStatementsResponse = Provider.GetCustomerStatements(New GetCustomerStatementsRequest With {.AccountId = "8155100010000123"})
         Assert.False(statements.Exception, statements.ExceptionMessage)
         Dim statement As Statement = Assert.Single(Assert.Single(statements.AccountStatementAllInfo).Statements)
         Assert.Equal(45.5D, statement.StatementBalance)
         Assert.Equal(EntityEBSServices.StatementType.Statement, statement.StatementType)
 
         Dim transferred As GetDataResponse = Provider.GetTransferedAccounts(New GetDataRequest With {.CustomerId = "C8000123"})
-        Assert.Equal({"8000123", "8000456"}, transferred.TransferedAccounts)
+        Assert.Equal({"8155100010000123", "8000456"}, transferred.TransferedAccounts)
     End Sub
 
     <Fact>
@@ -95,7 +95,7 @@ Public Class EBSServicesProviderTests
         Assert.Equal("Approved 25.00", Assert.Single(icomsCard.CardPayment).AuthMessage)
 
         Dim bank As New EFTPaymentRequestBankAccount With {.Number = "12345678", .RoutingNumber = "011000015", .Amount = 30D}
-        Dim csgBank As AddEFTPaymentResponseCSG = Provider.AddEFTPaymentCSG(New AddEFTPaymentRequestCSG With {.Payment = {New EFTPaymentRequest With {.AccountId = "8000123", .BankAccount = bank}}})
+        Dim csgBank As AddEFTPaymentResponseCSG = Provider.AddEFTPaymentCSG(New AddEFTPaymentRequestCSG With {.Payment = {New EFTPaymentRequest With {.AccountId = "8155100010000123", .BankAccount = bank}}})
         Assert.False(csgBank.Exception, csgBank.ExceptionMessage)
         Dim icomsBank As AddEFTPaymentResponseICOMS = Provider.AddEFTPaymentICOMS(New AddEFTPaymentRequestICOMS With {.IcomsHeaderInfo = Site100, .EFTPayment = {New EFTPayment With {.AccountId = "100200300", .BankAccountRoutingNo = "011000015", .Amount = 30D}}})
         Assert.Equal("100200300", Assert.Single(icomsBank.EFTPayment).AccountId)
@@ -106,21 +106,21 @@ Public Class EBSServicesProviderTests
         Dim icoms As AddCardPaymentResponseICOMS = Provider.AddCardPaymentICOMS(New AddCardPaymentRequestICOMS With {.IcomsHeaderInfo = Site100, .CardPayment = {Card("0120")}})
         Assert.True(icoms.Exception)
         Assert.Equal("Declined: card expired", icoms.ExceptionMessage)
-        Dim csg As AddEFTPaymentResponseCSG = Provider.AddEFTPaymentCSG(New AddEFTPaymentRequestCSG With {.Payment = {New EFTPaymentRequest With {.AccountId = "8000123", .BankAccount = New EFTPaymentRequestBankAccount With {.RoutingNumber = "123456789"}}}})
+        Dim csg As AddEFTPaymentResponseCSG = Provider.AddEFTPaymentCSG(New AddEFTPaymentRequestCSG With {.Payment = {New EFTPaymentRequest With {.AccountId = "8155100010000123", .BankAccount = New EFTPaymentRequestBankAccount With {.RoutingNumber = "123456789"}}}})
         Assert.Equal("Declined: invalid routing number", csg.ExceptionMessage)
     End Sub
 
     <Fact>
     Public Sub Verification_CpniAndAccountCrossReferences()
-        Dim csg As GetCPNIVerificationResponseCSG = Provider.GetCPNIVerificationFromCSG(New GetCPNIVerificationRequestCSG With {.AccountNumber = "8000123", .PIN = "1234"})
+        Dim csg As GetCPNIVerificationResponseCSG = Provider.GetCPNIVerificationFromCSG(New GetCPNIVerificationRequestCSG With {.AccountNumber = "8155100010000123", .PIN = "1234"})
         Assert.True(csg.Verified, csg.ExceptionMessage)
         Dim icoms As GetCPNIVerificationResponseICOMS = Provider.GetCPNIVerificationFromICOMS(New GetCPNIVerificationRequestICOMS With {.AccountNumber = "100200300", .PIN = "1234", .IcomsHeaderInfo = New IcomsHeaderInfo_CPNIVerification With {.SiteId = "100"}})
         Assert.False(icoms.Exception, icoms.ExceptionMessage)
         Assert.False(icoms.Verified)
 
         Dim csgAccounts As GetDataResponse = Provider.FindCSGAccountNumber(New GetDataRequest With {.AccountNumberICOMS = "100200300"})
-        Assert.Equal("8000123", Assert.Single(csgAccounts.ConvertedAccounts).AccountID)
-        Dim icomsAccount As GetDataResponseCSGToICOMSConversion = Provider.FindICOMSAccountNumberFromCSGAccountNumber(New GetDataRequest With {.AccountNumberCSG = "8000123"})
+        Assert.Equal("8155100010000123", Assert.Single(csgAccounts.ConvertedAccounts).AccountID)
+        Dim icomsAccount As GetDataResponseCSGToICOMSConversion = Provider.FindICOMSAccountNumberFromCSGAccountNumber(New GetDataRequest With {.AccountNumberCSG = "8155100010000123"})
         Assert.Equal("100200300", icomsAccount.PreConversionICOMSAccountNumber)
     End Sub
 
@@ -165,7 +165,7 @@ Public Class EBSServicesProviderTests
         Assert.False(icoms.Exception, icoms.ExceptionMessage)
         Assert.Equal("WO-7001", Assert.Single(icoms.GetOrdersResult.OrderInfo).WorkOrderNumber)
 
-        Dim house As New CustomerOrderCriteriaHouse With {.AccountID = "8000123", .OccupantStatus = CustomerOrderCriteriaHouseOccupantStatus.Current}
+        Dim house As New CustomerOrderCriteriaHouse With {.AccountID = "8155100010000123", .OccupantStatus = CustomerOrderCriteriaHouseOccupantStatus.Current}
         Dim criteria As GetCustomerOrderCriteriaResponse = Provider.GetCustomerOrderCriteria(New GetCustomerOrderCriteriaRequest With {.Criteria = New CustomerOrderCriteria With {.Item = house, .RequestType = CustomerOrderCriteriaRequestTYpe.House}})
         Assert.False(criteria.Exception, criteria.ExceptionMessage)
         Assert.Equal("O-5001", Assert.Single(Assert.Single(Assert.Single(criteria.House).Resident).Order).ID)

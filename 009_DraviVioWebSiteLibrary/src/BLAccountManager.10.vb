@@ -327,7 +327,7 @@ Partial Public Class BLAccountManager
                 Dim request As New DraviVio.CommonEntities.Library.EntityMemberServices.GetMSSecurityKeysRequest
                 Dim response As New DraviVio.CommonEntities.Library.EntityMemberServices.GetMSSecurityKeysResponse
 
-                afparams.accountId = account.OSSProvidedAccountNumber
+                request.accountId = account.OSSProvidedAccountNumber
 
                 request.csrLogin = CSRLOGIN
                 request.csrPassword = CSRPASSWORD

@@ -133,7 +133,7 @@ Partial Public Class BLAccountManager
                     request.IcomsHeaderInfo = New EntityEBSServices.IcomsHeaderInfo
 
                     Dim subAcct As String = Left(account.Bill(0).AccountNumber, 3)
-                    Dim accountId As String = Right(account.Bill(0).AccountNumber, Len(account.Bill(0).AccountNumber) - 3)
+                    Dim accountId As String = account.Bill(0).AccountNumber.Substring(3, 9)
                     Select Case subAcct
                         Case "100"
                             request.IcomsHeaderInfo.SiteId = EntityEBSServices.SiteId.CT

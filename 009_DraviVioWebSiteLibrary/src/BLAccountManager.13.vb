@@ -164,11 +164,12 @@ Partial Public Class BLAccountManager
                     eftpmt(0) = New EntityEBSServices.EFTPayment()
                     eaepr_ICOMS.IcomsHeaderInfo = New EntityEBSServices.IcomsHeaderInfo
 
-                    ' ICOMS account numbers carry a three-character site prefix: "300123456" gives
-                    ' site "300" and account "123456". A site outside 100–600 leaves SiteId unset.
-                    ' A number shorter than three characters makes Right throw.
+                    ' ICOMS account numbers carry a three-character site prefix and the nine-digit
+                    ' ICOMS account: "3001234567890001" gives site "300" and account "123456789".
+                    ' A site outside 100–600 leaves SiteId unset. A number shorter than twelve
+                    ' characters makes Substring throw.
                     siteid = Left(Account.Bill(0).AccountNumber, 3)
-                    accountNumberNonSponsorKey = Right(Account.Bill(0).AccountNumber, Len(Account.Bill(0).AccountNumber) - 3)
+                    accountNumberNonSponsorKey = Account.Bill(0).AccountNumber.Substring(3, 9)
 
                     Select Case siteid
                         Case "100"

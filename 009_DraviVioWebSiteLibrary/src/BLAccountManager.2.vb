@@ -630,6 +630,7 @@ Partial Public Class BLAccountManager
             Try
                 ' This branch keeps the current account object instead of creating a new one.
                 ' It skips the zip check and the failed-attempt counting.
+                Me.PopulateLocalVariables(trackingid)
                 Dim memberServices As DraviVio.CommonEntities.Library.IContentProvider = Activator.GetObject(GetType(DraviVio.CommonEntities.Library.IContentProvider), HttpContext.Current.Application("RemoteURL_ContentProvider"))
                 If (memberServices.SignIn(userName, password)) Then
                     ''third party vendor users who need access to content management.

@@ -106,7 +106,7 @@ Partial Public Class BLAccountManager
         Try
             Me.PopulateLocalVariables(trackingid)
 
-            Dim tmp As New Address(street, apt, city, state, zip, String.Empty)
+            account.ShippingAddress = New BLAddress(street, apt, city, state, zip, String.Empty)
             SetSession("AccountManager", ValuesForSetSession)
         Catch ex As Exception
             BLCommon.LogException(ex, ExceptionSeverity.CRITICAL)

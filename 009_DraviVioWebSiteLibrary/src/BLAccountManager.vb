@@ -444,7 +444,7 @@ Partial Public Class BLAccountManager
     ''' up using.
     ''' </summary>
     Private Function SignIn_MyAccount(ByVal trackingid As String, ByVal userName As String, ByVal password As String, ByVal AffiliateID As Integer, ByVal Optional IsContentAuthor As Boolean = False) As Boolean
-        Return SignIn_MyAccount_Sequence(trackingid, userName, password, Nothing, 0, False, IsContentAuthor)
+        Return SignIn_MyAccount_Sequence(trackingid, userName, password, Nothing, AffiliateID, False, IsContentAuthor)
     End Function
 
 #End Region

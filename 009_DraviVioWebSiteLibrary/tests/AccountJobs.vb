@@ -21,6 +21,7 @@ Public Module AccountJobs
         result.Add(CStr(SignedIn(login, accountNumber)))
         Dim a As IAccount = Account()
         result.Add(a.LoginID & " " & a.OSSProvidedAccountNumber & " " & a.Person.FirstName & " " & a.Address.Zip & " " & a.UserStatus.ToString())
+        result.Add(a.SecurityQuestion & "=" & a.SecurityAnswer)
         result.Add(String.Join(",", a.Bill.Select(Function(b) b.AccountNumber & "=" & b.Amount.ToString("0.00"))))
         result.Add(am.ValidateMyAccountIDandPW_NO_SIGN_IN(login, "secret1"))
         result.Add(CStr(am.AuthenticateLoginSecretQA(login, "In what city were you born?", "Springfield")))
@@ -29,9 +30,27 @@ Public Module AccountJobs
         Return String.Join("|", result)
     End Function
 
+    ''' <summary>Signs in a CSG member: whether its account number is read as a CSG one, and the statement balance of each bill shown.</summary>
+    Public Function CsgMemberBills(ByVal login As String, ByVal accountNumber As String) As String
+        SignedIn(login, accountNumber)
+        Return (Account().BillingVendorType = Enumerations.BillingVendorType.CSG) & "|" & String.Join(",", Account().Bill.Where(Function(b) b.DisplayBillSummary).Select(Function(b) b.AccountNumber & "=" & b.StatementBalance_CSG_ONLY.ToString("0.00")))
+    End Function
+
+    ''' <summary>Signs in from an affiliate's site: the affiliate the account keeps.</summary>
+    Public Function AffiliateSignIn(ByVal login As String, ByVal accountNumber As String, ByVal affiliateID As Integer) As String
+        AccountManager.Instance().RegisterUser(login, accountNumber, "secret1", "In what city were you born?", "Springfield", login & "@mail.example")
+        Return AccountManager.Instance().SignIn(login, "secret1", affiliateID) & " " & Account().AffliateID
+    End Function
+
+    ''' <summary>A content author signs in as the first call of a session, then with a wrong password.</summary>
+    Public Function ContentAuthorSignIn(ByVal user As String, ByVal password As String) As String
+        Dim am As AccountManager = AccountManager.Instance()
+        Return am.SignIn(user, password, True) & " " & am.SignIn(user, "wrong", True)
+    End Function
+
     ''' <summary>Signs in with a wrong password the given number of times: the message and the failed attempts counted against the lockout.</summary>
     Public Function WrongPasswords(ByVal login As String, ByVal times As Integer) As String
-        AccountManager.Instance().RegisterUser(login, "8000123", "secret1", "In what city were you born?", "Springfield", login & "@mail.example")
+        AccountManager.Instance().RegisterUser(login, "8155100010000123", "secret1", "In what city were you born?", "Springfield", login & "@mail.example")
         Dim signedIn As Boolean
         For i As Integer = 1 To times
             signedIn = signedIn Or AccountManager.Instance().SignIn(login, "wrong")
@@ -42,7 +61,13 @@ Public Module AccountJobs
             CStr(session("MYACCOUNT_LOGIN_FAILED_TotalAttemptCount")) & "|" & minutes
     End Function
 
-    ''' <summary>Changes the login, password, security Q&amp;A and contact address, activates a security key, then signs in with the new credentials.</summary>
+    ''' <summary>The security keys the account shows for its first package.</summary>
+    Private Function Keys() As String
+        Return String.Join(",", If(Account().Person.MSPackageInfo(0).SecurityKeys, New List(Of String)))
+    End Function
+
+    ''' <summary>Changes the login, password, security Q&amp;A and contact address, activates a security key (the keys shown after it), then signs in with
+    ''' the new credentials (the keys loaded anew).</summary>
     Public Function ChangeProfile(ByVal login As String, ByVal newLogin As String) As String
         Dim am As AccountManager = AccountManager.Instance()
         Dim result As New List(Of String)
@@ -51,17 +76,20 @@ Public Module AccountJobs
             am.ChangeSecurityQA("What was the name of your first pet?", "Rex"), am.ChangeContactEMailAddress(newLogin & "@mail.example")))
         result.Add(String.Join(",", am.GetSecurityQA()))
         result.Add(am.GetSecurityQAWithoutAccount().Count.ToString())
+        am.GetMSSecurityKeys()
         Dim package As IAccount.IMember.IMemberServicePackageInfo = Account().Person.MSPackageInfo(0)
-        result.Add(am.ActivateMSSecurityKey(package.provisioningIdField) & " " & am.GetMSSecurityKeys() & " " & Account().Person.MSPackageInfo(0).SecurityKeys.Count)
+        result.Add(am.ActivateMSSecurityKey(package.provisioningIdField) & " " & Keys())
         am.SignOut()
         result.Add(am.SignIn(newLogin, "secret2") & " " & Account().Person.ContactEmailAddress)
+        am.GetMSSecurityKeys()
+        result.Add(Keys())
         Return String.Join("|", result)
     End Function
 
     ''' <summary>Answers the secret question wrongly, then rightly.</summary>
     Public Function SecretAnswers(ByVal login As String) As String
         Dim am As AccountManager = AccountManager.Instance()
-        am.RegisterUser(login, "8000123", "secret1", "In what city were you born?", "Springfield", login & "@mail.example")
+        am.RegisterUser(login, "8155100010000123", "secret1", "In what city were you born?", "Springfield", login & "@mail.example")
         Dim wrong As Boolean = am.AuthenticateLoginSecretQA(login, "In what city were you born?", "Chicago")
         Dim message As String = am.GetLastCCOMDisplayFriendlyExceptionMessage()
         Dim count As String = CStr(HttpContext.Current.Session("MYACCOUNT_SECRETQA_FAILED_TotalAttemptCount"))
@@ -71,7 +99,7 @@ Public Module AccountJobs
     ''' <summary>Forgot user name: finds the account by phone and zip, its login, and sets a new password for it.</summary>
     Public Function ForgotUserName(ByVal login As String, ByVal phone As String, ByVal zip As String) As String
         Dim am As AccountManager = AccountManager.Instance()
-        am.RegisterUser(login, "8000123", "secret1", "In what city were you born?", "Springfield", login & "@mail.example")
+        am.RegisterUser(login, "8155100010000123", "secret1", "In what city were you born?", "Springfield", login & "@mail.example")
         Dim status As Enumerations.BLRetUsernameStatus = am.GetAccountsForRetrieveUsername(Nothing, phone, zip)
         Dim found As Boolean = am.GetLoginUserName()
         Dim name As String = am.GetMyAccountRetUNameAccount().UserName
@@ -85,6 +113,7 @@ Public Module AccountJobs
         SignedIn(login, "100100200300")
         Dim package As String = Account().Person.MSPackageInfo(0).provisioningIdField
         result.Add(String.Join(",", am.AddEmailAccount(mailbox, "mail1", package), am.ChangePrimaryEmail(mailbox), am.ChangeAccountEmailPassword(mailbox, "mail2")))
+        am.SignIn(login, "secret1") ' a fresh account, as in a new session
         am.GetEmailAccounts()
         result.Add(String.Join(",", Account().Person.MSPackageInfo(0).emailsField.Select(Function(m) m.FullEmailAddressField & If(m.IsParentEAddressField, "*", ""))))
         result.Add(am.DeleteEmailAccount(mailbox).ToString())
@@ -106,6 +135,7 @@ Public Module AccountJobs
         am.SetShippingAddress("5 Ship St", "", "Springfield", "IL", "62701")
         Dim billing As New BLAddress With {.Street1 = "PO Box 7", .City = "Springfield", .State = "IL", .Zip = "62701"}
         am.SetBillingAddress(billing)
+        result.Add(Account().ShippingAddress.Street1 & " " & Account().ShippingAddress.Zip)
         result.Add(Account().BillingAddress.Street1)
         Return String.Join("|", result)
     End Function
@@ -149,7 +179,7 @@ Public Module AccountJobs
     Public Function MemberBilling(ByVal login As String, ByVal cpniAccount As String, ByVal pin As String) As String
         Dim am As AccountManager = AccountManager.Instance()
         Dim result As New List(Of String)
-        SignedIn(login, "100100200300")
+        SignedIn(login, "1001004005000101")
         result.Add(Text(am.PayByCreditCard(12.5D, "John Roe", Enumerations.CreditCardType.Master, "5555555555554444", Today.AddYears(2), login & "@mail.example")))
         result.Add(Text(am.PayByBankAccount(10D, "First Bank", "011000015", "123456789", Enumerations.BankAccountType.Checking, login & "@mail.example")))
         result.Add(am.GetMSBillingSystemLink("Done.aspx"))
@@ -182,7 +212,7 @@ Public Module AccountJobs
     Public Function PortabilityAndOSS(ByVal login As String, ByVal npa As String, ByVal nxx As String) As String
         Dim am As AccountManager = AccountManager.Instance()
         Dim portable As String = am.CheckTelephoneNumberPortability(npa, nxx)
-        SignedIn(login, "8000123")
+        SignedIn(login, "8155100010000123")
         Return portable & "|" & am.GetOSSAuthString("127.0.0.1")
     End Function
 

@@ -16,8 +16,25 @@ Public Class AccountTests
     <Fact>
     Public Sub MemberSignsInAndOut()
         Dim login As String = Unique("john")
-        Assert.Equal({"True", login & " 100100200300 John 62702 VerifiedEntitled", "100100200300=60.00", "100100200300", "True", "UnIdentified"},
+        Assert.Equal({"True", login & " 100100200300 John 62702 VerifiedEntitled", "In what city were you born?=Springfield", "100100200300=60.00", "100100200300", "True", "UnIdentified"},
                      Run("SignInAndOut", login, "100100200300"))
+    End Sub
+
+    <Fact>
+    Public Sub CsgMemberSeesItsBillAtSignIn()
+        Assert.Equal({"True", "8155100010000123=45.50"}, Run("CsgMemberBills", Unique("jane"), "8155100010000123"))
+    End Sub
+
+    <Fact>
+    Public Sub SignInKeepsTheAffiliateGiven()
+        Assert.Equal("True 4242", CStr(Site.Run("AffiliateSignIn", Unique("jane"), "8155100010000123", 4242)))
+    End Sub
+
+    <Fact>
+    Public Sub ContentAuthorSignsInOnTheFirstCallOfASession()
+        Dim author As String = Unique("author")
+        MariaDb.Scalar("INSERT INTO CONTENT.CONTENT_USER VALUES (@p0, 'secret')", author)
+        Assert.Equal("True False", CStr(Site.Run("ContentAuthorSignIn", author, "secret")))
     End Sub
 
     <Fact>
@@ -38,10 +55,12 @@ Public Class AccountTests
         Dim result() As String = Run("ChangeProfile", login, renamed)
         Assert.Equal("True,True,True,True", result(0))
         Assert.Equal("3", result(2))
-        Assert.Matches("^(True|False) True [12]$", result(3)) ' the package allows two security keys
+        ' The package allows two security keys: once both are active, the activation is refused. Either way the account shows the keys the service has.
+        Assert.NotEmpty(result(5))
+        Assert.Matches("^(True|False) " & result(5) & "$", result(3))
         Assert.Equal("True " & renamed & "@mail.example", result(4))
         Dim forgot As String = Unique("jane")
-        Assert.Equal({"Success", "True", forgot, "True", "8000123"}, Run("ForgotUserName", forgot, "2175550100", "62701"))
+        Assert.Equal({"Success", "True", forgot, "True", "8155100010000123"}, Run("ForgotUserName", forgot, "2175550100", "62701"))
     End Sub
 
     <Fact>
@@ -54,7 +73,7 @@ Public Class AccountTests
     Public Sub VisitorIsLocatedByAddressAndByPhone()
         MariaDb.Scalar("INSERT INTO CONTENT.AREA VALUES (9062, 1, 'Springfield') ON DUPLICATE KEY UPDATE AREA_NAME = 'Springfield';" &
             "INSERT INTO CONTENT.ZIPCODE VALUES ('62701', 9062) ON DUPLICATE KEY UPDATE AREA_ID = 9062;")
-        Assert.Equal({"True 9062@Springfield", "12 Elm St 62701", "True", "Basic,HSD,Telephony", "PO Box 7"}, Run("Locate", "12 Elm St", "62701"))
+        Assert.Equal({"True 9062@Springfield", "12 Elm St 62701", "True", "Basic,HSD,Telephony", "5 Ship St 62701", "PO Box 7"}, Run("Locate", "12 Elm St", "62701"))
         Assert.Equal({"True 9 Oak Ave 62702"}, Run("LocateByPhone", "2175550111"))
     End Sub
 
@@ -62,7 +81,7 @@ Public Class AccountTests
     Public Sub BillsArePaidAndAccountsVerified()
         Dim email As String = Unique("payer") & "@mail.example"
         Dim guest() As String = Run("GuestPayments", "2175550100", "62701", email)
-        Assert.Equal("8000123", guest(0))
+        Assert.Equal("8155100010000123", guest(0))
         Assert.EndsWith(":Approved", guest(1))
         Assert.Equal("1:Success", guest(2))
         Dim mail As String = Directory.GetFiles(Gateway.MailFolder).Select(AddressOf File.ReadAllText).First(Function(m) m.Contains("Confirmation number: " & guest(1).Split(":"c)(0)))
@@ -71,9 +90,9 @@ Public Class AccountTests
         Dim member() As String = Run("MemberBilling", Unique("john"), "8155100010001234", "2468")
         Assert.EndsWith(":Approved 12.50", member(0))
         Assert.Equal("1:Success", member(1))
-        Assert.Contains("EPay.aspx?d=100100200300", member(2))
+        Assert.Contains("EPay.aspx?d=1001004005000101", member(2))
         Assert.Equal("True False", member(3))
-        Assert.Equal("8000123", member(4))
+        Assert.Equal("8155100010000123", member(4))
         Assert.Equal({"True", "4455"}, Run("CPNISecurityCode", "8155100010001234", "C8155100", "4455"))
         Dim icoms() As String = Run("GuestPayments", "2175550122", "62702", email)
         Assert.Equal("10010040050011", icoms(0)) ' an ICOMS guest: site, account and statement code

@@ -6,7 +6,7 @@
 ''' </summary>
 Public Class MemberServicesProviderTests
 
-    Private Const CsgAccount As String = "8000123"
+    Private Const CsgAccount As String = "8155100010000123"
     Private Const IcomsAccount As String = "100100200300"
     Private Const Question As String = "What was the name of your first pet?"
     Private ReadOnly Provider As IMemberServicesProvider = Gateway.Provider(Of IMemberServicesProvider)("MemberServicesProvider")
@@ -97,7 +97,7 @@ Public Class MemberServicesProviderTests
 
         Dim list As GetEmailAddressListForLoginResponse = DirectCast(Provider.GetEmailAddressListForLogin(New GetEmailAddressListForLoginRequest With {.accountId = IcomsAccount}), GetEmailAddressListForLoginResponse)
         Dim mine = list.families(0).emails.Where(Function(e) e.userName = a OrElse e.userName = b OrElse e.userName = c).ToDictionary(Function(e) e.userName, Function(e) e.HOHStatus)
-        Assert.Equal(New Dictionary(Of String, String) From {{a, "N"}, {c, "Y"}}, mine)
+        Assert.Equal(New Dictionary(Of String, String) From {{a, "C"}, {c, "P"}}, mine)
 
         For Each name As String In {a, c}
             Assert.False(Failed(Provider.RemoveEmailAccount(New RemoveEmailAccountRequest With {.preferedEmailId = name & "@example.test"})))

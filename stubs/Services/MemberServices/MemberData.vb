@@ -78,7 +78,7 @@ Namespace MemberServices
                 .emailsAllowed = CInt(p.@EmailsAllowed), .securityKeysAllowed = CInt(p.@SecurityKeysAllowed),
                 .emails = Mailboxes.Where(Function(m) m.ProvisioningId = p.@ProvisioningId).Select(Function(m) New EmailInfo With {
                     .userName = m.Address.Split("@"c)(0), .domain = m.Address.Split("@"c)(1), .provisioningId = m.ProvisioningId,
-                    .status = "ACTIVE", .HOHStatus = If(m.Primary, "Y", "N")}).ToArray(),
+                    .status = "ACTIVE", .HOHStatus = If(m.Primary, "P", "C")}).ToArray(),
                 .webspace = If(Webspaces.ContainsKey(p.@ProvisioningId), Webspaces(p.@ProvisioningId)(0), Nothing),
                 .securityKeys = If(SecurityKeys.ContainsKey(p.@ProvisioningId), SecurityKeys(p.@ProvisioningId).ToArray(), Nothing)}).ToArray()
         End Function

@@ -61,7 +61,7 @@ Namespace MemberServices
                 With r
                     .accountNumber = a.@Number : .accountType = a.@Type : .accountStatus = 1 : .billingType = a.@BillingType.ToLower()
                     .firstName = a.@First : .lastName = a.@Last : .address1 = a.@Line1 : .city = a.@City : .state = a.@State : .zipCode = a.@Zip
-                    .phoneNumber = a.@Phone : .contactEmail = l.ContactEmail : .secretHint = l.Question
+                    .phoneNumber = a.@Phone : .contactEmail = l.ContactEmail : .secretCode = l.Question : .secretHint = l.Answer
                     .hasEmail = packages.Any(Function(p) p.emails.Length > 0)
                     .hasWebspace = packages.Any(Function(p) p.webspace IsNot Nothing)
                     .hasSecurity = packages.Any(Function(p) p.securityKeys IsNot Nothing)
