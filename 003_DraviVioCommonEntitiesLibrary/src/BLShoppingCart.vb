@@ -128,9 +128,9 @@ Imports DraviVio.CommonEntities.Library.Interfaces
                     ' Items with a zero install price appear neither in the list nor in the total.
                     If Not cartItem.InstallPrice = 0 Then
                         m_oneTimeTotal += cartItem.InstallPrice
-                        ' InstallDescription is the key, so two items with the same description
-                        ' make Add throw ArgumentException.
-                        iRes.Add(cartItem.InstallDescription, cartItem.InstallPrice)
+                        ' Keyed by InstallDescription: items with the same description share one
+                        ' entry holding the sum of their install prices.
+                        iRes(cartItem.InstallDescription) = If(iRes.ContainsKey(cartItem.InstallDescription), iRes(cartItem.InstallDescription), 0D) + cartItem.InstallPrice
                     End If
                     If cartItem.Type = ItemType.Bundle Then
 
