@@ -4,14 +4,11 @@ Imports DraviVio.CommonEntities.Library
 ''' hosted site by Site.Run, each in a session of its own. Affiliate 118700 is the site itself.</summary>
 Public Module CatalogOrderJobs
 
-    ''' <summary>The visitor enters an address (outside the billing systems' service areas) and starts
-    ''' an account; a shopper's status lets the catalog be queried.</summary>
+    ''' <summary>The visitor enters an address and is located there (Localize); a shopper's status lets
+    ''' the catalog be queried.</summary>
     Private Sub Locate(ByVal street As String, ByVal zip As String, ByVal affiliate As Integer)
         AccountManager.Instance().Localize(street, "", zip, "", affiliate)
         Dim account As BLAccount = CType(AccountManager.Instance().GetAccount(), BLAccount)
-        account.Address.Street1 = street
-        account.Address.Zip = zip
-        account.AffliateID = affiliate
         account.UserStatus = If(affiliate = 118700, Enumerations.UserStatus.AccountCreationFirstPass, Enumerations.UserStatus.QuerySelected)
         AccountManager.Instance().UpdateAccountObj(account)
     End Sub
@@ -40,7 +37,7 @@ Public Module CatalogOrderJobs
 
     ''' <summary>The cart after each step of a visitor's editing.</summary>
     Public Function EditCart(ByVal street As String) As String
-        Locate(street, "10001", 118700)
+        Locate(street, "62701", 118700)
         Dim cm As CatalogManager = CatalogManager.Instance()
         Dim steps As New List(Of String)
         Dim notice As DraviVio.CommonEntities.Library.Common.Notify = Sub(n) Return
@@ -69,18 +66,20 @@ Public Module CatalogOrderJobs
     End Function
 
     Public Function OptionPages() As String
-        Locate("1 Main St", "10001", 118700)
+        Locate("1 Main St", "62701", 118700)
         Dim cm As CatalogManager = CatalogManager.Instance()
         Return cm.GetChooseOptionsXml() & "|" & cm.GetBuildYourOwnXml() & "|" & String.Join(",", cm.GetShowPriceList())
     End Function
 
-    ''' <summary>Checkout: the order, its install schedule, the confirmations, the confirmation mail and
-    ''' the third-party verification of the phone order.</summary>
-    Public Function Order(ByVal item As String, ByVal firstName As String, ByVal email As String) As String
-        Locate("1 Main St", "10001", 118700)
+    ''' <summary>Checkout of the items (comma-separated): the order, its install schedule, the
+    ''' confirmations, the confirmation mail and the third-party verification of the phone order.</summary>
+    Public Function Order(ByVal items As String, ByVal firstName As String, ByVal email As String) As String
+        Locate("1 Main St", "62701", 118700)
         Customer(firstName, email)
         CatalogManager.Instance().GetCatalog()
-        CatalogManager.Instance().AddCartItem(item, Sub(n) Return)
+        For Each item As String In items.Split(","c)
+            CatalogManager.Instance().AddCartItem(item, Sub(n) Return)
+        Next
         Dim om As OrderManager = OrderManager.Instance()
         Dim steps As New List(Of String) From {CStr(om.SubmitOrder())}
         If om.GetOrderConfirmations() Is Nothing Then Return steps(0)
@@ -103,7 +102,7 @@ Public Module CatalogOrderJobs
     End Function
 
     Public Function AffiliateOrder(ByVal item As String, ByVal affiliate As Integer, ByVal email As String) As String
-        Locate("1 Main St", "10001", affiliate)
+        Locate("1 Main St", "62701", affiliate)
         Customer("Bob", email)
         Dim catalog As ICatalog = AffliateCatalogManager.Instance().GetCatalog()
         Dim steps As New List(Of String) From {String.Join(",", catalog.ServicePlans.Keys.Concat(catalog.Bundles.Keys))}

@@ -1,13 +1,15 @@
+Imports DraviVio.CommonEntities.Library.Enumerations
 Imports Xunit
 
 ''' <summary>The catalog and order jobs of the web site library, through the WebSite application, the
 ''' gateway's offers (RalmeTec), content, support and EBS providers and the offers service's stand-in
-''' (zip 10001 gets plans 100, 200, 300 and bundle 400; 99999 gets nothing).</summary>
+''' (zip 62701, where Localize finds the visitor, gets plans 100, 200, 300 and bundle 400; 99999 gets
+''' nothing).</summary>
 Public Class CatalogOrderTests
 
     <Fact>
     Public Sub CatalogOfAnAddressHasThePlansAndBundlesOffered()
-        Assert.Equal("2100 Digital Cable: 41101,499111|2200 Internet: 41201,41202|2300 Phone: 499311|1400 Triple Play: 2200,2100,2300", Site.Run("Catalog", "10001"))
+        Assert.Equal("2100 Digital Cable: 41101,499111|2200 Internet: 41201,41202|2300 Phone: 499311|1400 Triple Play: 2200,2100,2300", Site.Run("Catalog", "62701"))
         Assert.Null(Site.Run("Catalog", "99999"))
     End Sub
 
@@ -49,6 +51,14 @@ Public Class CatalogOrderTests
         Dim steps() As String = CStr(Site.Run("Order", "2200", "Ann", "plan@mail.example")).Split("|"c)
         Assert.StartsWith("HSD=", steps(1))
         Assert.Equal("Internet=" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 08:00", steps(4))
+    End Sub
+
+    <Fact>
+    Public Sub TvAndInternetOrderedTogetherAreScheduledInTheWindowsBothOffer()
+        ' Their confirmations share one schedule (Type4): the install windows both plans are offered.
+        Dim steps() As String = CStr(Site.Run("Order", "2100,2200", "Ann", "tvnet@mail.example")).Split("|"c)
+        Dim both As String = ScheduleType.Type4.ToString()
+        Assert.Equal({both & " 6", "True", both & "=" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 08:00"}, steps.Skip(2).Take(3))
     End Sub
 
     <Fact>

@@ -162,11 +162,15 @@ Namespace G2B
             End If
             Dim windows As IEnumerable(Of XElement) = Data().Elements(XName.Get("InstallWindow", Ns))
             Dim confirmations As New List(Of ConfirmationType)
+            ' One install calendar for the order: a date and time has one window ID in every offer's list.
+            Dim windowIDs As New Dictionary(Of String, String)
             For Each o As OfferOrderType In ordered
                 Dim order As New Order With {.TrackingID = request.TrackingID, .OfferID = o.OfferID, .Windows = New List(Of InstallWindowType)}
                 For d As Integer = 1 To 3
                     For Each w As XElement In windows
-                        order.Windows.Add(New InstallWindowType With {.InstallWindowID = CStr(NextID()), .Date = Date.Today.AddDays(d).ToString("yyyy-MM-dd"), .StartTime = w.@StartTime, .EndTime = w.@EndTime})
+                        Dim day As String = Date.Today.AddDays(d).ToString("yyyy-MM-dd")
+                        If Not windowIDs.ContainsKey(day & w.@StartTime) Then windowIDs(day & w.@StartTime) = CStr(NextID())
+                        order.Windows.Add(New InstallWindowType With {.InstallWindowID = windowIDs(day & w.@StartTime), .Date = day, .StartTime = w.@StartTime, .EndTime = w.@EndTime})
                     Next
                 Next
                 Dim confirmationID As String = "OC" & NextID()
