@@ -516,14 +516,13 @@ Public Class BLAffiliateOrderManager
                     'if cartItems are ServicePlan in WELRAVIO we will only get one confirm for one ScheduleType
                     'Determine schedule window for sp
                     Select Case cartItemsCatg
-                        ' Category values 1, 2 and 3 map to Internet, Television and Phone. This
-                        ' mapping exists only in these literals and in the bundle loop below, so
-                        ' keep the two in step.
-                        Case 1
+                        ' Cable, HSD and Telephoney plans get the Television, Internet and Phone
+                        ' schedule types; the bundle loop below reads the categories the same way.
+                        Case Enumerations.Category.HSD
                             confirmCategory = Enumerations.ScheduleType.Internet
-                        Case 3
+                        Case Enumerations.Category.Telephoney
                             confirmCategory = Enumerations.ScheduleType.Phone
-                        Case 2
+                        Case Enumerations.Category.Cable
                             confirmCategory = Enumerations.ScheduleType.Television
                         Case Else
                             'Determine schedule window for bundle
@@ -535,11 +534,11 @@ Public Class BLAffiliateOrderManager
                             bundleServices = catalogManagerObj.ProductCatalog.Bundles(itmID)
                             For Each itm As BLServicePlan In bundleServices.Children.Values
                                 Select Case itm.Category
-                                    Case 1
+                                    Case Enumerations.Category.HSD
                                         isInternetSelected = True
-                                    Case 3
+                                    Case Enumerations.Category.Telephoney
                                         isPhoneSelected = True
-                                    Case 2
+                                    Case Enumerations.Category.Cable
                                         isTVSelected = True
 
                                 End Select
@@ -668,6 +667,37 @@ Public Class BLAffiliateOrderManager
     Public Overrides Sub GetSchedule(ByVal trackingID As String, ByRef schedule1 As IAffiliateOrder.IAffiliateSchedule, ByRef schedule2 As IAffiliateOrder.IAffiliateSchedule)
         Try
             PopulateLocalVariables(trackingID)
+            ' As the order manager's: a Cable (TV) and an HSD (Internet) plan share one
+            ' InternetAndTelevision schedule holding the window IDs both offer, built once; any
+            ' other confirmation gives its own schedule. Schedules fill schedule1 first and then
+            ' schedule2, in the order of the confirmations.
+            If Not order Is Nothing AndAlso Not order.Confirmations Is Nothing Then
+                Dim blnSchedules As Boolean = False
+                For Each confirm As BLAffiliateOrderConfirmation In order.Confirmations
+                    Dim oSchedule As IAffiliateOrder.IAffiliateSchedule = confirm.Schedules
+                    If confirm.ConfirmationCategory = Enumerations.Category.Cable OrElse confirm.ConfirmationCategory = Enumerations.Category.HSD Then
+                        Dim otherCategory As Enumerations.Category = If(confirm.ConfirmationCategory = Enumerations.Category.Cable, Enumerations.Category.HSD, Enumerations.Category.Cable)
+                        Dim other As IAffiliateOrder.IAffiliateOrderConfirmation = order.Confirmations.Find(Function(c) c.ConfirmationCategory = otherCategory)
+                        If blnSchedules Then
+                            oSchedule = Nothing
+                        ElseIf Not other Is Nothing AndAlso Not oSchedule Is Nothing Then
+                            Dim oScheduleWindowDict As New Dictionary(Of String, IAffiliateOrder.IAffiliateScheduleWindow)
+                            For Each wnd As IAffiliateOrder.IAffiliateScheduleWindow In other.Schedules.ScheduleWindow.Values
+                                If oSchedule.ScheduleWindow.ContainsKey(wnd.ID) Then oScheduleWindowDict.Add(wnd.ID, wnd)
+                            Next
+                            oSchedule = New BLAffiliateSchedule(Enumerations.ScheduleType.InternetAndTelevision, oScheduleWindowDict)
+                            blnSchedules = True
+                        End If
+                    End If
+                    If Not oSchedule Is Nothing Then
+                        If schedule1 Is Nothing Then
+                            schedule1 = oSchedule
+                        Else
+                            schedule2 = oSchedule
+                        End If
+                    End If
+                Next
+            End If
 
         Catch faultex As ApplicationException
 
@@ -810,37 +840,35 @@ Public Class BLAffiliateOrderManager
         Dim confirms As New List(Of BLAffiliateOrderConfirmation)
 
         ' The type arrives as an enum name in text, such as "Internet". Any text that matches no
-        ' case falls to Else and takes the Category.Bundle position.
+        ' case falls to Else and takes the bundle's confirmation.
         Select Case type
             Case Enumerations.ScheduleType.Internet.ToString
-                ' Confirmations is a list, so the enum's numeric value is used as a list position.
-                ' The order must hold each confirmation at the position that equals its
-                ' ScheduleType or Category value. A ScheduleType and a Category with the same
-                ' number refer to the same entry.
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Internet), BLAffiliateOrderConfirmation))
+                ' Each confirmation is found by the category it carries: an HSD plan's for
+                ' Internet, a Cable plan's for Television, a Telephoney plan's for Phone and the
+                ' bundle's (Category.Bundle) for the rest.
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.HSD), BLAffiliateOrderConfirmation))
 
             Case Enumerations.ScheduleType.Phone.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Phone), BLAffiliateOrderConfirmation))
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.Telephoney), BLAffiliateOrderConfirmation))
 
             Case Enumerations.ScheduleType.Television.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Television), BLAffiliateOrderConfirmation))
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.Cable), BLAffiliateOrderConfirmation))
 
-            ' Internet and television together yield two confirmations, one at each service
-            ' position. Internet with phone, and television with phone, yield only the bundle
-            ' entry.
+            ' Internet and television together yield two confirmations, one for each plan.
+            ' Internet with phone, and television with phone, yield only the bundle's.
             Case Enumerations.ScheduleType.InternetAndTelevision.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Internet), BLAffiliateOrderConfirmation)) 'Bundle
-                confirms.Add(CType(order.Confirmations(Enumerations.ScheduleType.Television), BLAffiliateOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.HSD), BLAffiliateOrderConfirmation))
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.Cable), BLAffiliateOrderConfirmation))
 
             Case Enumerations.ScheduleType.InternetAndPhone.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
 
             Case Enumerations.ScheduleType.TelevisionAndPhone.ToString
-                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
 
             Case Else
 
-                confirms.Add(CType(order.Confirmations(Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
+                confirms.Add(CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = Enumerations.Category.Bundle), BLAffiliateOrderConfirmation)) 'Bundle
 
         End Select
 
@@ -887,20 +915,20 @@ Public Class BLAffiliateOrderManager
                         category = Enumerations.Category.Bundle
                     End If
 
-                    ' The category is a Category value and is used as a list position, the same
-                    ' rule as in IdentifyConfirmations. When the offer ID matches neither a
-                    ' service plan key nor a bundle key, category keeps the value from the
-                    ' previous confirmation.
-                    appointment = CType(order.Confirmations(category).Appointment, BLAffiliateInstallation)
+                    ' The confirmation is the one carrying the offer's category, as in
+                    ' IdentifyConfirmations. When the offer ID matches neither a service plan key
+                    ' nor a bundle key, category keeps the value from the previous confirmation.
+                    Dim confirm As BLAffiliateOrderConfirmation = CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = category), BLAffiliateOrderConfirmation)
+                    appointment = CType(confirm.Appointment, BLAffiliateInstallation)
 
                     'Get iAffiliate schedule
-                    schedule = order.Confirmations(category).Schedules.ScheduleWindow(.InstallWindowID)
+                    schedule = confirm.Schedules.ScheduleWindow(.InstallWindowID)
 
                     'Load confirmNumber and Type into the order object
                     appointment = New BLAffiliateInstallation(.InstallWindowID, .InstallConfirmationID, _
                         .FollowUpMessage, schedule.ScheduleDate, schedule.StartTime, schedule.EndTime)
 
-                    CType(order.Confirmations(category), BLAffiliateOrderConfirmation).Appointment = appointment
+                    confirm.Appointment = appointment
 
                 End With
 
@@ -1063,7 +1091,7 @@ Public Class BLAffiliateOrderManager
                         confirmCategory = checkConfirm.ConfirmationCategory
                         If Not order.Confirmations Is Nothing Then
                             If order.Confirmations.Count > 0 Then
-                                confirm = order.Confirmations(0)
+                                confirm = checkConfirm
 
                             End If
                         End If

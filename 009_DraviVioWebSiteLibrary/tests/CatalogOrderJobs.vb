@@ -101,17 +101,22 @@ Public Module CatalogOrderJobs
         Return String.Join("|", steps)
     End Function
 
-    Public Function AffiliateOrder(ByVal item As String, ByVal affiliate As Integer, ByVal email As String) As String
+    ''' <summary>An affiliate's checkout of the items (comma-separated), as Order.</summary>
+    Public Function AffiliateOrder(ByVal items As String, ByVal affiliate As Integer, ByVal email As String) As String
         Locate("1 Main St", "62701", affiliate)
         Customer("Bob", email)
         Dim catalog As ICatalog = AffliateCatalogManager.Instance().GetCatalog()
         Dim steps As New List(Of String) From {String.Join(",", catalog.ServicePlans.Keys.Concat(catalog.Bundles.Keys))}
-        AffliateCatalogManager.Instance().AddCartItem(item, Sub(n) Return)
+        For Each item As String In items.Split(","c)
+            AffliateCatalogManager.Instance().AddCartItem(item, Sub(n) Return)
+        Next
         Dim om As AffiliateOrderManager = AffiliateOrderManager.Instance()
         steps.Add(CStr(om.SubmitOrder()))
-        Dim confirmation As IAffiliateOrder.IAffiliateOrderConfirmation = om.GetOrderConfirmations().Single()
-        steps.Add(confirmation.ConfirmationCategory.ToString() & " " & confirmation.Schedules.Type.ToString() & " " & confirmation.Schedules.ScheduleWindow.Count)
-        steps.Add(CStr(om.SubmitSchedules(confirmation.Schedules.Type.ToString(), New List(Of String) From {confirmation.Schedules.ScheduleWindow.Keys.First()}, Nothing, Nothing)))
+        steps.Add(String.Join(",", om.GetOrderConfirmations().Select(Function(c) c.ConfirmationCategory.ToString() & " " & c.Schedules.Type.ToString())))
+        Dim schedule1 As IAffiliateOrder.IAffiliateSchedule = Nothing, schedule2 As IAffiliateOrder.IAffiliateSchedule = Nothing
+        om.GetSchedule(schedule1, schedule2)
+        steps.Add(schedule1.Type.ToString() & " " & schedule1.ScheduleWindow.Count)
+        steps.Add(CStr(om.SubmitSchedules(schedule1.Type.ToString(), New List(Of String) From {schedule1.ScheduleWindow.Keys.First()}, Nothing, Nothing)))
         Dim appointments As Dictionary(Of Enumerations.ScheduleType, IAffiliateOrder.IAffiliateAppointment) = Nothing
         om.GetAppointments(appointments)
         steps.Add(String.Join(",", appointments.Select(Function(a) a.Key.ToString() & "=" & a.Value.InstallDate & " " & a.Value.StartTime)))

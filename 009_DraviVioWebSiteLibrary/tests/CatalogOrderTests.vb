@@ -49,7 +49,7 @@ Public Class CatalogOrderTests
     <Fact>
     Public Sub PlanOrderedAloneIsScheduledByItsCategory()
         Dim steps() As String = CStr(Site.Run("Order", "2200", "Ann", "plan@mail.example")).Split("|"c)
-        Assert.StartsWith("HSD=", steps(1))
+        Assert.StartsWith(Category.HSD.ToString() & "=", steps(1))
         Assert.Equal("Internet=" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 08:00", steps(4))
     End Sub
 
@@ -71,10 +71,26 @@ Public Class CatalogOrderTests
     Public Sub AffiliateOrdersFromItsOwnCatalog()
         Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
         Dim email As String = Guid.NewGuid.ToString("N").Substring(0, 8) & "@mail.example"
-        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100, email))
+        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7|Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100, email))
         Dim body As String = MailTo(email)
         Assert.Contains("Dear Bob Doe", body)
         Assert.Contains("Installation: " & tomorrow & " 08:00", body)
+    End Sub
+
+    <Fact>
+    Public Sub AffiliatePlansAreScheduledAloneAndTogether()
+        Dim install As String = "=" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 08:00"
+        Dim email As String = Guid.NewGuid.ToString("N").Substring(0, 8) & "@mail.example"
+        Dim tv As String = ScheduleType.Television.ToString(), internet As String = ScheduleType.Internet.ToString(), both As String = ScheduleType.InternetAndTelevision.ToString()
+        ' A cable plan alone: a TV install of its own.
+        Assert.Equal(String.Join("|", "2100,2200,2300,1400", "True", Category.Cable.ToString() & " " & tv, tv & " 6", "True", tv & install, "Digital Cable", "=0.00"),
+                     Site.Run("AffiliateOrder", "2100", 200100, "tv" & email))
+        ' TV and Internet: one schedule of the windows both are offered, an install for each, each in the mail.
+        Assert.Equal(String.Join("|", "2100,2200,2300,1400", "True", Category.Cable.ToString() & " " & tv & "," & Category.HSD.ToString() & " " & internet, both & " 6", "True",
+                                 tv & install & "," & internet & install, "Digital Cable,Internet", "=0.00"), Site.Run("AffiliateOrder", "2100,2200", 200100, email))
+        Dim body As String = MailTo(email)
+        Assert.Contains("<td align=right>Digital Cable</td>", body)
+        Assert.Contains("<td align=right>Internet</td>", body)
     End Sub
 
     ''' <summary>The body of the one mail the SMTP sink took for the address.</summary>

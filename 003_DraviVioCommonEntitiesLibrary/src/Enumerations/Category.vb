@@ -21,7 +21,6 @@ Public Enum Category
     PremiumCable = 2
     Equipment = 3
     NoAppointment = 4
-    ' The affiliate order manager reads its list of confirmations at this position: a bundle's is the first.
-    Bundle = 0
+    Bundle = 13
 End Enum
 End Namespace
