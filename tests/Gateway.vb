@@ -3,7 +3,8 @@ Imports System.Runtime.Remoting.Channels.Http
 
 ''' <summary>
 ''' Reaches the running gateway as the web site does: the HTTP channel with the binary formatter
-''' and Activator.GetObject on the provider's .rem URL. Linked into each VB test project.
+''' and Activator.GetObject on the provider's .rem URL. Linked into each VB test project, with 009's
+''' ResponseClosingSink.
 ''' </summary>
 Public NotInheritable Class Gateway
     Public Const Url As String = "http://127.0.0.1:8081/"
@@ -14,10 +15,9 @@ Public NotInheritable Class Gateway
     Public Shared Function Provider(Of T)(ByVal name As String) As T
         SyncLock Registered
             If ChannelServices.GetChannel("http") Is Nothing Then
-                ' Mono's remoting client never gives its HTTP connections back: let it open as many as it needs.
-                Net.ServicePointManager.DefaultConnectionLimit = Integer.MaxValue
                 Dim props As New Hashtable From {{"name", "http"}}
-                ChannelServices.RegisterChannel(New HttpChannel(props, New BinaryClientFormatterSinkProvider(), New BinaryServerFormatterSinkProvider()), False)
+                Dim formatter As New BinaryClientFormatterSinkProvider() With {.Next = New ResponseClosingSink()}
+                ChannelServices.RegisterChannel(New HttpChannel(props, formatter, New BinaryServerFormatterSinkProvider()), False)
             End If
         End SyncLock
         Return CType(Activator.GetObject(GetType(T), Url & name & ".rem"), T)

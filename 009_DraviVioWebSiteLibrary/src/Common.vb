@@ -26,7 +26,10 @@ Public Class Common
             If System.Runtime.Remoting.Channels.ChannelServices.RegisteredChannels.Length = 0 Then
                 properties = New System.Collections.Hashtable()
                 properties("name") = "Channel1"
-                channel = New System.Runtime.Remoting.Channels.Http.HttpChannel(properties, New System.Runtime.Remoting.Channels.BinaryClientFormatterSinkProvider(), New System.Runtime.Remoting.Channels.BinaryServerFormatterSinkProvider())
+                ' Behind the formatter, a sink that closes each HTTP response, so its connection is given back.
+                Dim formatter As New System.Runtime.Remoting.Channels.BinaryClientFormatterSinkProvider()
+                formatter.Next = New ResponseClosingSink()
+                channel = New System.Runtime.Remoting.Channels.Http.HttpChannel(properties, formatter, New System.Runtime.Remoting.Channels.BinaryServerFormatterSinkProvider())
                 ' False registers the channel without requiring security.
                 System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(channel, False)
             End If

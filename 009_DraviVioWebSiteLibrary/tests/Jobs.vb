@@ -14,6 +14,15 @@ Public Module Jobs
         Return String.Join("|", settings.WebConfigSetting.Select(Function(s) s.key & "=" & s.XMLData))
     End Function
 
+    ''' <summary>How many more files (sockets among them) the site's process holds open after that many provider calls.</summary>
+    Public Function OpenFilesAfterCalls(ByVal location As String, ByVal calls As Integer) As Integer
+        Dim before As Integer = IO.Directory.GetFileSystemEntries("/proc/self/fd").Length
+        For i As Integer = 1 To calls
+            WebConfigSettings(location)
+        Next
+        Return IO.Directory.GetFileSystemEntries("/proc/self/fd").Length - before
+    End Function
+
     Public Function AddAndGetDocument(ByVal title As String) As String
         Dim site As SiteManager = SiteManager.Instance()
         Dim document As New BLHTMLDocument

@@ -99,6 +99,12 @@ Public Class SiteTests
     End Sub
 
     <Fact>
+    Public Sub ProviderCallsGiveTheirGatewayConnectionsBack()
+        ' The site is hosted in this process: 100 provider calls leave no connection a call open.
+        Assert.InRange(CInt(Site.Run("OpenFilesAfterCalls", "/nowhere.aspx", 100)), -100, 30)
+    End Sub
+
+    <Fact>
     Public Sub ErrorsAreLoggedToTheQueue()
         Dim text As String = Unique("error")
         Dim queue As New MessageQueue(CStr(Site.Run("LogError", text)))
