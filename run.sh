@@ -58,7 +58,7 @@ start() {
   (python3 "$ROOT/stubs/smtp_sink.py" $RUN/mail 25 >$RUN/smtp.log 2>&1 & echo $! > $RUN/smtp.pid)
   # The log transfer job's FTP host, mapped to this machine.
   grep -q ' files.example$' /etc/hosts || echo '127.0.0.1 files.example' >> /etc/hosts
-  mkdir -p $RUN/logs/archive
+  mkdir -p $RUN/logs
   (/usr/bin/python3 "$ROOT/stubs/ftp_server.py" $RUN/ftp 21 >$RUN/ftp.log 2>&1 & echo $! > $RUN/ftp.pid)
   wait_port 21
   # The error queue's host is this machine's name, which need not resolve to the loopback address.

@@ -49,6 +49,7 @@ namespace DraviVio.Common.Quartz
 				sbLogFileText.AppendLine($"    Upload File Complete, status code {statusCode}: desc: {statusDescription}");
 
 				/** we are done with it so move it to the archive dir **/
+				Directory.CreateDirectory(archiveDir);
 				fileInfo.MoveTo(Path.Combine(archiveDir, string.Format("{0}.{1}", fileInfo.Name, DateTime.Now.ToString("yyyyMMdd-Hmmss"))));
 			}
 			catch (Exception ex)

@@ -17,7 +17,6 @@ namespace DraviVio.Common.Quartz.Tests
         static string LogFile(DateTime day)
         {
             var name = Guid.NewGuid().ToString("N") + "service" + day.ToString("yyyy-MM-dd") + ".log";
-            Directory.CreateDirectory(Path.Combine(Logs, "archive"));
             File.WriteAllText(Path.Combine(Logs, name), "log of " + name);
             return name;
         }
@@ -36,6 +35,7 @@ namespace DraviVio.Common.Quartz.Tests
         [Fact]
         public async Task OlderLogsAreSentAndArchivedTodaysStays()
         {
+            if (Directory.Exists(Path.Combine(Logs, "archive"))) Directory.Delete(Path.Combine(Logs, "archive"), true);  // the job makes its archive folder
             string old = LogFile(DateTime.Now.AddDays(-1)), today = LogFile(DateTime.Now);
             await RunJob();
 
