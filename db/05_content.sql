@@ -1,8 +1,8 @@
--- CONTENT and dbo schemas: the content store of 005_ContentProvider (content keyed by user control,
+-- CONTENT and dbo schemas: the content store of ContentProvider (content keyed by user control,
 -- locale, owner and organisation; versions, schedules, images, binary files), its catalog and
 -- organisation lookups, the persisted shopping cart and the page templates. Column names are the
--- ones the callers read: 009 deserializes the XML the provider builds from these result sets into
--- 003 ContentSchema (VERSION, IMAGE, BINARYFILE, SCHEDULE) and OWNERLIST/OWNERDATA.
+-- ones the callers read: DraviVio.WebSite.Library deserializes the XML the provider builds from these result sets into
+-- DraviVio.CommonEntities.Library ContentSchema (VERSION, IMAGE, BINARYFILE, SCHEDULE) and OWNERLIST/OWNERDATA.
 -- A parameter the provider leaves out arrives as NULL; 0 and '' organisation values mean none.
 -- A version is live while one of its schedules covers the present moment.
 CREATE DATABASE IF NOT EXISTS `CONTENT` CHARACTER SET utf8mb4;
@@ -89,7 +89,7 @@ CREATE TABLE IF NOT EXISTS `CONTENT`.`BINARYFILE` (
   KEY IX_BINARYFILE_NAME (BinaryFileName, BinaryFileExtension)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Owners content is written for, by owner type (003 Enumerations.OwnerType), and the catalog lists.
+-- Owners content is written for, by owner type (DraviVio.CommonEntities.Library Enumerations.OwnerType), and the catalog lists.
 CREATE TABLE IF NOT EXISTS `CONTENT`.`OWNERTYPE` (
   ID INT NOT NULL PRIMARY KEY,
   DESCRIPTION VARCHAR(100) NOT NULL

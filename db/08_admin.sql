@@ -1,4 +1,4 @@
--- ADMIN schema: the error-code map of 008_ErrorMappingProvider. Application_Start of the gateway
+-- ADMIN schema: the error-code map of ErrorMappingProvider. Application_Start of the gateway
 -- loads the whole table; an unknown code is added through the procedure and the map reloaded.
 CREATE TABLE IF NOT EXISTS `ADMIN`.`ERROR_CODE_MAPPING` (
   ID INT NOT NULL AUTO_INCREMENT PRIMARY KEY,

@@ -1,4 +1,4 @@
--- Content the web site's order jobs (009 BLOrderManager and BLAffiliateOrderManager,
+-- Content the web site's order jobs (DraviVio.WebSite.Library BLOrderManager and BLAffiliateOrderManager,
 -- SendOrderConfirmationEmail) need: the order confirmation mail templates of owner 1, user control
 -- OrderConfirmationEMail of owner type BusinessLogic (16) and affiliate:orderconfirmationemail of
 -- owner type Affiliate (7).

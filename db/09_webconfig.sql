@@ -1,4 +1,4 @@
--- ADMIN tables and procedures of the web config provider (gateway/WebConfigProvider, IWebConfigProvider of 003),
+-- ADMIN tables and procedures of the web config provider (gateway/WebConfigProvider, IWebConfigProvider of DraviVio.CommonEntities.Library),
 -- written from its caller: the settings (ID, key, XML data) kept for a request location of the web site.
 CREATE DATABASE IF NOT EXISTS `ADMIN` CHARACTER SET utf8mb4;
 

@@ -1,4 +1,4 @@
--- ORDER schema: the order log of 010_RalmeTec (ProviderManager.LogOrder, written before SubmitOrder
+-- ORDER schema: the order log of RalmeTec (ProviderManager.LogOrder, written before SubmitOrder
 -- calls the ordering service). Each CREATE_* procedure returns the new row ID in its first result set;
 -- child rows carry the ID of their parent (address <- order <- offer order <- customization <- item).
 CREATE DATABASE IF NOT EXISTS `ORDER` CHARACTER SET utf8mb4;
@@ -106,7 +106,7 @@ BEGIN
 END$$
 DELIMITER ;
 
--- The friendly text of the ordering service's refusal code (008's map, read by 010 through
+-- The friendly text of the ordering service's refusal code (ErrorMappingProvider's map, read by RalmeTec through
 -- GetFriendlyMessage("RALMETEC", code)); codes not listed are added on demand by 008.
 INSERT INTO `ADMIN`.`ERROR_CODE_MAPPING` (DATA_SOURCE_NAME, DATA_SOURCE_ERROR_CODE, DATA_SOURCE_ERROR_MESSAGE, CCOM_RELATED_ERROR_CODE, CCOM_DISPLAY_MESSAGE)
 SELECT 'RALMETEC', '18010', 'Offer is not offered at this address', '18010', 'Sorry, part of your order is not available at your address.'

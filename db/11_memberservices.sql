@@ -1,4 +1,4 @@
--- The friendly texts of the member services back end's error codes (008's map, read by 011 through
+-- The friendly texts of the member services back end's error codes (ErrorMappingProvider's map, read by MemberServicesProvider through
 -- GetErrorMessageList("MEMBERSERVICES", codes, text)); codes not listed are added on demand by 008.
 INSERT INTO `ADMIN`.`ERROR_CODE_MAPPING` (DATA_SOURCE_NAME, DATA_SOURCE_ERROR_CODE, DATA_SOURCE_ERROR_MESSAGE, CCOM_RELATED_ERROR_CODE, CCOM_DISPLAY_MESSAGE)
 SELECT s.NAME, s.CODE, s.MESSAGE, s.CODE, s.DISPLAY FROM (

@@ -1,6 +1,6 @@
--- SUPPORT schema tables: the knowledge base of 013_SupportProvider (documents, folders, related
--- documents, comments), also searched by 012_SearchProvider (12_search.sql). Column names as the
--- code reads them. Text columns hold HTML-encoded text (013 encodes on write, decodes on read).
+-- SUPPORT schema tables: the knowledge base of SupportProvider (documents, folders, related
+-- documents, comments), also searched by SearchProvider (12_search.sql). Column names as the
+-- code reads them. Text columns hold HTML-encoded text (SupportProvider encodes on write, decodes on read).
 CREATE DATABASE IF NOT EXISTS `SUPPORT` CHARACTER SET utf8mb4;
 
 CREATE TABLE IF NOT EXISTS `SUPPORT`.`DocumentFolder` (

@@ -1,4 +1,4 @@
--- Search of 012_SearchProvider over the SUPPORT documents (11_support_tables.sql) and, for the site
+-- Search of SearchProvider over the SUPPORT documents (11_support_tables.sql) and, for the site
 -- search, the searchable CONTENT versions (05_content.sql). The search string arrives HTML-encoded,
 -- as the documents' text is stored. Registrations for updates go into CUSTOMER.REGISTRATION.
 DELIMITER $$

@@ -1,4 +1,4 @@
--- SUPPORT procedures of 013_SupportProvider, written from their callers (tables: 11_support_tables.sql).
+-- SUPPORT procedures of SupportProvider, written from their callers (tables: 11_support_tables.sql).
 -- Text arrives HTML-encoded from the provider and is returned as stored; the provider decodes it.
 CREATE DATABASE IF NOT EXISTS `SUPPORT` CHARACTER SET utf8mb4;
 

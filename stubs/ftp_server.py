@@ -1,5 +1,5 @@
 #!/usr/bin/env python3
-# Stand-in for the FTP host that 002's MyJob sends the log files to (run.sh maps its name to 127.0.0.1):
+# Stand-in for the FTP host that DraviVio.Common.Quartz's MyJob sends the log files to (run.sh maps its name to 127.0.0.1):
 # Debian's pyftpdlib on 127.0.0.1:21 (or the port given), taking any user name and password, storing
 # the uploads in the folder given, for runs and tests to read.
 import os, sys

@@ -3,7 +3,7 @@ Imports System.Runtime.Remoting.Channels.Http
 
 ''' <summary>
 ''' Reaches the running gateway as the web site does: the HTTP channel with the binary formatter
-''' and Activator.GetObject on the provider's .rem URL. Linked into each VB test project, with 009's
+''' and Activator.GetObject on the provider's .rem URL. Linked into each VB test project, with DraviVio.WebSite.Library's
 ''' ResponseClosingSink.
 ''' </summary>
 Public NotInheritable Class Gateway

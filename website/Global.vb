@@ -2,7 +2,7 @@ Imports System.Configuration
 Imports System.Web
 
 ''' <summary>
-''' The web site's start: 009's managers and handlers read their settings from Application state.
+''' The web site's start: DraviVio.WebSite.Library's managers and handlers read their settings from Application state.
 ''' </summary>
 Public Class [Global]
     Inherits HttpApplication

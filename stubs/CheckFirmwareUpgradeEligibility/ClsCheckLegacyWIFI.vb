@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Stand-in for the outside class CheckFirmwareUpgradeEligibility.ClsCheckLegacyWIFI (firmware
 ''' upgrade eligibility of legacy WiFi gateways), which is not in the code. Only the members
-''' 013_SupportProvider calls: the customer is named by account number and its zip code, or by
+''' SupportProvider calls: the customer is named by account number and its zip code, or by
 ''' phone number and its zip code; the device by its MAC address. The device is eligible when its
 ''' MAC address belongs to one of the legacy WiFi gateway makers below (small sample data).
 ''' </summary>

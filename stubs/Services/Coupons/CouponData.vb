@@ -2,9 +2,9 @@ Imports CouponProvider
 
 ''' <summary>
 ''' Stand-in for the coupon back office behind the three coupon services (RedemptionService,
-''' CouponStatusService, RedemptionHistoryService) that 006_CouponProvider calls. Coupons, gift cards
+''' CouponStatusService, RedemptionHistoryService) that CouponProvider calls. Coupons, gift cards
 ''' and account addresses come from App_Data/coupons.xml; redemptions are kept in memory while the
-''' application runs, one allowed redemption count per account and coupon. The three proxies of 006
+''' application runs, one allowed redemption count per account and coupon. The three proxies of CouponProvider
 ''' have their own Result, CouponStatusResult and RedeemedEvent types with the same member names, so
 ''' these are filled late bound.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports CouponProvider.WSRedemptionServiceStatus
 
 ''' <summary>
 ''' Stand-in for the coupon back office's CouponStatusService.asmx (GetCouponStatus), which
-''' 006_CouponProvider calls through its WSRedemptionServiceStatus proxy. It answers with that
+''' CouponProvider calls through its WSRedemptionServiceStatus proxy. It answers with that
 ''' proxy's own types, namespace and SOAP action: the coupon of CouponData as the account sees it,
 ''' with the account's latest redemption of it.
 ''' </summary>

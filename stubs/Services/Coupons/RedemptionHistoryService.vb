@@ -5,7 +5,7 @@ Imports CouponProvider.WSRedemptionServiceHistory
 
 ''' <summary>
 ''' Stand-in for the coupon back office's RedemptionHistoryService.asmx (GetCouponRemptionHistory),
-''' which 006_CouponProvider calls through its WSRedemptionServiceHistory proxy. It answers with that
+''' which CouponProvider calls through its WSRedemptionServiceHistory proxy. It answers with that
 ''' proxy's own types, namespace and SOAP action: one entry per redemption the account made, oldest
 ''' first.
 ''' </summary>

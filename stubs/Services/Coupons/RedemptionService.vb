@@ -5,7 +5,7 @@ Imports CouponProvider.WSRedemptionServiceRedeem
 
 ''' <summary>
 ''' Stand-in for the coupon back office's RedemptionService.asmx (RedeemCoupon, GiftCardLookup,
-''' RedeemGiftCard, GetCustomerAddress), which 006_CouponProvider calls through its
+''' RedeemGiftCard, GetCustomerAddress), which CouponProvider calls through its
 ''' WSRedemptionServiceRedeem proxy. It answers with that proxy's own types, namespace and SOAP
 ''' actions from the data of CouponData.
 ''' </summary>

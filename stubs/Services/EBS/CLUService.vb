@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WSCLU
 
 ''' <summary>
-''' Stand-in for the channel lineup service (CLUService) that 007_EBSServicesProvider calls through
+''' Stand-in for the channel lineup service (CLUService) that EBSServicesProvider calls through
 ''' its WSCLU proxy, with that proxy's types, namespace and SOAP actions. Lineups come from
 ''' App_Data/ebs.xml: by system code and FTA, or by the zip they serve; a service level name keeps
 ''' the channels up to that level.

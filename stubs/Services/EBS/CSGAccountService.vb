@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WSCSG_CustomerAccount
 
 ''' <summary>
-''' Stand-in for the CSG billing account service (AccountService) that 007_EBSServicesProvider
+''' Stand-in for the CSG billing account service (AccountService) that EBSServicesProvider
 ''' calls through its WSCSG_CustomerAccount proxy, with that proxy's types, namespace and SOAP
 ''' actions. A plain stand-in: it looks the CSG accounts of App_Data/ebs.xml up by the request's
 ''' criteria, checks the PIN and gives the current statement from the account's balance.

@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WSCSG_Order
 
 ''' <summary>
-''' Stand-in for the CSG order service (OrderService) that 007_EBSServicesProvider calls through its
+''' Stand-in for the CSG order service (OrderService) that EBSServicesProvider calls through its
 ''' WSCSG_Order proxy, with that proxy's types, namespace and SOAP action. A plain stand-in: the
 ''' orders of App_Data/ebs.xml of the customer's CSG accounts, in the status asked for.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WSCSG_Payment
 
 ''' <summary>
-''' Stand-in for the CSG payment service (PaymentService) that 007_EBSServicesProvider calls
+''' Stand-in for the CSG payment service (PaymentService) that EBSServicesProvider calls
 ''' through its WSCSG_Payment proxy, with that proxy's types, namespace and SOAP actions. A plain
 ''' stand-in: payments to the CSG accounts of App_Data/ebs.xml are authorised unless the card or
 ''' bank routing number does not check out or the card has expired.

@@ -6,7 +6,7 @@ Imports EBSServicesProvider.WS_CustomerOrderCriteria
 
 ''' <summary>
 ''' Stand-in for the customer order criteria service (CustomerOrderService) that
-''' 007_EBSServicesProvider calls through its WS_CustomerOrderCriteria proxy, with that proxy's
+''' EBSServicesProvider calls through its WS_CustomerOrderCriteria proxy, with that proxy's
 ''' types, namespace and SOAP action: the house of the account of App_Data/ebs.xml found by account
 ''' (house) or by name and phone, with the account as its current resident, its balance and orders.
 ''' </summary>

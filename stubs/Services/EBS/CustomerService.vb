@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WS_Customer
 
 ''' <summary>
-''' Stand-in for the CSG customer service (CustomerService) that 007_EBSServicesProvider calls
+''' Stand-in for the CSG customer service (CustomerService) that EBSServicesProvider calls
 ''' through its WS_Customer proxy, with that proxy's types, namespace and SOAP actions. A plain
 ''' stand-in: the customer of the CSG accounts of App_Data/ebs.xml, and its custom fields, which
 ''' UpdateCustomField sets in memory (field 4 is the customer's security code).

@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WS_DataService
 
 ''' <summary>
-''' Stand-in for the data service (DataService) that 007_EBSServicesProvider calls through its
+''' Stand-in for the data service (DataService) that EBSServicesProvider calls through its
 ''' WS_DataService proxy, with that proxy's types, namespace and SOAP action. It answers the three
 ''' queries the provider runs from their parameters and the accounts of App_Data/ebs.xml, as a
 ''' DataSet's XML: a customer's transferred CSG accounts (ACCOUNTID), the CSG accounts an ICOMS

@@ -1,9 +1,9 @@
 ''' <summary>
 ''' Stand-in for the data behind the EBS outside services (CSG and ICOMS billing, channel lineup,
 ''' serviceability, location, LERG, third-party verification, customer and data services) that
-''' 007_EBSServicesProvider calls. Accounts, lineups, LERG blocks and orders come from
+''' EBSServicesProvider calls. Accounts, lineups, LERG blocks and orders come from
 ''' App_Data/ebs.xml; custom fields written through the customer service are kept in memory while
-''' the application runs. Each proxy of 007 has its own Result type with the same member names, so
+''' the application runs. Each proxy of EBSServicesProvider has its own Result type with the same member names, so
 ''' results are filled late bound.
 ''' </summary>
 Namespace EBS

@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WSICOMS_CustomerAccount
 
 ''' <summary>
-''' Stand-in for the ICOMS billing account service (AccountService) that 007_EBSServicesProvider
+''' Stand-in for the ICOMS billing account service (AccountService) that EBSServicesProvider
 ''' calls through its WSICOMS_CustomerAccount proxy for accounts and payments, with that proxy's
 ''' types, namespace and SOAP actions. A plain stand-in: ICOMS accounts of App_Data/ebs.xml by
 ''' account and site, the PIN check, the current statement from the balance, and payments

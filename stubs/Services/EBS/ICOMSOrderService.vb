@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WSICOMS_Order
 
 ''' <summary>
-''' Stand-in for the ICOMS order service (OrderService) that 007_EBSServicesProvider calls through
+''' Stand-in for the ICOMS order service (OrderService) that EBSServicesProvider calls through
 ''' its WSICOMS_Order proxy, with that proxy's types, namespace and SOAP action. A plain stand-in:
 ''' the work orders of App_Data/ebs.xml of the ICOMS account, or the one work order asked for.
 ''' </summary>

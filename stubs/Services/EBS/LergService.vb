@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WS_Telephony
 
 ''' <summary>
-''' Stand-in for the LERG service (LergService) that 007_EBSServicesProvider calls through its
+''' Stand-in for the LERG service (LergService) that EBSServicesProvider calls through its
 ''' WS_Telephony proxy, with that proxy's types, namespaces and SOAP action: the LERG 6 blocks of
 ''' App_Data/ebs.xml for the NPA and, when given, the NXX.
 ''' </summary>

@@ -6,7 +6,7 @@ Imports EBSServicesProvider.WS_Location
 
 ''' <summary>
 ''' Stand-in for the location-by-phone service (LocationServiceSchema) that
-''' 007_EBSServicesProvider calls through its WS_Location proxy, with that proxy's types, namespace
+''' EBSServicesProvider calls through its WS_Location proxy, with that proxy's types, namespace
 ''' and SOAP action: the address of the account of App_Data/ebs.xml with that telephone number.
 ''' </summary>
 Namespace EBS

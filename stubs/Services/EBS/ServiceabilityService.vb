@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports EBSServicesProvider.WSGetServiceability
 
 ''' <summary>
-''' Stand-in for the serviceability service (ServiceabilityService) that 007_EBSServicesProvider
+''' Stand-in for the serviceability service (ServiceabilityService) that EBSServicesProvider
 ''' calls through its WSGetServiceability proxy, with that proxy's types, namespace and SOAP action.
 ''' The location is the account or telephone number's address, or the address asked about; video
 ''' is available where a lineup of App_Data/ebs.xml serves the zip, data and telephony as that zip

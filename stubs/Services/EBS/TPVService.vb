@@ -6,7 +6,7 @@ Imports EBSServicesProvider.WS_ELOA
 
 ''' <summary>
 ''' Stand-in for the third-party verification (voice log inquiry) service (EBSTPVService) that
-''' 007_EBSServicesProvider calls through its WS_ELOA proxy, with that proxy's types, namespace and
+''' EBSServicesProvider calls through its WS_ELOA proxy, with that proxy's types, namespace and
 ''' SOAP action: the order is verified when the account of App_Data/ebs.xml at the telephone number
 ''' is in the name given.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports RalmeTec.WSG2B
 
 ''' <summary>
-''' Stand-in for the outside offers-and-orders service (G2BV41, version 4.1) that 010_RalmeTec calls
+''' Stand-in for the outside offers-and-orders service (G2BV41, version 4.1) that RalmeTec calls
 ''' through its WSG2B proxy: QueryOffers, QueryOffersResubmit, Authenticate, SubmitOrder, CancelOrder
 ''' and ScheduleInstall, with that proxy's own types, namespace and SOAP actions. Offers come from
 ''' App_Data/offers.xml by the zip code of the address; queries and orders are kept in memory while the

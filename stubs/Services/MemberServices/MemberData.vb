@@ -3,10 +3,10 @@ Imports MemberServicesProvider.WSMemberServices
 ''' <summary>
 ''' Stand-in for the data of the member services back end (member logins and the mailboxes, web
 ''' spaces and security keys of the accounts' service packages) behind the two services
-''' 011_MemberServicesProvider calls: WSInterfaces.asmx and the OSS API. Accounts, their packages
+''' MemberServicesProvider calls: WSInterfaces.asmx and the OSS API. Accounts, their packages
 ''' and the security questions come from App_Data/members.xml; logins, mailboxes, web spaces and
 ''' keys are created by calls and kept in memory while the application runs. A refusal is the
-''' status FAILURE with one of the error codes below, which 008 maps for source MEMBERSERVICES.
+''' status FAILURE with one of the error codes below, which ErrorMappingProvider maps for source MEMBERSERVICES.
 ''' </summary>
 Namespace MemberServices
 

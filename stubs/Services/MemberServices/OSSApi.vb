@@ -3,7 +3,7 @@ Imports System.Xml
 
 ''' <summary>
 ''' Stand-in for the OSS API (SOAP action OSSRequest, hand-built messages) that
-''' 011_MemberServicesProvider's OSSApiClient calls: getEncryptStringRequest (the auth string of
+''' MemberServicesProvider's OSSApiClient calls: getEncryptStringRequest (the auth string of
 ''' the account tools link) and OSSRequest method getLogin by accountNumber (the account's latest
 ''' login) or username, with the login's security question and answer from MemberData. The
 ''' reply's elements carry the th: prefix the client reads them by, one per line.

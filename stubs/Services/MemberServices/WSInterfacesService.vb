@@ -6,7 +6,7 @@ Imports MemberServicesProvider.WSMemberServices
 ''' <summary>
 ''' Stand-in for the member services back end's WSInterfaces web service (SOAP 1.1 RPC/encoded,
 ''' empty SOAP action, routed by the request element), with the operations that
-''' 011_MemberServicesProvider calls through its WSMemberServices proxy, answered with that proxy's
+''' MemberServicesProvider calls through its WSMemberServices proxy, answered with that proxy's
 ''' own types. A plain stand-in of the sign-in service: logins with their password and security
 ''' question, the mailboxes, web spaces and security keys of the accounts' packages (MemberData).
 ''' CSR credentials are accepted as given.
