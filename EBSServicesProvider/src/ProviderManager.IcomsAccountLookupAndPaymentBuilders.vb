@@ -72,7 +72,7 @@ Partial Public Class ProviderManager
             ' Declared as VarChar of size 25 for the CSG account number passed to
             ' uspGetICOMSAccountFromCsgAccount.
             Param10.DBSize = 25
-            Param10.DBValue = CType(lData.AccountNumberCSG, String)
+            Param10.DBValue = lData.AccountNumberCSG
             Param10.DBDirection = "Input"
             lRequest.DBParameters(0) = Param10
 

@@ -14,8 +14,7 @@ Partial Public Class ProviderManager
         ' runs before the Try, so a parameter of any other type raises InvalidCastException to
         ' the caller rather than being reported inside the result.
         Dim iparams As EntityEBSServices.GetAccountStatementsAllRequestICOMS = CType(obj, EntityEBSServices.GetAccountStatementsAllRequestICOMS)
-        ' Created before the Try so the Catch always has an object to flag. The Catch casts it
-        ' to ProviderResults, so this response type must derive from it.
+        ' Created before the Try so the Catch always has an object to flag.
         Dim iresponse As New EntityEBSServices.GetAccountStatementsAllResponseICOMS
         ' An upper bound of -1 gives an empty array, not Nothing. It stays empty unless the
         ' service returns status messages.
@@ -339,9 +338,9 @@ Partial Public Class ProviderManager
             ' Failures are reported by flags, never rethrown. If mapping failed part way,
             ' iresponse is the new instance from the copy step, so a caller can see Result or
             ' statements already filled alongside Exception = True.
-            CType(iresponse, ProviderResults).Exception = True
-            CType(iresponse, ProviderResults).ExceptionMessage = ex.Message
-            CType(iresponse, ProviderResults).ExceptionStackTrace = ex.StackTrace
+            iresponse.Exception = True
+            iresponse.ExceptionMessage = ex.Message
+            iresponse.ExceptionStackTrace = ex.StackTrace
             Return iresponse
         Finally
         End Try
