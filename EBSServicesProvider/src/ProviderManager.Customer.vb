@@ -68,12 +68,12 @@ Partial Public Class ProviderManager
                         Throw New System.Exception("Web service did not return any data")
                     End If
 
-                    ' Any non-zero return code is turned into an exception here, so the caller
+                    ' Any return code other than Success is turned into an exception here, so the caller
                     ' gets the service's message in ExceptionMessage and no Result. The mapping
-                    ' below therefore only ever meets the enum member whose value is zero. If
+                    ' below therefore only ever meets Success. If
                     ' ExceptionInfo is missing, the Catch block reports the resulting null
                     ' reference message instead.
-                    If wsRes.Result.ReturnCode <> 0 Then
+                    If wsRes.Result.ReturnCode <> WS_Customer.ResultReturnCode.Success Then
                         Throw New System.Exception(wsRes.Result.ExceptionInfo.Message.ToString)
                     End If
 
@@ -388,7 +388,7 @@ Partial Public Class ProviderManager
                         Throw New System.Exception("Web service did not return any data")
                     End If
 
-                    If wsRes.Result.ReturnCode <> 0 Then
+                    If wsRes.Result.ReturnCode <> WS_Customer.ResultReturnCode.Success Then
                         Throw New System.Exception(wsRes.Result.ExceptionInfo.Message.ToString)
                     End If
 
