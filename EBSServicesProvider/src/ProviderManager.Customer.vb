@@ -50,11 +50,11 @@ Partial Public Class ProviderManager
                 If curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.AUTHENTICATIONREQUIRED") Then
                     ' USER and PASSWORD must both be set when authentication is on, because
                     ' ToString on a missing entry throws.
-                    Dim OAuth As New Net.NetworkCredential(curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.USER").ToString(), curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.PASSWORD").ToString())
+                    Dim networkCredential As New Net.NetworkCredential(curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.USER").ToString(), curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.PASSWORD").ToString())
                     ' NetworkCredential.GetCredential returns the credential itself whatever
                     ' scheme is passed, so "Basic" does not limit the scheme used. PreAuthenticate
                     ' above has effect only once these credentials are assigned.
-                    Credentials = OAuth.GetCredential(url, "Basic")
+                    Credentials = networkCredential.GetCredential(url, "Basic")
                     wsCustomer.Credentials = Credentials
                 End If
 
@@ -117,20 +117,20 @@ Partial Public Class ProviderManager
 
                             If wsRes.Result.StatusMessages IsNot Nothing Then
 
-                                Dim pprpufResStatusMessages As EntityEBSServices.CsgStatusMessage() = New EntityEBSServices.CsgStatusMessage() {}
+                                Dim pprResStatusMessages As EntityEBSServices.CsgStatusMessage() = New EntityEBSServices.CsgStatusMessage() {}
                                 ' ReDim takes the upper bound, not the count: three messages give
                                 ' GetUpperBound(0) = 2 and an array of three slots. An empty array
                                 ' gives -1, so ReDim makes an empty array and the loop runs zero
                                 ' times.
-                                ReDim pprpufResStatusMessages(wsRes.Result.StatusMessages.GetUpperBound(0))
+                                ReDim pprResStatusMessages(wsRes.Result.StatusMessages.GetUpperBound(0))
 
                                 For i As Integer = 0 To wsRes.Result.StatusMessages.GetUpperBound(0)
-                                    pprpufResStatusMessages(i) = New EntityEBSServices.CsgStatusMessage()
-                                    pprpufResStatusMessages(i).Code = wsRes.Result.StatusMessages(i).Code
-                                    pprpufResStatusMessages(i).Message = wsRes.Result.StatusMessages(i).Message
+                                    pprResStatusMessages(i) = New EntityEBSServices.CsgStatusMessage()
+                                    pprResStatusMessages(i).Code = wsRes.Result.StatusMessages(i).Code
+                                    pprResStatusMessages(i).Message = wsRes.Result.StatusMessages(i).Message
                                 Next
 
-                                pprRes.StatusMessages = pprpufResStatusMessages
+                                pprRes.StatusMessages = pprResStatusMessages
                             End If
 
                             ' Result types other than Error and Success leave pprRes.Type at its
@@ -373,8 +373,8 @@ Partial Public Class ProviderManager
 
                 wsCustomer.PreAuthenticate = True
                 If curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.AUTHENTICATIONREQUIRED") Then
-                    Dim OAuth As New Net.NetworkCredential(curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.USER").ToString(), curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.PASSWORD").ToString())
-                    Credentials = OAuth.GetCredential(url, "Basic")
+                    Dim networkCredential As New Net.NetworkCredential(curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.USER").ToString(), curContext.Application("EBSSERVICESPROVIDER_CUSTOMERWEBSERVICE.PASSWORD").ToString())
+                    Credentials = networkCredential.GetCredential(url, "Basic")
                     wsCustomer.Credentials = Credentials
                 End If
 
@@ -430,16 +430,16 @@ Partial Public Class ProviderManager
 
                             If wsRes.Result.StatusMessages IsNot Nothing Then
 
-                                Dim pprpufResStatusMessages As EntityEBSServices.CsgStatusMessage() = New EntityEBSServices.CsgStatusMessage() {}
-                                ReDim pprpufResStatusMessages(wsRes.Result.StatusMessages.GetUpperBound(0))
+                                Dim pprResStatusMessages As EntityEBSServices.CsgStatusMessage() = New EntityEBSServices.CsgStatusMessage() {}
+                                ReDim pprResStatusMessages(wsRes.Result.StatusMessages.GetUpperBound(0))
 
                                 For i As Integer = 0 To wsRes.Result.StatusMessages.GetUpperBound(0)
-                                    pprpufResStatusMessages(i) = New EntityEBSServices.CsgStatusMessage()
-                                    pprpufResStatusMessages(i).Code = wsRes.Result.StatusMessages(i).Code
-                                    pprpufResStatusMessages(i).Message = wsRes.Result.StatusMessages(i).Message
+                                    pprResStatusMessages(i) = New EntityEBSServices.CsgStatusMessage()
+                                    pprResStatusMessages(i).Code = wsRes.Result.StatusMessages(i).Code
+                                    pprResStatusMessages(i).Message = wsRes.Result.StatusMessages(i).Message
                                 Next
 
-                                pprRes.StatusMessages = pprpufResStatusMessages
+                                pprRes.StatusMessages = pprResStatusMessages
                             End If
 
                             Select Case wsRes.Result.Type

@@ -68,22 +68,22 @@ Partial Public Class ProviderManager
             End If
             ' HttpContext.Current is Nothing outside a request thread, so the settings reads below
             ' fail there and the error is reported through the catch block.
-            Dim CurrentProfile As System.Web.HttpContext = System.Web.HttpContext.Current
+            Dim CurrentContext As System.Web.HttpContext = System.Web.HttpContext.Current
             wsCustomerOrderCriteria = New EBSServicesProvider.WS_CustomerOrderCriteria.CustomerOrderServicePort()
             ' A missing URL setting gives a Nothing string, so the Uri constructor throws. A
             ' malformed URL throws as well. Both end up in the catch block.
-            Dim Uri As Uri = New System.Uri(CType(CurrentProfile.Application("EBSSERVICESPROVIDER_CUSTOMERORDERCRITERIAWEBSERVICE.URL"), System.String))
+            Dim Uri As Uri = New System.Uri(CType(CurrentContext.Application("EBSSERVICESPROVIDER_CUSTOMERORDERCRITERIAWEBSERVICE.URL"), System.String))
             wsCustomerOrderCriteria.Url = Uri.AbsoluteUri
             ' PreAuthenticate lets the proxy send cached credentials with the request instead of
             ' waiting for a 401 challenge.
             wsCustomerOrderCriteria.PreAuthenticate = True
             ' CType of a missing setting to Boolean yields False, so a missing flag means the call
             ' is sent without these credentials.
-            If CType(CurrentProfile.Application("EBSSERVICESPROVIDER_ICOMSACCOUNTWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
+            If CType(CurrentContext.Application("EBSSERVICESPROVIDER_ICOMSACCOUNTWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
                 wsCustomerOrderCriteria.UseDefaultCredentials = False
                 ' ToString on a missing user or password setting throws, and the error is reported
                 ' through the catch block.
-                Dim myCred As NetworkCredential = New NetworkCredential(CurrentProfile.Application("EBSSERVICESPROVIDER_CUSTOMERORDERCRITERIAWEBSERVICE.USER").ToString(), CurrentProfile.Application("EBSSERVICESPROVIDER_CUSTOMERORDERCRITERIAWEBSERVICE.PASSWORD").ToString())
+                Dim myCred As NetworkCredential = New NetworkCredential(CurrentContext.Application("EBSSERVICESPROVIDER_CUSTOMERORDERCRITERIAWEBSERVICE.USER").ToString(), CurrentContext.Application("EBSSERVICESPROVIDER_CUSTOMERORDERCRITERIAWEBSERVICE.PASSWORD").ToString())
                 Credentials = myCred.GetCredential(Uri, "Basic")
                 wsCustomerOrderCriteria.Credentials = Credentials
             End If
@@ -231,16 +231,16 @@ Partial Public Class ProviderManager
         Try
 #Region "Assign Parameters"
             Dim paramObj As DraviVio.CommonEntities.Library.EntityEBSServices.GetDataRequest = obj
-            Dim CurrentProfile As System.Web.HttpContext = System.Web.HttpContext.Current
+            Dim CurrentContext As System.Web.HttpContext = System.Web.HttpContext.Current
             wsDataService = New EBSServicesProvider.WS_DataService.DataServicePort()
-            Dim Uri As Uri = New System.Uri(CType(CurrentProfile.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.URL"), System.String))
+            Dim Uri As Uri = New System.Uri(CType(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.URL"), System.String))
             wsDataService.Url = Uri.AbsoluteUri
             wsDataService.PreAuthenticate = True
-            If CType(CurrentProfile.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
+            If CType(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
                 wsDataService.UseDefaultCredentials = False
                 ' The user name comes from the LOCATIONWEBSERVICE key, while the password comes
                 ' from the DATASERVICEWEBSERVICE key.
-                Dim myCred As NetworkCredential = New NetworkCredential(CurrentProfile.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), CurrentProfile.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
+                Dim myCred As NetworkCredential = New NetworkCredential(CurrentContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
                 Credentials = myCred.GetCredential(Uri, "Basic")
                 wsDataService.Credentials = Credentials
             End If
@@ -253,7 +253,7 @@ Partial Public Class ProviderManager
             request.ProcedureName = "uspGetCSGTransferedAccounts"
             request.DatabaseInfo.DataProvider = "SqlServer"
             ' A missing application setting yields a Nothing ConnectionID.
-            request.DatabaseInfo.ConnectionID = CurrentProfile.Application("GetCSGTransferedAccountsConnectionID")
+            request.DatabaseInfo.ConnectionID = CurrentContext.Application("GetCSGTransferedAccountsConnectionID")
             Dim p As WS_DataService.DBParameter = New WS_DataService.DBParameter()
             p.DBName = "@CUSTOMERID"
             p.DBDataType = "VarChar"
@@ -328,14 +328,14 @@ Partial Public Class ProviderManager
         Try
 #Region "Assign Parameters"
             Dim paramObj As DraviVio.CommonEntities.Library.EntityEBSServices.GetDataRequest = obj
-            Dim CurrentProfile As System.Web.HttpContext = System.Web.HttpContext.Current
+            Dim CurrentContext As System.Web.HttpContext = System.Web.HttpContext.Current
             wsDataService = New EBSServicesProvider.WS_DataService.DataServicePort()
-            Dim Uri As Uri = New System.Uri(CType(CurrentProfile.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.URL"), System.String))
+            Dim Uri As Uri = New System.Uri(CType(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.URL"), System.String))
             wsDataService.Url = Uri.AbsoluteUri
             wsDataService.PreAuthenticate = True
-            If CType(CurrentProfile.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
+            If CType(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
                 wsDataService.UseDefaultCredentials = False
-                Dim myCred As NetworkCredential = New NetworkCredential(CurrentProfile.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), CurrentProfile.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
+                Dim myCred As NetworkCredential = New NetworkCredential(CurrentContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
                 Credentials = myCred.GetCredential(Uri, "Basic")
                 wsDataService.Credentials = Credentials
             End If

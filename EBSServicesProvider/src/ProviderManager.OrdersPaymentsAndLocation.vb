@@ -189,8 +189,8 @@ Partial Public Class ProviderManager
                 ' Application state returns Nothing for an absent key, which makes the Uri
                 ' constructor throw. The call then ends as an error result before anything is
                 ' sent.
-                Dim ICOMSWebServiceURI As New System.Uri(_appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE.URL"))
-                wsCSGPayment.Url = ICOMSWebServiceURI.AbsoluteUri
+                Dim CSGWebServiceURI As New System.Uri(_appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE.URL"))
+                wsCSGPayment.Url = CSGWebServiceURI.AbsoluteUri
                 ' With PreAuthenticate set, once the server has challenged for Basic
                 ' authentication, the Authorization header is sent with later requests to the same
                 ' URI without waiting for another 401.
@@ -201,7 +201,7 @@ Partial Public Class ProviderManager
                     Dim Credential As System.Net.NetworkCredential = New System.Net.NetworkCredential(_appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE_USER").ToString(), _appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE.PASSWORD").ToString())
                     ' GetCredential on a NetworkCredential returns the same user and password for
                     ' any URI and scheme, so this passes the configured pair through unchanged.
-                    Credentials = Credential.GetCredential(ICOMSWebServiceURI, "Basic")
+                    Credentials = Credential.GetCredential(CSGWebServiceURI, "Basic")
                     wsCSGPayment.Credentials = Credentials
                 End If
 
@@ -339,12 +339,12 @@ Partial Public Class ProviderManager
             Dim _appContext = Web.HttpContext.Current
 
             wsCSGPayment = New WSCSG_Payment.PaymentServicePort
-            Dim ICOMSWebServiceURI As New System.Uri(_appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE.URL"))
-            wsCSGPayment.Url = ICOMSWebServiceURI.AbsoluteUri
+            Dim CSGWebServiceURI As New System.Uri(_appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE.URL"))
+            wsCSGPayment.Url = CSGWebServiceURI.AbsoluteUri
             wsCSGPayment.PreAuthenticate = True
             If _appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE.AUTHENTICATIONREQUIRED") Then
                 Dim Credential As System.Net.NetworkCredential = New System.Net.NetworkCredential(_appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE_USER").ToString(), _appContext.Application("EBSSERVICESPROVIDER_CSGPAYMENTWEBSERVICE.PASSWORD").ToString())
-                Credentials = Credential.GetCredential(ICOMSWebServiceURI, "Basic")
+                Credentials = Credential.GetCredential(CSGWebServiceURI, "Basic")
                 wsCSGPayment.Credentials = Credentials
             End If
 
@@ -498,8 +498,8 @@ Partial Public Class ProviderManager
 
             Dim _appContext = HttpContext.Current
             wsLocation = New WS_Location.LocationServiceSchemaPort
-            Dim ServiceabilityWebServiceURI As New Uri(_appContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.URL"))
-            wsLocation.Url = ServiceabilityWebServiceURI.AbsoluteUri
+            Dim LocationWebServiceURI As New Uri(_appContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.URL"))
+            wsLocation.Url = LocationWebServiceURI.AbsoluteUri
             wsLocation.PreAuthenticate = True
 
             If _appContext.Application("EBSSERVICESPROVIDER_SERVICEABILITYWEBSERVICE.AUTHENTICATIONREQUIRED") Then
@@ -507,7 +507,7 @@ Partial Public Class ProviderManager
                 ' user.
                 wsLocation.UseDefaultCredentials = False
                 Dim Credential As System.Net.NetworkCredential = New System.Net.NetworkCredential(_appContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), _appContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.PASSWORD").ToString())
-                Credentials = Credential.GetCredential(ServiceabilityWebServiceURI, "Basic")
+                Credentials = Credential.GetCredential(LocationWebServiceURI, "Basic")
                 wsLocation.Credentials = Credentials
             End If
 
