@@ -12,10 +12,10 @@ Public Class [Global]
             Application(key) = ConfigurationManager.AppSettings(key)
         Next
         Application("Receivers") = ConfigurationManager.GetSection("Receivers")
-        ' 009: the security questions offered are read as a list.
+        ' The security questions offered are read as a list.
         Application("MYACCOUNT_GENERALQUESTIONLIST") = New List(Of String)(CStr(Application("MYACCOUNT_GENERALQUESTIONLIST")).Split("|"c))
         DraviVio.WebSite.Library.Common.RegisterChannels()
-        ' 002: MyJob sends the older log files by FTP on the schedule of QUARTZ_SCHEDULE (a cron expression).
+        ' MyJob (DraviVio.Common.Quartz) sends the older log files by FTP on the schedule of QUARTZ_SCHEDULE (a cron expression).
         Dim scheduler As Quartz.IScheduler = New Quartz.Impl.StdSchedulerFactory().GetScheduler().Result
         scheduler.ScheduleJob(Quartz.JobBuilder.Create(Of DraviVio.Common.Quartz.MyJob)().Build(), Quartz.TriggerBuilder.Create().WithSchedule(Quartz.CronScheduleBuilder.CronSchedule(CStr(Application("QUARTZ_SCHEDULE")))).Build()).Wait()
         scheduler.Start().Wait()

@@ -415,12 +415,10 @@ Partial Public Class BLAccountManager
     ''' overload sends Nothing as the zip code and False to SignIn_MyAccount_Sequence.
     ''' </summary>
     Public Overrides Function SignIn(ByVal trackingid As String, ByVal userName As String, ByVal password As String, ByVal Optional IsContentAuthor As Boolean = False) As Boolean
-        '--  Defect Social:DE1989 
         '--  Hitting enter or clicking submit real fast on BASIC sign in from the My Account page
         '--  may set BASIC sign in variables but fail sign in
         '--  and clear the BASIC sign in variables..
-        '--  CHC issue BB4217
-        Return SignIn_MyAccount(trackingid, userName, password, 0, IsContentAuthor) 'MX850 ' MyAccount UName & PW sign in
+        Return SignIn_MyAccount(trackingid, userName, password, 0, IsContentAuthor) ' MyAccount UName & PW sign in
     End Function
 
     ''' <summary>

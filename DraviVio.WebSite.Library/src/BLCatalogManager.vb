@@ -32,9 +32,7 @@ Public Class BLCatalogManager
     ''' </summary>
     Private _undoremove As Boolean = False
 
-    'CHG0000166
     Private receivers As Dictionary(Of String, BLCommon.Receivers)
-    'CHG0000166
 
     Private configdata_content As Xml.XmlNode
     Private configdata_ebs As Xml.XmlNode
@@ -168,7 +166,6 @@ Public Class BLCatalogManager
         End Try
     End Sub
 
-    'US41061, DE22926
     Public Sub ClearCatalog(ByVal trackID As String)
         ' Only catalog is dropped, and the next GetCatalog queries again. The other fields are
         ' saved as this instance holds them, without reloading the session first, so they
@@ -187,14 +184,12 @@ Public Class BLCatalogManager
         Try
             PopulateLocalVariables(trackID)
             If catalog Is Nothing Then
-                'US40448
                 Dim BLAccountManager As BLAccountManager = New BLAccountManager(CType(Session("AccountManager"), Dictionary(Of String, Object)))
                 ' National accounts get a catalog built from content-provider lists only:
                 ' names and descriptions, zero prices and UNDEFINED categories. No offers
                 ' query is made and no rules are loaded.
                 If BLAccountManager.account.UserType = Enumerations.UserType.NationalAccount Then
                     'Populating the Product List with the DELUXE CHOICE MUSIC ONLY (WELRAVIO ID 65821)
-                    'added for US52500
                     Dim ownerLSTServicePlan = GetCatalogList("SERVICEPLAN")
                     Dim servicePlanList As New Dictionary(Of String, ServicePlan)
                     If ownerLSTServicePlan.m_OWNERDATA IsNot Nothing Then
@@ -206,9 +201,7 @@ Public Class BLCatalogManager
                                                                        New Dictionary(Of String, Feature)))
                         Next
                     End If
-                    'end for US52500
                     Dim ownerLST = GetCatalogList("BUNDLE")
-                    'added for US52500
                     Dim spList As New Dictionary(Of String, ServicePlan)
                     Dim bundleList As New Dictionary(Of String, Bundle)
                     If ownerLST.m_OWNERDATA IsNot Nothing Then
@@ -232,7 +225,6 @@ Public Class BLCatalogManager
                             spList = New Dictionary(Of String, ServicePlan)
                         Next
                     End If
-                    'end for US52500
                     Dim nationalCatalog As New ProductCatalog(bundleList, servicePlanList)
                     catalog = New BLProductCatalog(nationalCatalog)
                     ' Any non-Nothing argument selects the content-provider feature list.
@@ -261,14 +253,14 @@ Public Class BLCatalogManager
                         ' With one, a resubmit reuses the TrackingID and MSOID that the full
                         ' query stored on the account.
                         If account.AddressID Is Nothing OrElse account.AddressID = String.Empty Then
-                            'Defect 215:- Include AffliateID while building the Offers Request.
+                            'Include AffliateID while building the Offers Request.
                             gOffersRequest = New EntityWELRAVIOServices.WELRAVIOQueryOffersRequest(gwyAddress, Nothing, account.AffliateID)
                             If Not account Is Nothing Then
                                 gOffersRequest.RegionID = account.RegionID
-                                gOffersRequest.KMAID = account.KMAID 'VCVS-379
+                                gOffersRequest.KMAID = account.KMAID
                                 gOffersRequest.BillingStationID = account.BillingCode
                                 If Not account.FTA Is Nothing Then
-                                    gOffersRequest.FTA = account.FTA 'CHG0000420
+                                    gOffersRequest.FTA = account.FTA
                                 End If
                                 ' Promo codes go only on this full query; the resubmit request
                                 ' carries none.
@@ -322,10 +314,10 @@ Public Class BLCatalogManager
                             If Not account Is Nothing Then
 
                                 gOffersResubmitRequest.RegionID = account.RegionID
-                                gOffersResubmitRequest.KMAID = account.KMAID 'VCVS-379
+                                gOffersResubmitRequest.KMAID = account.KMAID
                                 gOffersResubmitRequest.BillingStationID = account.BillingCode
                                 If Not account.FTA Is Nothing Then
-                                    gOffersResubmitRequest.FTA = account.FTA 'CHG0000420
+                                    gOffersResubmitRequest.FTA = account.FTA
                                 End If
                             End If
 
@@ -1024,7 +1016,6 @@ Public Class BLCatalogManager
 
             Dim objFeature As BLFeature = FindOption(sp.ID, item.ID)
 
-            'CHG0000166
             If Not objFeature Is Nothing Then
                 Dim UpdatedItemChoice As String = UpdateSelectedChoices(objFeature, item.ID, True, userSelections, sp)
 
@@ -1043,7 +1034,6 @@ Public Class BLCatalogManager
 
             End If
 
-            'CHG0000166
 
 
             AddItemToCart(sp, userSelections, True)
@@ -1091,7 +1081,6 @@ Public Class BLCatalogManager
             Next
             Dim objFeature As BLFeature = FindOption(sp.ID, item.ID)
             If Not objFeature Is Nothing Then
-                'CHG0000166
                 Dim updatedItemChoice As String = UpdateSelectedChoices(objFeature, item.ID, True, userSelections, sp)
                 Dim sel As CartSelections = userSelections(item.ID)
                 sel.FeatureType = Enumerations.FeatureType.Option
@@ -1589,14 +1578,13 @@ Public Class BLCatalogManager
 
 
             Dim _hdtvdvr_service As String = BLCommon.GetKey(BLCommon.Receivers.HDTV_OR_DVR_SERVICE, receivers)
-            Dim _tvNumbers As String = BLCommon.GetKey(BLCommon.Receivers.TV_NUMBERS, receivers) 'CHG0000166
+            Dim _tvNumbers As String = BLCommon.GetKey(BLCommon.Receivers.TV_NUMBERS, receivers)
             Dim _hdtvTier As String = BLCommon.GetKey(BLCommon.Receivers.HDTV_TIER, receivers)
 
             Dim hdfeature As ISubCartItem
             Dim tvFeature As ISubCartItem
             Dim hdTierFeature As ISubCartItem
 
-            'CHG0000166
             If sp.Features.TryGetValue(_hdtvdvr_service, hdfeature) Then
                 'HD features
                 Dim obj_hd As BLFeature = CType(hdfeature, BLFeature)
@@ -1643,7 +1631,6 @@ Public Class BLCatalogManager
                 End If
 
             End If
-            'CHG0000166
         Catch ex As Exception
             Throw ex
         End Try
@@ -1878,9 +1865,7 @@ Public Class BLCatalogManager
                     ' The old list was read into an array before this clear, and the quantity
                     ' is copied before it is zeroed, so the new feature gets both.
                     oldFeature.SelectedChoices.Clear()
-                    'CHG0000166
                     objFeature.QuantitySelected = (CType(oldSP.Features(objFeature.ID), BLFeature)).QuantitySelected
-                    'CHG0000166
                     oldFeature.QuantitySelected = 0
                 End If
             End If
@@ -1894,7 +1879,6 @@ Public Class BLCatalogManager
     ''' it.
     ''' </summary>
     Private Function FindOption(ByVal spID As String, ByVal itemID As String) As BLFeature
-        'CHG0000166
         Dim oldObjFeature As BLFeature
 
         Dim oldObjFeatureSP As BLServicePlan
@@ -2041,7 +2025,6 @@ Public Class BLCatalogManager
                         End If
                     End If
 
-                    'CHG0000166
                     If Not (CType(catalog.Cart, BLShoppingCart).ContainsThisKey(sp.ID)) Then ' If sp isn't already in the cart, notify user
                         _message.SetMessageResult(String.Empty, sp.Name, Enumerations.NotificationCode.SelectedBundleServicePlan, Enumerations.NotificationSeverity.IsMessage)
                     End If
@@ -2053,7 +2036,7 @@ Public Class BLCatalogManager
                         If _objFeature.SelectedChoices.Contains(itemID) Then
                             _objFeature.SelectedChoices.Remove(itemID)
                         End If
-                        ' CHG0000166 - TV number options must also be updated where a TV option is the parent
+                        ' TV number options must also be updated where a TV option is the parent
                         receivers = (GenerateReceivers)
                         ' Only parents in the receiver map are TV features. For them the
                         ' matching slot is dropped from TV_NUMBERS: TV_1 removes position 0,
@@ -2115,7 +2098,6 @@ Public Class BLCatalogManager
                         End If
 
 
-                        ' End CHG0000166
                         catalog.RefreshFeature(_objFeature, False, True, userSelections)
 
                     End If

@@ -88,8 +88,7 @@ Public Class ContentManager
     ''' </summary>
     Public Function GetTemplateHeaderInfo(ByVal templateId As Integer) As System.Xml.XmlNode
         Dim x As Object
-        'Issue#47055 Blank page on rennotor.com
-        'Temp Code start to fix issue 'rennotor.com' - blank page issue
+        'The header info is loaded on first use; without it rennotor.com showed a blank page.
         x = Web.HttpContext.Current.Application("templateHeaderInfo")
         If x Is Nothing Then
             Dim bl As New BLContentManager()
@@ -98,7 +97,6 @@ Public Class ContentManager
             bl.LoadTemplateHeaderInfo()
             x = Web.HttpContext.Current.Application("templateHeaderInfo")
         End If
-        'Temp Code end 
         Dim t As System.Xml.XmlNode = CType(x, Xml.XmlNode)
         Return t("Template" & templateId)
     End Function
