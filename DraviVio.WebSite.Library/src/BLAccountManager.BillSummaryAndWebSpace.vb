@@ -84,7 +84,7 @@ Partial Public Class BLAccountManager
                         ' conversion raises InvalidCastException.
                         For Each item As BLAccount.BillSummary In _lstIBills
 
-                            Dim originalAcctNumber As String = DirectCast(item, BLAccount.BillSummary).AccountNumber
+                            Dim originalAcctNumber As String = item.AccountNumber
                             AccountCriteria.Item = originalAcctNumber
                             AccountCriteria.ItemElementName = EntityEBSServices.ItemChoiceTypeCSG.AccountNumber
 
@@ -106,18 +106,18 @@ Partial Public Class BLAccountManager
                                     For Each lob As EntityEBSServices.LineOfBusiness In CurrentAccount.LinesOfBusiness
                                         Select Case lob.Type
                                             Case EntityEBSServices.LineOfBusinessTypeCSG.HighSpeedInternet
-                                                DirectCast(item, BLAccount.BillSummary).BillDescription = DirectCast(item, BLAccount.BillSummary).Description + "and High - Speed Internet  "
+                                                item.BillDescription = item.Description + "and High - Speed Internet  "
                                             Case EntityEBSServices.LineOfBusinessTypeCSG.Telephone
-                                                DirectCast(item, BLAccount.BillSummary).BillDescription = DirectCast(item, BLAccount.BillSummary).Description + "and Telephone  "
+                                                item.BillDescription = item.Description + "and Telephone  "
                                             Case EntityEBSServices.LineOfBusinessTypeCSG.VideoCable
-                                                DirectCast(item, BLAccount.BillSummary).BillDescription = DirectCast(item, BLAccount.BillSummary).Description + "and Digital Cable  "
+                                                item.BillDescription = item.Description + "and Digital Cable  "
                                         End Select
                                     Next
-                                    If (DirectCast(item, BLAccount.BillSummary).Description = String.Empty) = False Then
+                                    If (item.Description = String.Empty) = False Then
                                         ' Keeps all but the first four characters of
                                         ' Description, the length of "and ". A Description of
                                         ' one to three characters makes Right raise.
-                                        DirectCast(item, BLAccount.BillSummary).BillDescription = Right(DirectCast(item, BLAccount.BillSummary).Description, Len(DirectCast(item, BLAccount.BillSummary).Description) - 4)
+                                        item.BillDescription = Right(item.Description, Len(item.Description) - 4)
                                     End If
                                 End If
 

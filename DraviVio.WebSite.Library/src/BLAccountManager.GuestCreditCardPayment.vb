@@ -135,7 +135,7 @@ Partial Public Class BLAccountManager
 
             ' A vendor type not listed here matches no case, and the function returns Nothing
             ' without logging.
-            Select Case CType(account.BillingVendorType, BillingVendorType)
+            Select Case account.BillingVendorType
                 Case BillingVendorType.CSC_CSG
                     Dim addCardPayRequest As New AddCardPaymentRequestCSG
                     Dim addCardPayResponse As New AddCardPaymentResponseCSG
@@ -165,7 +165,7 @@ Partial Public Class BLAccountManager
 
                     crdReq.Number = cardNumber
 
-                    Select Case CType(cardType, Enumerations.CreditCardType)
+                    Select Case cardType
                         Case Enumerations.CreditCardType.AmericanExpress
                             crdReq.Type = CardPaymentRequestCreditCardType.Amex
                         Case Enumerations.CreditCardType.Master
@@ -311,7 +311,7 @@ Partial Public Class BLAccountManager
 
                     ' The accepted card types differ by system. CSG takes Discover but not Diners
                     ' Club, and ICOMS the reverse.
-                    Select Case CType(cardType, Enumerations.CreditCardType)
+                    Select Case cardType
                         Case Enumerations.CreditCardType.AmericanExpress
                             crdReq.CreditCardType = EntityEBSServices.CreditCardType.Amex
                         Case Enumerations.CreditCardType.Master

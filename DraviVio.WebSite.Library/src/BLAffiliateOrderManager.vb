@@ -919,7 +919,7 @@ Public Class BLAffiliateOrderManager
                     ' IdentifyConfirmations. When the offer ID matches neither a service plan key
                     ' nor a bundle key, category keeps the value from the previous confirmation.
                     Dim confirm As BLAffiliateOrderConfirmation = CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = category), BLAffiliateOrderConfirmation)
-                    appointment = CType(confirm.Appointment, BLAffiliateInstallation)
+                    appointment = confirm.Appointment
 
                     'Get iAffiliate schedule
                     schedule = confirm.Schedules.ScheduleWindow(.InstallWindowID)
@@ -982,7 +982,7 @@ Public Class BLAffiliateOrderManager
         Try
             PopulateLocalVariables(trackingID)
             Dim catalogManagerObj As New BLAffliateCatalogManager(Session("AffiliateCatalogManager"))
-            Dim catlog As BLProductCatalog = CType(catalogManagerObj.ProductCatalog, BLProductCatalog)
+            Dim catlog As BLProductCatalog = catalogManagerObj.ProductCatalog
             catlog.ClearCart()
             Me.SetSession("AffiliateCatalogManager", catalogManagerObj.ValuesForSetSession)
         Catch ex As Exception

@@ -822,7 +822,7 @@ Public Class BLCatalogManager
                 CType(catalog.Cart, BLShoppingCart).OrderSubmitted = False
             End If
             If catalog.Bundles.ContainsKey(itemID) Then
-                Dim b As ICartItem = CType(catalog.Bundles(itemID), ICartItem)
+                Dim b As ICartItem = catalog.Bundles(itemID)
                 _message = New Notification(Enumerations.NotificationAction.Add, b.Name, Enumerations.NotificationCode.SelectedBundle)
                 ' Only the first bundle already in the cart is replaced. Before it goes,
                 ' selected choices on its plans are moved to the same plans in the new bundle.
@@ -848,10 +848,10 @@ Public Class BLCatalogManager
                 For Each asp As ISubCartItem In b.Children.Values
                     ' Each plan is added with bundling on. Bundled may pick this bundle, or
                     ' one with more plans that the selections also complete.
-                    AddItemToCart(CType(catalog.ServicePlans(asp.ID), ICartItem), Nothing, True)
+                    AddItemToCart(catalog.ServicePlans(asp.ID), Nothing, True)
                 Next
             ElseIf catalog.ServicePlans.ContainsKey(itemID) Then
-                Dim b As ICartItem = CType(catalog.ServicePlans(itemID), ICartItem)
+                Dim b As ICartItem = catalog.ServicePlans(itemID)
                 _message = New Notification(Enumerations.NotificationAction.Add, b.Name, Enumerations.NotificationCode.SelectedBundle)
                 AddItemToCart(b, Nothing, True)
             End If
@@ -1990,7 +1990,7 @@ Public Class BLCatalogManager
             catalog.Refresh(item, True, False, userSelections)
         ElseIf Not featureToBeRemoved Is Nothing Then
             RemoveBundle(userSelections, True)
-            catalog.Refresh(CType(catalog.ServicePlans(featureToBeRemoved.ID), ICartItem), True, False, userSelections)
+            catalog.Refresh(catalog.ServicePlans(featureToBeRemoved.ID), True, False, userSelections)
         End If
     End Sub
 
@@ -2142,7 +2142,7 @@ Public Class BLCatalogManager
                     If ito.Type = Enumerations.GwyItemType.ServicePlan Then
                         'for each item in pcart.itemlist add it to shopping cart 
                         If catalog.ServicePlans.ContainsKey("2" & ito.ID) Then
-                            AddItemToCart(CType(catalog.ServicePlans("2" & ito.ID), ICartItem), Nothing, True)
+                            AddItemToCart(catalog.ServicePlans("2" & ito.ID), Nothing, True)
                             If Not ito.SubItems Is Nothing Then
                                 For Each it As Items In ito.SubItems.Values
                                     If Not it.SubItems Is Nothing Then
@@ -2177,7 +2177,7 @@ Public Class BLCatalogManager
                         ' For a bundle only choices three levels down are restored, through
                         ' the checkout path; quantities are not restored.
                         If catalog.Bundles.ContainsKey("1" & ito.ID) Then
-                            AddItemToCart(CType(catalog.Bundles("1" & ito.ID), ICartItem), Nothing, True)
+                            AddItemToCart(catalog.Bundles("1" & ito.ID), Nothing, True)
                             If Not ito.SubItems Is Nothing Then
                                 For Each it As Items In ito.SubItems.Values
                                     If Not it.SubItems Is Nothing Then
@@ -2985,7 +2985,7 @@ Public Class BLCatalogManager
                 For Each element As ISubCartItem In i.Children.Values
                     If userSelections.ContainsKey(element.ID) Then
                         'Since user didn't change, add back
-                        AddItemToCart(CType(catalog.ServicePlans(element.ID), ICartItem), userSelections, bundle)
+                        AddItemToCart(catalog.ServicePlans(element.ID), userSelections, bundle)
                     End If
                 Next
                 ' Leaving the loop is required: it enumerates CartItems, which the removal has
