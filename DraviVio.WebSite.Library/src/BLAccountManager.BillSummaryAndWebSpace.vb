@@ -446,8 +446,7 @@ Partial Public Class BLAccountManager
                                     For Each objMSPackageInfo As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                                         If objMSPackageInfo.webspaceField Is Nothing Then
 
-                                            Dim _UpdateMyAccountWebSpaceNameInAccountObject As Boolean = UpdateMyAccountWebSpaceNameInAccountObject()
-                                            Return _UpdateMyAccountWebSpaceNameInAccountObject
+                                            Return UpdateMyAccountWebSpaceNameInAccountObject()
                                         End If
                                     Next
                                 End If

@@ -147,8 +147,7 @@ Partial Public Class BLAccountManager
                                     ' one package is present.
                                     For Each pkg As BLAccount.BLMember.BLMSPackageInfo In account.Person.MSPackageInfo
                                         If pkg.SecurityKeys Is Nothing Then
-                                            Dim returnvalue = UpdateMyAccountSecurityKeysInAccountObject()
-                                            Return returnvalue
+                                            Return UpdateMyAccountSecurityKeysInAccountObject()
                                         End If
                                     Next
                                 End If

@@ -1034,8 +1034,7 @@ Public Class BLContentManager
             Dim XMLData As String = contentProvider.GetEPCIDList(PlayBookID)
             Dim sr As StringReader = New StringReader(XMLData)
             serializer = New XmlSerializer(GetType(CommonEntities.Library.OWNERLIST), root)
-            Dim theOwnerList As CommonEntities.Library.OWNERLIST = CType(serializer.Deserialize(sr), CommonEntities.Library.OWNERLIST)
-            Return theOwnerList
+            Return CType(serializer.Deserialize(sr), CommonEntities.Library.OWNERLIST)
         Catch ex As Exception
             Throw ex
         Finally

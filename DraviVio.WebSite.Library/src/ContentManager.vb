@@ -97,8 +97,7 @@ Public Class ContentManager
             bl.LoadTemplateHeaderInfo()
             x = Web.HttpContext.Current.Application("templateHeaderInfo")
         End If
-        Dim t As System.Xml.XmlNode = CType(x, Xml.XmlNode)
-        Return t("Template" & templateId)
+        Return CType(x, Xml.XmlNode)("Template" & templateId)
     End Function
 
 #Region "NEW 3.0 methods"

@@ -318,8 +318,7 @@ Public Class SiteManager
     ''' </summary>
     Public Function GetEligibility(ByVal account As String, ByVal mac As String, ByVal phone As String, ByVal zipAccount As String, ByVal zipPhone As String) As String
         Try
-            Dim msg As String = Me.SiteManagerProxy.GetEligibility(account, mac, phone, zipAccount, zipPhone)
-            Return msg
+            Return Me.SiteManagerProxy.GetEligibility(account, mac, phone, zipAccount, zipPhone)
         Catch ex As Exception
             Return ("Error: Can't retrieve eligibility")
         End Try
