@@ -22,7 +22,7 @@ Partial Public Class BLAccountManager
             ' A BillingVendorType other than 1 or 2 matches no case, so the function returns
             ' Nothing without logging.
             Select Case account.BillingVendorType
-                Case 2  'CSG
+                Case BillingVendorType.CSG
                     Dim EbsRequestCSG As New EntityEBSServices.AddEFTPaymentRequestCSG()
                     Dim EbsResponseCSG As New EntityEBSServices.AddEFTPaymentResponseCSG()
 
@@ -90,7 +90,7 @@ Partial Public Class BLAccountManager
 
                     ' A ReturnCode of 0 is the only success path. Other codes are logged and
                     ' return Nothing instead of throwing.
-                    If (EbsResponseCSG.Result.ReturnCode = 0) Then
+                    If (EbsResponseCSG.Result.ReturnCode = EntityEBSServices.ResultReturnCode.Success) Then
                         If EbsResponseCSG.Payment IsNot Nothing Then
                             ' Only the first returned payment is read. An empty Payment array
                             ' throws here and is logged and rethrown.
@@ -121,7 +121,7 @@ Partial Public Class BLAccountManager
                         Common.LogException(Exception, ExceptionSeverity.Error)
                         Return Nothing
                     End If
-                Case 1  'ICOMS
+                Case BillingVendorType.ICOM
                     Dim EbsRequestICOMS As New EntityEBSServices.AddEFTPaymentRequestICOMS()
                     Dim EbsResponseICOMS As New EntityEBSServices.AddEFTPaymentResponseICOMS()
                     Dim eftRequestsICOMS(0) As EntityEBSServices.EFTPayment
@@ -205,7 +205,7 @@ Partial Public Class BLAccountManager
                         Throw New Exception("Unable to apply payment at this time.")
                     End If
 
-                    If (EbsResponseICOMS.Result.ReturnCode = 0) Then
+                    If (EbsResponseICOMS.Result.ReturnCode = EntityEBSServices.ResultReturnCode.Success) Then
                         If EbsResponseICOMS.EFTPayment IsNot Nothing Then
                             ' The ICOMS confirmation number is the returned statement code,
                             ' not a batch number.
@@ -256,7 +256,7 @@ Partial Public Class BLAccountManager
         Dim EBSServicesProvider As IEBSServicesProvider
         Try
             Select Case account.BillingVendorType
-                Case 2  'CSG
+                Case BillingVendorType.CSG
                     Dim ebsRequest As New EntityEBSServices.AccountCriteriaCSG
                     ' The proxy is created only in the CSG branch, because the ICOMS lookup
                     ' does not use it.
@@ -295,7 +295,7 @@ Partial Public Class BLAccountManager
                         End If
                     End If
 
-                Case 1  'ICOMS
+                Case BillingVendorType.ICOM
                     Dim serviceability As List(Of IAccount.IBill)
                     Dim vendorType As BillingVendorType
                     Dim sbscrCd As String

@@ -210,7 +210,7 @@ Partial Public Class BLAccountManager
                         End If
 
                     Else
-                        If addCardPayResponse.Result.ReturnCode = 0 Then
+                        If addCardPayResponse.Result.ReturnCode = EntityEBSServices.ResultReturnCode.Success Then
                             If addCardPayResponse.Payment IsNot Nothing Then
                                 ' Only the first returned payment supplies the confirmation.
                                 Dim confirmation As New BLConfirmation(addCardPayResponse.Payment(0).Authorization.Number, addCardPayResponse.Payment(0).Authorization.Response)
@@ -360,7 +360,7 @@ Partial Public Class BLAccountManager
                             Throw New Exception("Unable to apply payment at this time.")
                         End If
 
-                        If addCardPayResponse.Result.ReturnCode = 0 Then
+                        If addCardPayResponse.Result.ReturnCode = EntityEBSServices.ResultReturnCode.Success Then
                             If addCardPayResponse.CardPayment IsNot Nothing Then
                                 Dim confirmation As New BLConfirmation(addCardPayResponse.CardPayment(0).AuthTransactionID, addCardPayResponse.CardPayment(0).AuthMessage)
 

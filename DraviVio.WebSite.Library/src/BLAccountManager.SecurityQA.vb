@@ -414,8 +414,8 @@ Partial Public Class BLAccountManager
                     .Person = Nothing
                 End If
                 ' ResetUser sets a different UserStatus; the two resets are not interchangeable.
-                .UserStatus = 1
-                .UserType = 1
+                .UserStatus = Enumerations.UserStatus.UnIdentified
+                .UserType = Enumerations.UserType.Visitor
                 .WebSpcaeID = String.Empty
                 .IsExistingUser = False
                 .LoginID = Nothing
@@ -451,8 +451,8 @@ Partial Public Class BLAccountManager
                 .ShippingAddress = Nothing
                 .SSN = String.Empty
                 .Person = Nothing
-                .UserStatus = 4
-                .UserType = 1
+                .UserStatus = Enumerations.UserStatus.Localized
+                .UserType = Enumerations.UserType.Visitor
                 .WebSpcaeID = String.Empty
                 .IsExistingUser = False
 
