@@ -128,12 +128,12 @@ Partial Public Class BLAccountManager
 
         Try
             Dim headerInfoCSG As EntityEBSServices.CsgHeaderInfo_CPNIVerification
-            Dim encircleCSGAccountNumber As String
+            Dim csgRoutingArea As String
             Dim paramIRequestCSG As EntityEBSServices.GetCPNIVerificationRequestCSG
             Dim paramIRequestICOMS As EntityEBSServices.GetCPNIVerificationRequestICOMS
 
             Dim headerInfoICOMS As EntityEBSServices.IcomsHeaderInfo_CPNIVerification
-            Dim encircleICOMSAccountNumber As String
+            Dim icomsSiteId As String
 
             Dim serviceHeaderInfoICOMS As EntityEBSServices.IcomsHeaderInfo
             Dim accountCriteria As EntityEBSServices.AccountCriteriaCSG
@@ -200,8 +200,8 @@ Partial Public Class BLAccountManager
                     paramIRequestCSG.AccountNumber = accountID
                     ' The CSG routing area is the first six digits plus "00". For 8123456789012345
                     ' it is "81234500".
-                    encircleCSGAccountNumber = accountID.Substring(0, 6) & "00"
-                    headerInfoCSG.RoutingArea = encircleCSGAccountNumber
+                    csgRoutingArea = accountID.Substring(0, 6) & "00"
+                    headerInfoCSG.RoutingArea = csgRoutingArea
                     paramIRequestCSG.CsgHeaderInfo = headerInfoCSG
                     paramIRequestCSG.PIN = pin
                     ' Activator.GetObject only builds a Remoting proxy from the URL held in
@@ -328,8 +328,8 @@ Partial Public Class BLAccountManager
                     ' twelve characters reach the service. Example: 10012345678901234 gives site
                     ' "100" and account "123456789".
                     paramIRequestICOMS.AccountNumber = accountID.Substring(3, 9)
-                    encircleICOMSAccountNumber = accountID.Substring(0, 3)
-                    headerInfoICOMS.SiteId = encircleICOMSAccountNumber
+                    icomsSiteId = accountID.Substring(0, 3)
+                    headerInfoICOMS.SiteId = icomsSiteId
                     paramIRequestICOMS.IcomsHeaderInfo = headerInfoICOMS
                     paramIRequestICOMS.PIN = pin
                     serviceProviderEbsServices = DirectCast(Activator.GetObject(GetType(IEBSServicesProvider), CStr(System.Web.HttpContext.Current.Application("RemoteURL_EBSServicesProvider"))), IEBSServicesProvider)

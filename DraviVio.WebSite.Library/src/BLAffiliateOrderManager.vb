@@ -954,11 +954,11 @@ Public Class BLAffiliateOrderManager
 
             If Not order Is Nothing AndAlso Not order.Confirmations Is Nothing Then
 
-                For Each smoothConfirm As BLAffiliateOrderConfirmation In order.Confirmations
-                    If Not smoothConfirm.Appointment Is Nothing Then
+                For Each confirmation As BLAffiliateOrderConfirmation In order.Confirmations
+                    If Not confirmation.Appointment Is Nothing Then
                         ' Keyed by schedule type, so two confirmations with the same type throw
                         ' ArgumentException. That exception is wrapped and rethrown.
-                        list.Add(smoothConfirm.Schedules.Type, smoothConfirm.Appointment)
+                        list.Add(confirmation.Schedules.Type, confirmation.Appointment)
                     End If
                 Next
 
