@@ -919,7 +919,7 @@ Public Class BLAffiliateOrderManager
                     ' IdentifyConfirmations. When the offer ID matches neither a service plan key
                     ' nor a bundle key, category keeps the value from the previous confirmation.
                     Dim confirm As BLAffiliateOrderConfirmation = CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = category), BLAffiliateOrderConfirmation)
-                    appointment = CType(confirm.Appointment, BLAffiliateInstallation)
+                    appointment = confirm.Appointment
 
                     'Get iAffiliate schedule
                     schedule = confirm.Schedules.ScheduleWindow(.InstallWindowID)
@@ -954,11 +954,11 @@ Public Class BLAffiliateOrderManager
 
             If Not order Is Nothing AndAlso Not order.Confirmations Is Nothing Then
 
-                For Each smoothConfirm As BLAffiliateOrderConfirmation In order.Confirmations
-                    If Not smoothConfirm.Appointment Is Nothing Then
+                For Each confirmation As BLAffiliateOrderConfirmation In order.Confirmations
+                    If Not confirmation.Appointment Is Nothing Then
                         ' Keyed by schedule type, so two confirmations with the same type throw
                         ' ArgumentException. That exception is wrapped and rethrown.
-                        list.Add(smoothConfirm.Schedules.Type, smoothConfirm.Appointment)
+                        list.Add(confirmation.Schedules.Type, confirmation.Appointment)
                     End If
                 Next
 
@@ -982,7 +982,7 @@ Public Class BLAffiliateOrderManager
         Try
             PopulateLocalVariables(trackingID)
             Dim catalogManagerObj As New BLAffliateCatalogManager(Session("AffiliateCatalogManager"))
-            Dim catlog As BLProductCatalog = CType(catalogManagerObj.ProductCatalog, BLProductCatalog)
+            Dim catlog As BLProductCatalog = catalogManagerObj.ProductCatalog
             catlog.ClearCart()
             Me.SetSession("AffiliateCatalogManager", catalogManagerObj.ValuesForSetSession)
         Catch ex As Exception
