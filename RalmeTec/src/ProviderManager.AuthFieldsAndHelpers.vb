@@ -1,4 +1,4 @@
-Imports ichilds = DraviVio.CommonEntities.Library.EntityWELRAVIOServices
+Imports EntityWELRAVIOServices = DraviVio.CommonEntities.Library.EntityWELRAVIOServices
 Partial Public Class ProviderManager
     Inherits DraviVio.CommonEntities.Library.IRalmeTec
 
@@ -9,20 +9,20 @@ Partial Public Class ProviderManager
     ''' ExistingCustomer or NewCustomer array is missing, that list stays Nothing rather than empty,
     ''' so callers must test for Nothing.
     ''' </summary>
-    Private Function ConvertCustAuth(ByVal pobjWELRAVIO As WSG2B.CustomerAuthFieldDefinitionType) As ichilds.CustomerAuthFieldDefinitionType
+    Private Function ConvertCustAuth(ByVal pobjWELRAVIO As WSG2B.CustomerAuthFieldDefinitionType) As EntityWELRAVIOServices.CustomerAuthFieldDefinitionType
 
-        Dim lobjCustAuthF As New ichilds.CustomerAuthFieldDefinitionType()
-        Dim lobjTempAuth As ichilds.AuthFieldDefinitionType = Nothing
-        Dim lobjTempAuthChild As ichilds.AuthFieldType = Nothing
+        Dim lobjCustAuthF As New EntityWELRAVIOServices.CustomerAuthFieldDefinitionType()
+        Dim lobjTempAuth As EntityWELRAVIOServices.AuthFieldDefinitionType = Nothing
+        Dim lobjTempAuthChild As EntityWELRAVIOServices.AuthFieldType = Nothing
 
         If pobjWELRAVIO.ExistingCustomer IsNot Nothing Then
-            lobjCustAuthF.ExistingCustomer = New List(Of ichilds.AuthFieldDefinitionType)
-            Dim lobjStd As ichilds.StandardAuthFieldEnum
+            lobjCustAuthF.ExistingCustomer = New List(Of EntityWELRAVIOServices.AuthFieldDefinitionType)
+            Dim lobjStd As EntityWELRAVIOServices.StandardAuthFieldEnum
             Dim i As Integer
             For i = 0 To pobjWELRAVIO.ExistingCustomer.Length - 1
-                lobjTempAuth = New ichilds.AuthFieldDefinitionType()
+                lobjTempAuth = New EntityWELRAVIOServices.AuthFieldDefinitionType()
                 ' StandardAuth is always a list, and it is empty when no standard fields are sent.
-                lobjTempAuth.StandardAuth = New List(Of ichilds.StandardAuthFieldEnum)
+                lobjTempAuth.StandardAuth = New List(Of EntityWELRAVIOServices.StandardAuthFieldEnum)
                 If pobjWELRAVIO.ExistingCustomer(i).StandardAuthField IsNot Nothing Then
                     Dim j As Integer
                     For j = 0 To pobjWELRAVIO.ExistingCustomer(i).StandardAuthField.Length - 1
@@ -34,7 +34,7 @@ Partial Public Class ProviderManager
                 ' fields, so it can stay Nothing. The new-customer branch below always creates a
                 ' list.
                 If pobjWELRAVIO.ExistingCustomer(i).CustomAuthField IsNot Nothing Then
-                    lobjTempAuth.CustomAuth = New List(Of ichilds.AuthFieldType)
+                    lobjTempAuth.CustomAuth = New List(Of EntityWELRAVIOServices.AuthFieldType)
                     Dim j As Integer
                     For j = 0 To pobjWELRAVIO.ExistingCustomer(i).CustomAuthField.Length - 1
                         lobjTempAuthChild = ConvertCustomAuthField(pobjWELRAVIO.ExistingCustomer(i).CustomAuthField(j))
@@ -46,12 +46,12 @@ Partial Public Class ProviderManager
         End If
 
         If pobjWELRAVIO.NewCustomer IsNot Nothing Then
-            lobjCustAuthF.NewCustomer = New List(Of ichilds.AuthFieldDefinitionType)
-            Dim lobjStd As ichilds.StandardAuthFieldEnum
+            lobjCustAuthF.NewCustomer = New List(Of EntityWELRAVIOServices.AuthFieldDefinitionType)
+            Dim lobjStd As EntityWELRAVIOServices.StandardAuthFieldEnum
             Dim i As Integer
             For i = 0 To pobjWELRAVIO.NewCustomer.Length - 1
-                lobjTempAuth = New ichilds.AuthFieldDefinitionType()
-                lobjTempAuth.StandardAuth = New List(Of ichilds.StandardAuthFieldEnum)
+                lobjTempAuth = New EntityWELRAVIOServices.AuthFieldDefinitionType()
+                lobjTempAuth.StandardAuth = New List(Of EntityWELRAVIOServices.StandardAuthFieldEnum)
                 If pobjWELRAVIO.NewCustomer(i).StandardAuthField IsNot Nothing Then
                     Dim j As Integer
                     For j = 0 To pobjWELRAVIO.NewCustomer(i).StandardAuthField.Length - 1
@@ -61,7 +61,7 @@ Partial Public Class ProviderManager
                 End If
                 ' Here CustomAuth is created before the check, so for new customers it is never
                 ' Nothing, even when the service sends no custom fields.
-                lobjTempAuth.CustomAuth = New List(Of ichilds.AuthFieldType)
+                lobjTempAuth.CustomAuth = New List(Of EntityWELRAVIOServices.AuthFieldType)
                 If pobjWELRAVIO.NewCustomer(i).CustomAuthField IsNot Nothing Then
                     Dim j As Integer
                     For j = 0 To pobjWELRAVIO.NewCustomer(i).CustomAuthField.Length - 1
@@ -75,9 +75,9 @@ Partial Public Class ProviderManager
 
         Return lobjCustAuthF
     End Function
-    Private Function ConvertCustomAuthField(ByVal pobjAuth As WSG2B.AuthFieldType) As ichilds.AuthFieldType
+    Private Function ConvertCustomAuthField(ByVal pobjAuth As WSG2B.AuthFieldType) As EntityWELRAVIOServices.AuthFieldType
 
-        Dim lobjAuth As New ichilds.AuthFieldType()
+        Dim lobjAuth As New EntityWELRAVIOServices.AuthFieldType()
 
         ' String fields are copied only when present, so an absent value leaves the target's
         ' default in place. The flags and MaxLen are always copied.
@@ -95,36 +95,36 @@ Partial Public Class ProviderManager
 
     End Function
 
-    Private Function ConvertStandardAuthField(ByVal pobjStdAuth As WSG2B.StandardAuthFieldEnum) As ichilds.StandardAuthFieldEnum
+    Private Function ConvertStandardAuthField(ByVal pobjStdAuth As WSG2B.StandardAuthFieldEnum) As EntityWELRAVIOServices.StandardAuthFieldEnum
         Select Case pobjStdAuth
-            Case WSG2B.StandardAuthFieldEnum.ServiceAddressPhone : Return ichilds.StandardAuthFieldEnum.m_ServiceAddressPhone
-            Case WSG2B.StandardAuthFieldEnum.DateOfBirth : Return ichilds.StandardAuthFieldEnum.m_DateOfBirth
-            Case WSG2B.StandardAuthFieldEnum.FirstName : Return ichilds.StandardAuthFieldEnum.m_FirstName
-            Case WSG2B.StandardAuthFieldEnum.SSN : Return ichilds.StandardAuthFieldEnum.m_SSN
-            Case WSG2B.StandardAuthFieldEnum.ServiceAddress : Return ichilds.StandardAuthFieldEnum.m_ServiceAddress
-            Case WSG2B.StandardAuthFieldEnum.LastName : Return ichilds.StandardAuthFieldEnum.m_LastName
-            Case WSG2B.StandardAuthFieldEnum.DriversLicenseState : Return ichilds.StandardAuthFieldEnum.m_DriversLicenseState
-            Case WSG2B.StandardAuthFieldEnum.SSN4 : Return ichilds.StandardAuthFieldEnum.m_SSN4
-            Case WSG2B.StandardAuthFieldEnum.DriversLicense : Return ichilds.StandardAuthFieldEnum.m_DriversLicense
-            Case WSG2B.StandardAuthFieldEnum.CreditCard : Return ichilds.StandardAuthFieldEnum.m_CreditCard
+            Case WSG2B.StandardAuthFieldEnum.ServiceAddressPhone : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_ServiceAddressPhone
+            Case WSG2B.StandardAuthFieldEnum.DateOfBirth : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_DateOfBirth
+            Case WSG2B.StandardAuthFieldEnum.FirstName : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_FirstName
+            Case WSG2B.StandardAuthFieldEnum.SSN : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_SSN
+            Case WSG2B.StandardAuthFieldEnum.ServiceAddress : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_ServiceAddress
+            Case WSG2B.StandardAuthFieldEnum.LastName : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_LastName
+            Case WSG2B.StandardAuthFieldEnum.DriversLicenseState : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_DriversLicenseState
+            Case WSG2B.StandardAuthFieldEnum.SSN4 : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_SSN4
+            Case WSG2B.StandardAuthFieldEnum.DriversLicense : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_DriversLicense
+            Case WSG2B.StandardAuthFieldEnum.CreditCard : Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_CreditCard
             ' Any value not listed here maps to ServiceAddress, so a value the service adds later is
             ' read as an address line.
             Case Else
-                Return ichilds.StandardAuthFieldEnum.m_ServiceAddress
+                Return EntityWELRAVIOServices.StandardAuthFieldEnum.m_ServiceAddress
         End Select
 
     End Function
 
-    Private Function ConvertDiskSpaceType(ByVal pobjWELRAVIOSpace As WSG2B.DiskSpaceType) As ichilds.DiskSpaceType
-        Dim lobjSpace As New ichilds.DiskSpaceType()
+    Private Function ConvertDiskSpaceType(ByVal pobjWELRAVIOSpace As WSG2B.DiskSpaceType) As EntityWELRAVIOServices.DiskSpaceType
+        Dim lobjSpace As New EntityWELRAVIOServices.DiskSpaceType()
         ' A Nothing input still returns a new object, with default Value and Unit.
         If pobjWELRAVIOSpace IsNot Nothing Then
             lobjSpace.Value = pobjWELRAVIOSpace.Value
             Select Case pobjWELRAVIOSpace.Unit
-                Case WSG2B.DiskSpaceEnum.MB : lobjSpace.Unit = ichilds.DiskSpaceEnum.m_MB
-                Case WSG2B.DiskSpaceEnum.GB : lobjSpace.Unit = ichilds.DiskSpaceEnum.m_GB
+                Case WSG2B.DiskSpaceEnum.MB : lobjSpace.Unit = EntityWELRAVIOServices.DiskSpaceEnum.m_MB
+                Case WSG2B.DiskSpaceEnum.GB : lobjSpace.Unit = EntityWELRAVIOServices.DiskSpaceEnum.m_GB
                 ' Any unit other than MB or GB is read as MB.
-                Case Else : lobjSpace.Unit = ichilds.DiskSpaceEnum.m_MB
+                Case Else : lobjSpace.Unit = EntityWELRAVIOServices.DiskSpaceEnum.m_MB
             End Select
         End If
         Return lobjSpace

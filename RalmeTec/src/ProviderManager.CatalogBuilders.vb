@@ -28,7 +28,7 @@ Partial Public Class ProviderManager
         Dim intCustomLen As Integer = 0
 
 
-        Dim enG2BityCustomType As GwyCustomizationInputType = GwyCustomizationInputType.NONE
+        Dim enumCustomizationInputType As GwyCustomizationInputType = GwyCustomizationInputType.NONE
 
 
         Try
@@ -56,7 +56,7 @@ Partial Public Class ProviderManager
 
                         intMaxCustom = lCustomItem.Max
 
-                        enG2BityCustomType = GwyCustomizationInputType.Number
+                        enumCustomizationInputType = GwyCustomizationInputType.Number
 
                     ElseIf strItemType = GetType(WSG2B.SelectionType).FullName Then
 
@@ -66,7 +66,7 @@ Partial Public Class ProviderManager
 
                         intMaxChoice = lSelectionItem.Max
 
-                        enG2BityCustomType = GwyCustomizationInputType.Selection
+                        enumCustomizationInputType = GwyCustomizationInputType.Selection
 
                         For r As Integer = 0 To lSelectionItem.Choice.GetUpperBound(0)
                             Dim enumPriceFrequency As PriceFrequency = _
@@ -116,7 +116,7 @@ Partial Public Class ProviderManager
 
                         intCustomLen = lTextInput.MaxLen
 
-                        enG2BityCustomType = GwyCustomizationInputType.Text
+                        enumCustomizationInputType = GwyCustomizationInputType.Text
 
 
                     End If
@@ -147,7 +147,7 @@ Partial Public Class ProviderManager
                             intMaxCustom, _
                             String.Empty, _
                             intCustomLen, _
-                            enG2BityCustomType, _
+                            enumCustomizationInputType, _
                             Nothing)
 
             Return objSvcPlanFeature

@@ -41,7 +41,7 @@ Partial Public Class ProviderManager
             Dim dctBundle As New Dictionary(Of String, DraviVio.CommonEntities.Library.Bundle)
             Dim objContentKey As DataTable
             Dim ds As DataSet
-            Dim fna As DataRow
+            Dim contentRow As DataRow
             Dim Row As DataRow
             Dim objCategory As Enumerations.GWYCategory
 
@@ -203,12 +203,12 @@ Partial Public Class ProviderManager
                         objContentKey = GetMultipleContent(_strContentParams)
                         If Not (objContentKey Is Nothing) Then
                             _dctCatalogContent = New Dictionary(Of String, String)
-                            For Each fna In objContentKey.Rows()
+                            For Each contentRow In objContentKey.Rows()
                                 ' Rows with an empty key or value are skipped. A repeated key
                                 ' makes Add throw; the Catch below absorbs it and ends the content
                                 ' load.
-                                If fna.ItemArray(0).ToString <> "" AndAlso fna.ItemArray(1).ToString <> "" Then
-                                    _dctCatalogContent.Add(TryCast(fna.ItemArray(0), String), TryCast(fna.ItemArray(1), String))
+                                If contentRow.ItemArray(0).ToString <> "" AndAlso contentRow.ItemArray(1).ToString <> "" Then
+                                    _dctCatalogContent.Add(TryCast(contentRow.ItemArray(0), String), TryCast(contentRow.ItemArray(1), String))
                                 End If
                             Next
                         End If
@@ -221,9 +221,9 @@ Partial Public Class ProviderManager
                         objContentKey = GetMultipleContent(_strContentParams)
                         If Not (objContentKey Is Nothing) Then
                             _dctCatalogContentDetail = New Dictionary(Of String, String)
-                            For Each fna In objContentKey.Rows()
-                                If fna.ItemArray(0).ToString <> "" AndAlso fna.ItemArray(1).ToString <> "" Then
-                                    _dctCatalogContentDetail.Add(TryCast(fna.ItemArray(0), String), TryCast(fna.ItemArray(1), String))
+                            For Each contentRow In objContentKey.Rows()
+                                If contentRow.ItemArray(0).ToString <> "" AndAlso contentRow.ItemArray(1).ToString <> "" Then
+                                    _dctCatalogContentDetail.Add(TryCast(contentRow.ItemArray(0), String), TryCast(contentRow.ItemArray(1), String))
                                 End If
                             Next
 

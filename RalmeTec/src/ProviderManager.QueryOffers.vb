@@ -22,7 +22,7 @@ Partial Public Class ProviderManager
         Dim objPrivacyNoticeEnum As WSG2B.PrivacyNoticeEnum
 
         Dim strLanguage As String
-        Dim strRennotorMSOID As Integer
+        Dim intRennotorMSOID As Integer
         Dim arrMSOOffersResponseType() As WSG2B.MSOOffersResponseType = Nothing
         Dim soapExp As System.Web.Services.Protocols.SoapException
         Dim exp As System.Exception
@@ -223,7 +223,7 @@ Partial Public Class ProviderManager
                             If objMSOOffersResponseType.Name.Trim.ToUpper = "RENNOTOR" Then
 
 
-                                strRennotorMSOID = objMSOOffersResponseType.MSOID
+                                intRennotorMSOID = objMSOOffersResponseType.MSOID
 
                                 objProductCatalog = BuildProductCatalog(objMSOOffersResponseType.Items, objRequestParms.AffliateID, intTrackingID)
 
@@ -253,7 +253,7 @@ Partial Public Class ProviderManager
                                 objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResponse( _
                                                                                           objProductCatalog, _
                                                                                           intTrackingID, _
-                                                                                          strRennotorMSOID, _
+                                                                                          intRennotorMSOID, _
                                                                                           objAddressSuggestion, _
                                                                                           objRules, _
                                                                                            objResult, _

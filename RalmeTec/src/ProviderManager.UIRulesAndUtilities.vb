@@ -22,7 +22,7 @@ Partial Public Class ProviderManager
     ''' list is replaced even when the offer has no customizations.
     ''' </summary>
     Private Function ConvertWELRAVIOCustomizationsToFeatures(ByRef pobjSvcPlanCustomizationList As Dictionary(Of String, EntityWELRAVIOServices.CustomizationTypeQueryOffers), pobjOffer As OfferType, penumCategory As Enumerations.GWYCategory) As Dictionary(Of String, Feature)
-        Dim penumCustomisation As EntityWELRAVIOServices.CustomizationTypeQueryOffers = Nothing
+        Dim objCustomization As EntityWELRAVIOServices.CustomizationTypeQueryOffers = Nothing
         Dim objFeature As Feature = Nothing
         Dim objFeatureList As New Dictionary(Of String, Feature)
 
@@ -49,12 +49,12 @@ Partial Public Class ProviderManager
 
                 ' This runs whether or not BuildFeature returned a feature, so the two
                 ' dictionaries can hold different sets of customizations.
-                penumCustomisation = ConvertCustomization(customization)
+                objCustomization = ConvertCustomization(customization)
 
-                If Not penumCustomisation Is Nothing Then
+                If Not objCustomization Is Nothing Then
                     ' The key joins CustomizationID and Name, so two customizations sharing both
                     ' values make Add throw ArgumentException.
-                    pobjSvcPlanCustomizationList.Add(penumCustomisation.CustomizationID.ToString() + penumCustomisation.Name, penumCustomisation)
+                    pobjSvcPlanCustomizationList.Add(objCustomization.CustomizationID.ToString() + objCustomization.Name, objCustomization)
                 End If
             Next
         End If
@@ -288,9 +288,9 @@ Partial Public Class ProviderManager
     Private Sub LogOrder(obj As IProviderParameters)
         Try
             Dim ds As DataSet
-            Dim long1, long2, long3, long4 As Integer
-            long1 = 0
-            long2 = 0
+            Dim addressTableID, orderTableID, offerOrderTableID, customizationTableID As Integer
+            addressTableID = 0
+            orderTableID = 0
             Dim offerorderlist() As OfferOrderType = Nothing
             Dim customizationtemp() As CustomizationOrderType = Nothing
 
@@ -316,14 +316,14 @@ Partial Public Class ProviderManager
                     ds = DB.ExecuteDataSet(CMD)
                     ' Each stored procedure must return the new row ID in the first column of the
                     ' first row. Otherwise indexing throws and logging stops.
-                    long1 = CType(ds.Tables(0).Rows(0).Item(0), Integer)
+                    addressTableID = CType(ds.Tables(0).Rows(0).Item(0), Integer)
                 End If
 
                 'create order entry
                 CMD = DB.GetStoredProcCommand("ORDER.CREATE_ORDER")
                 ' With no shipping address this stays 0, and the order is written with an address
                 ' table ID of 0.
-                DB.AddInParameter(CMD, "@ADDRESS_TABLE_ID", DbType.Int32, long1)
+                DB.AddInParameter(CMD, "@ADDRESS_TABLE_ID", DbType.Int32, addressTableID)
                 DB.AddInParameter(CMD, "@FIRSTNAME", DbType.String, obj_param.FirstName)
                 DB.AddInParameter(CMD, "@LASTNAME", DbType.String, obj_param.LastName)
                 DB.AddInParameter(CMD, "@SERVICEADDRESSPHONE", DbType.String, obj_param.ServiceAddressPhone)
@@ -336,7 +336,7 @@ Partial Public Class ProviderManager
                 DB.AddInParameter(CMD, "@ADDRESSID", DbType.Int32, obj_param.AddressID)
                 DB.AddInParameter(CMD, "@RESEND", DbType.Int32, obj_param.Resend)
                 ds = DB.ExecuteDataSet(CMD)
-                long2 = CType(ds.Tables(0).Rows(0).Item(0), Integer)
+                orderTableID = CType(ds.Tables(0).Rows(0).Item(0), Integer)
 
                 'create offer entries
                 If Not obj_param.OfferOrder Is Nothing Then
@@ -347,14 +347,14 @@ Partial Public Class ProviderManager
                         CMD = DB.GetStoredProcCommand("ORDER.CREATE_OFFERORDER")
                         ' Each child row is linked to its parent's new ID, so the steps run in
                         ' this order: address, order, offer order, customization, items.
-                        DB.AddInParameter(CMD, "@ORDER_TABLE_ID", DbType.Int32, long2)
+                        DB.AddInParameter(CMD, "@ORDER_TABLE_ID", DbType.Int32, orderTableID)
                         DB.AddInParameter(CMD, "@OFFERID", DbType.String, obj_offer.OfferID)
                         DB.AddInParameter(CMD, "@VERSION", DbType.Double, obj_offer.Version)
                         DB.AddInParameter(CMD, "@AFFILIATEORDERID", DbType.String, obj_offer.AffiliateOrderID)
                         DB.AddInParameter(CMD, "@AFFILIATELINEID", DbType.String, obj_offer.AffiliateLineID)
                         DB.AddInParameter(CMD, "@AFFILIATEINSTALL", DbType.Boolean, obj_offer.AffiliateInstall)
                         ds = DB.ExecuteDataSet(CMD)
-                        long3 = CType(ds.Tables(0).Rows(0).Item(0), Integer)
+                        offerOrderTableID = CType(ds.Tables(0).Rows(0).Item(0), Integer)
 
                         'create customization entries
                         If Not obj_offer.Customization Is Nothing Then
@@ -362,10 +362,10 @@ Partial Public Class ProviderManager
                             Dim counter2 As Integer = 0
                             For Each obj_cust As EntityWELRAVIOServices.CustomizationTypeOrder In obj_offer.Customization
                                 CMD = DB.GetStoredProcCommand("ORDER.CREATE_CUSTOMIZATION")
-                                DB.AddInParameter(CMD, "@OFFERORDER_TABLE_ID", DbType.Int32, long3)
+                                DB.AddInParameter(CMD, "@OFFERORDER_TABLE_ID", DbType.Int32, offerOrderTableID)
                                 DB.AddInParameter(CMD, "@CUSTOMIZATIONID", DbType.String, obj_cust.CustomizationID)
                                 ds = DB.ExecuteDataSet(CMD)
-                                long4 = CType(ds.Tables(0).Rows(0).Item(0), Integer)
+                                customizationTableID = CType(ds.Tables(0).Rows(0).Item(0), Integer)
 
                                 'build the array of items (in which both text selections and customer input item will be handled)
                                 If Not obj_cust.Items Is Nothing Then
@@ -381,7 +381,7 @@ Partial Public Class ProviderManager
                                     If temp_obj.[GetType]().FullName = GetType(Integer).FullName OrElse temp_obj.[GetType]().FullName = GetType([String]).FullName Then
                                         'entering customerinput or free text selection for a given Customization
                                         CMD = DB.GetStoredProcCommand("ORDER.CREATE_ITEM")
-                                        DB.AddInParameter(CMD, "@CUSTOMIZATION_TABLE_ID", DbType.Int32, long4)
+                                        DB.AddInParameter(CMD, "@CUSTOMIZATION_TABLE_ID", DbType.Int32, customizationTableID)
                                         ' An Integer item is sent as a string choice ID, just like
                                         ' free text.
                                         DB.AddInParameter(CMD, "@CHOICEID", DbType.[String], temp_obj)
@@ -393,7 +393,7 @@ Partial Public Class ProviderManager
                                         ' same customization row.
                                         For Each choice As String In selectionItem.ChoiceIDs
                                             CMD = DB.GetStoredProcCommand("ORDER.CREATE_ITEM")
-                                            DB.AddInParameter(CMD, "@CUSTOMIZATION_TABLE_ID", DbType.Int32, long4)
+                                            DB.AddInParameter(CMD, "@CUSTOMIZATION_TABLE_ID", DbType.Int32, customizationTableID)
                                             DB.AddInParameter(CMD, "@CHOICEID", DbType.[String], choice)
                                             ds = DB.ExecuteDataSet(CMD)
                                         Next
@@ -402,7 +402,7 @@ Partial Public Class ProviderManager
                                         Dim inputText As EntityWELRAVIOServices.InputTextTypeOrder = TryCast(temp_obj, EntityWELRAVIOServices.InputTextTypeOrder)
                                         If Not inputText Is Nothing Then
                                             CMD = DB.GetStoredProcCommand("ORDER.CREATE_ITEM")
-                                            DB.AddInParameter(CMD, "@CUSTOMIZATION_TABLE_ID", DbType.Int32, long4)
+                                            DB.AddInParameter(CMD, "@CUSTOMIZATION_TABLE_ID", DbType.Int32, customizationTableID)
                                             DB.AddInParameter(CMD, "@CHOICEID", DbType.[String], inputText.TextID)
                                             ds = DB.ExecuteDataSet(CMD)
                                         End If
