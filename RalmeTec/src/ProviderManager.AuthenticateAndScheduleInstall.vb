@@ -121,7 +121,7 @@ Partial Public Class ProviderManager
                     If objResponse Is Nothing Then
                         objResponse = New EntityWELRAVIOServices.WELRAVIOAuthenticateResponse
                     End If
-                    FormatWELRAVIOCommonResponse(objResponse, "5005", "No Response Received from Authenticate call")
+                    FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_NO_RESULT_AUTHENTICATE_CODE, "No Response Received from Authenticate call")
                     Return objResponse
                 End If
 
@@ -142,7 +142,7 @@ Partial Public Class ProviderManager
                 If objResponse Is Nothing Then
                     objResponse = New EntityWELRAVIOServices.WELRAVIOAuthenticateResponse
                 End If
-                FormatWELRAVIOCommonResponse(objResponse, "5019", "Authenticate received empty Input Request object")
+                FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_INVALID_Request_AUTHENTICATE_CODE, "Authenticate received empty Input Request object")
 
                 Return objResponse
             End If
@@ -153,7 +153,7 @@ Partial Public Class ProviderManager
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Detail.InnerText & " " & ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5026", ex.Detail.Name & " " & ex.Detail.InnerText)
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_INVALID_RESPONSE_AUTHENTICATE_CODE, ex.Detail.Name & " " & ex.Detail.InnerText)
             Return objResponse
         Catch ex As Exception
             If objResponse Is Nothing Then
@@ -162,7 +162,7 @@ Partial Public Class ProviderManager
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5005", "No Response Received from Authenticate call")
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_NO_RESULT_AUTHENTICATE_CODE, "No Response Received from Authenticate call")
             Return objResponse
         End Try
     End Function
@@ -271,7 +271,7 @@ Partial Public Class ProviderManager
                     If objResponse Is Nothing Then
                         objResponse = New EntityWELRAVIOServices.WELRAVIOScheduleInstallResponse
                     End If
-                    FormatWELRAVIOCommonResponse(objResponse, "5004", "No Response Received from ScheduleInstall call")
+                    FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_NO_RESULT_SCHEDULEINSTALL_CODE, "No Response Received from ScheduleInstall call")
                     Return objResponse
                 End If
 
@@ -309,7 +309,7 @@ Partial Public Class ProviderManager
                 If objResponse Is Nothing Then
                     objResponse = New EntityWELRAVIOServices.WELRAVIOScheduleInstallResponse
                 End If
-                FormatWELRAVIOCommonResponse(objResponse, "5016", "QueryOffersResubmit received empty Input Request object")
+                FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_INVALID_Request_SCHEDULEINSTALL_CODE, "QueryOffersResubmit received empty Input Request object")
 
                 Return objResponse
             End If
@@ -320,7 +320,7 @@ Partial Public Class ProviderManager
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Detail.InnerText & " " & ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5023", ex.Detail.Name & " " & ex.Detail.InnerText)
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_INVALID_RESPONSE_SCHEDULEINSTALL_CODE, ex.Detail.Name & " " & ex.Detail.InnerText)
             Return objResponse
         Catch ex As Exception
             If objResponse Is Nothing Then
@@ -329,7 +329,7 @@ Partial Public Class ProviderManager
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5004", "No Response Received from ScheduleInstall call")
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_NO_RESULT_SCHEDULEINSTALL_CODE, "No Response Received from ScheduleInstall call")
             Return objResponse
         End Try
     End Function

@@ -47,7 +47,7 @@ Partial Public Class ProviderManager
             'Initialize variables
             objAffiliateType = New WSG2B.AffiliateType
             ' The decimal literal matches the G2BV41 proxy version this class calls.
-            objAffiliateType.WELRAVIOVersion = 4.1D
+            objAffiliateType.WELRAVIOVersion = Constant.AFFLIATE_G2BVERSION
             objOriginatingAffliate = Nothing
             objPrivacyNoticeEnum = WSG2B.PrivacyNoticeEnum.OptOut
             strLanguage = "en-us"
@@ -86,7 +86,7 @@ Partial Public Class ProviderManager
 
                 ' Any affiliate ID other than 118700 sets the flag; nothing in this class sets it
                 ' back to False.
-                If Not (objAffiliateType.AffiliateID = 118700) Then
+                If Not (objAffiliateType.AffiliateID = Constant.AFFLIATE_ID) Then
                     _blnaffiliate_notrennotor = True
                 End If
 
@@ -178,7 +178,7 @@ Partial Public Class ProviderManager
                 ' A Nothing reply gets the same 5001 code that the generic exception handler uses.
                 If objQueryOffersResponse Is Nothing Then
                     If objWELRAVIOServicesResponse Is Nothing Then objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResponse
-                    FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, "5001", "No Response Received from QueryOffers call")
+                    FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, Constant.EXCEPTION_NO_RESULT_QUERYOFFERS_CODE, "No Response Received from QueryOffers call")
                     Return objWELRAVIOServicesResponse
                 End If
 
@@ -331,13 +331,13 @@ Partial Public Class ProviderManager
                 Else
                     ' Reached when the gateway returned no MSO offers array at all.
                     If objWELRAVIOServicesResponse Is Nothing Then objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResponse
-                    FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, "5001", "No Response Received from QueryOffers call")
+                    FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, Constant.EXCEPTION_NO_RESULT_QUERYOFFERS_CODE, "No Response Received from QueryOffers call")
                     Return objWELRAVIOServicesResponse
                 End If
 
             Else
                 If objWELRAVIOServicesResponse Is Nothing Then objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResponse
-                FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, "5017", "QueryOffers Call received invalid input Request object")
+                FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, Constant.EXCEPTION_INVALID_Request_QUERYOFFERS_CODE, "QueryOffers Call received invalid input Request object")
                 Return objWELRAVIOServicesResponse
             End If
 
@@ -351,7 +351,7 @@ Partial Public Class ProviderManager
             objWELRAVIOServicesResponse.ExceptionStackTrace = soapExp.StackTrace
             ' SOAP faults map to friendly code 5024; other exceptions map to 5001, the same code
             ' used when no response arrives.
-            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5024", soapExp.Detail.Name + " " + soapExp.Detail.InnerText)
+            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_INVALID_RESPONSE_QUERYOFFERS_CODE, soapExp.Detail.Name + " " + soapExp.Detail.InnerText)
             Return objWELRAVIOServicesResponse
 
         Catch ex As Exception
@@ -360,7 +360,7 @@ Partial Public Class ProviderManager
             objWELRAVIOServicesResponse.Exception = True
             objWELRAVIOServicesResponse.ExceptionMessage = exp.Message
             objWELRAVIOServicesResponse.ExceptionStackTrace = exp.StackTrace
-            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5001", "No Response Received from QueryOffers call")
+            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_NO_RESULT_QUERYOFFERS_CODE, "No Response Received from QueryOffers call")
             Return objWELRAVIOServicesResponse
 
         End Try
@@ -429,7 +429,7 @@ Partial Public Class ProviderManager
 
                 If objQueryOffersResubmitResponse Is Nothing Then
                     If objWELRAVIOServicesResponse Is Nothing Then objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResubmitResponse
-                    FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, "5002", "No Response Received from QueryOffersResubmit call")
+                    FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, Constant.EXCEPTION_NO_RESULT_QUERYOFFERSRESUBMIT_CODE, "No Response Received from QueryOffersResubmit call")
                     Return objWELRAVIOServicesResponse
                 End If
 
@@ -486,7 +486,7 @@ Partial Public Class ProviderManager
             Else
                 If objWELRAVIOServicesResponse Is Nothing Then objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResubmitResponse
                 ' Reached when the request is missing or is not a WELRAVIOQueryOffersResubmitRequest.
-                FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, "5018", "QueryOffersResubmit received empty Input Request object")
+                FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, Constant.EXCEPTION_INVALID_Request_QUERYOFFERSRESUBMIT_CODE, "QueryOffersResubmit received empty Input Request object")
                 Return objWELRAVIOServicesResponse
             End If
         Catch objSoapEx As System.Web.Services.Protocols.SoapException
@@ -496,14 +496,14 @@ Partial Public Class ProviderManager
             ' the message.
             objWELRAVIOServicesResponse.ExceptionMessage = objSoapEx.Detail.InnerText + " " + objSoapEx.Message
             objWELRAVIOServicesResponse.ExceptionStackTrace = objSoapEx.StackTrace
-            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5025", objSoapEx.Detail.Name + " " + objSoapEx.Detail.InnerText)
+            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_INVALID_RESPONSE_QUERYOFFERSRESUBMIT_CODE, objSoapEx.Detail.Name + " " + objSoapEx.Detail.InnerText)
             Return objWELRAVIOServicesResponse
         Catch exp As Exception
             If objWELRAVIOServicesResponse Is Nothing Then objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResubmitResponse
             objWELRAVIOServicesResponse.Exception = True
             objWELRAVIOServicesResponse.ExceptionMessage = exp.Message
             objWELRAVIOServicesResponse.ExceptionStackTrace = exp.StackTrace
-            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5002", "No Response Received from QueryOffersResubmit call")
+            objWELRAVIOServicesResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_NO_RESULT_QUERYOFFERSRESUBMIT_CODE, "No Response Received from QueryOffersResubmit call")
             Return objWELRAVIOServicesResponse
         End Try
 

@@ -148,7 +148,7 @@ Partial Public Class ProviderManager
             objData.ExceptionStackTrace = ex.StackTrace
             ' Each UI-rules getter uses its own code (5027, 5028, 5029) so the friendly message
             ' shows which lookup failed.
-            objData.DraviVio_Friendly_Messages = ProviderManager.GetFriendlyMessage("5027", ex.Message)
+            objData.DraviVio_Friendly_Messages = ProviderManager.GetFriendlyMessage(Constant.EXCEPTION_CHOOSEOPTIONS_CODE, ex.Message)
             Return objData
         End Try
 
@@ -163,7 +163,7 @@ Partial Public Class ProviderManager
             objData.Exception = True
             objData.ExceptionMessage = ex.Message
             objData.ExceptionStackTrace = ex.StackTrace
-            objData.DraviVio_Friendly_Messages = ProviderManager.GetFriendlyMessage("5028", ex.Message)
+            objData.DraviVio_Friendly_Messages = ProviderManager.GetFriendlyMessage(Constant.EXCEPTION_BUILDYOUROWN_CODE, ex.Message)
             Return objData
         End Try
     End Function
@@ -177,7 +177,7 @@ Partial Public Class ProviderManager
             objData.Exception = True
             objData.ExceptionMessage = ex.Message
             objData.ExceptionStackTrace = ex.StackTrace
-            objData.DraviVio_Friendly_Messages = ProviderManager.GetFriendlyMessage("5029", ex.Message)
+            objData.DraviVio_Friendly_Messages = ProviderManager.GetFriendlyMessage(Constant.EXCEPTION_SHOWPRICE_CODE, ex.Message)
             Return objData
         End Try
     End Function

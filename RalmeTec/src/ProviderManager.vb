@@ -263,7 +263,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
                                         ' sent for the other offers either.
                                         If objResponse Is Nothing Then _
                                             objResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOSubmitOrderResponse
-                                        FormatWELRAVIOCommonResponse(objResponse, "5007", _
+                                        FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_INVALID_INPUT_SUBMITORDER_CODE, _
                                             System.Reflection.MethodBase.GetCurrentMethod().Name + " Item Collection in not of a valid type.")
                                         Return objResponse
                                     End If
@@ -397,7 +397,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
                         objResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOSubmitOrderResponse
 
                     ' 5021 marks a null service response, as distinct from a failed result.
-                    FormatWELRAVIOCommonResponse(objResponse, "5021", "No Response Received from SubmitOrder call")
+                    FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_INVALID_RESPONSE_SUBMITORDER_CODE, "No Response Received from SubmitOrder call")
                     Return objResponse
                 End If
 
@@ -464,14 +464,14 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
                 Else
                     If objResponse Is Nothing Then _
                         objResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOSubmitOrderResponse
-                    FormatWELRAVIOCommonResponse(objResponse, "5000", "No Confirmation Received from SubmitOrder call")
+                    FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_NO_RESULT_SUBMITORDER_CODE, "No Confirmation Received from SubmitOrder call")
                     Return objResponse
                 End If
             Else
                 If objResponse Is Nothing Then _
                     objResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOSubmitOrderResponse
                 ' 5014 marks a request that is not a submit-order request.
-                FormatWELRAVIOCommonResponse(objResponse, "5014", "Submit Order received invalid Input Request object")
+                FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_INVALID_Request_SUBMITORDER_CODE, "Submit Order received invalid Input Request object")
             End If
 
             Return objResponse
@@ -485,7 +485,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Detail.InnerText + " " + ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5021", ex.Detail.Name + " " + ex.Detail.InnerText)
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_INVALID_RESPONSE_SUBMITORDER_CODE, ex.Detail.Name + " " + ex.Detail.InnerText)
             Return objResponse
 
         Catch ex As Exception
@@ -497,7 +497,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5000", ex.Message)
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_NO_RESULT_SUBMITORDER_CODE, ex.Message)
             Return objResponse
 
         End Try
@@ -597,7 +597,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
                         New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOCancelOrderResponse
 
                     ' 5003 marks a null cancel response.
-                    FormatWELRAVIOCommonResponse(objResponse, "5003", "No Response Received from CancelOrder call")
+                    FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_NO_RESULT_CANCELORDER_CODE, "No Response Received from CancelOrder call")
                     Return objResponse
                 End If
 
@@ -637,7 +637,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
 
                     ' A success with no cancel confirmation returns the same 5003 code and
                     ' text as a missing response. The caller cannot tell the two cases apart.
-                    FormatWELRAVIOCommonResponse(objResponse, "5003", "No Response Received from CancelOrder call")
+                    FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_NO_RESULT_CANCELORDER_CODE, "No Response Received from CancelOrder call")
                     Return objResponse
 
                 End If
@@ -646,7 +646,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
                 If objResponse Is Nothing Then _
                     objResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOCancelOrderResponse
                 ' 5015 marks a request that is not a cancel-order request.
-                FormatWELRAVIOCommonResponse(objResponse, "5015", "Cancel Order received invalid Input Request")
+                FormatWELRAVIOCommonResponse(objResponse, Constant.EXCEPTION_INVALID_Request_CANCELORDER_CODE, "Cancel Order received invalid Input Request")
                 Return objResponse
             End If
 
@@ -658,7 +658,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Detail.InnerText + " " + ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5022", ex.Detail.Name + " " + ex.Detail.InnerText)
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_INVALID_RESPONSE_CANCELORDER_CODE, ex.Detail.Name + " " + ex.Detail.InnerText)
             Return objResponse
 
         Catch ex As Exception
@@ -667,7 +667,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
             objResponse.Exception = True
             objResponse.ExceptionMessage = ex.Message
             objResponse.ExceptionStackTrace = ex.StackTrace
-            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage("5003", ex.Message)
+            objResponse.DraviVio_Friendly_Messages = GetFriendlyMessage(Constant.EXCEPTION_NO_RESULT_CANCELORDER_CODE, ex.Message)
             Return objResponse
 
         End Try
