@@ -165,7 +165,7 @@ Partial Public Class ProviderManager
                     Next
                 End If
 
-                'Adding NewCustomer info based on CR 2128
+                'Adding NewCustomer info
                 If objRequestParms.NewCustomer IsNot Nothing Then
                     ' Only MoveDate is copied into the gateway's NewCustomer block.
                     objRequest.NewCustomer = New WSG2B.NewCustomerType

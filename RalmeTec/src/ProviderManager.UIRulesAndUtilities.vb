@@ -275,8 +275,7 @@ Partial Public Class ProviderManager
             ' the method name.
             Dim intPriority As Integer = Convert.ToInt32(node("Priority").InnerText)
 
-            Dim servicePlanPriority As New Rules.ServicePlanPriority(strServiceID, enmCategory, intPriority)
-            Return servicePlanPriority
+            Return New Rules.ServicePlanPriority(strServiceID, enmCategory, intPriority)
         Catch ex As Exception
             Throw New Exception(MethodBase.GetCurrentMethod().Name + " " & ex.Message)
         End Try

@@ -221,7 +221,7 @@ Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELR
 						WELRAVIO_customizationOrders(CustomizationOrderCount).Items = New Object(0) {}
 						Dim objType As Object
 
-                                    objType = DirectCast([cObj].Items, Object)
+                                    objType = [cObj].Items
 						' Types are matched by exact full name, so a subclass of
 						' one of these entity types does not match and falls
 						' through to the 5007 branch. Integer and String items are
