@@ -53,30 +53,30 @@ Public Class OSSApiClient
     As GetEncryptStringResponse
         ' Placeholders {0} to {3} are filled by String.Format, so the template must hold no other
         ' braces.
-        Dim GetEncryptStringResponseXML As String = "<soap:Envelope xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:soapenc=""http://schemas.xmlsoap.org/soap/encoding/"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><getEncryptStringRequest xmlns=""messaging.ossapi.toolhost.corp.example""><accountNumber>{0}</accountNumber><auditUser>{1}</auditUser><clientIP>{2}</clientIP><source>dotcom</source><userName>{3}</userName><target>ist:link=accounts</target></getEncryptStringRequest></soap:Body></soap:Envelope>"
+        Dim GetEncryptStringRequestXML As String = "<soap:Envelope xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:soapenc=""http://schemas.xmlsoap.org/soap/encoding/"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><getEncryptStringRequest xmlns=""messaging.ossapi.toolhost.corp.example""><accountNumber>{0}</accountNumber><auditUser>{1}</auditUser><clientIP>{2}</clientIP><source>dotcom</source><userName>{3}</userName><target>ist:link=accounts</target></getEncryptStringRequest></soap:Body></soap:Envelope>"
         ' Order must match the placeholders: account number, audit user, client IP, user name;
         ' escaping keeps markup characters from breaking the envelope.
-        GetEncryptStringResponseXML = String.Format(GetEncryptStringResponseXML, XmlEscape(request.AccountNumber), XmlEscape(request.AuditUser), XmlEscape(request.SourceIPAddress), XmlEscape(request.UserName))
+        GetEncryptStringRequestXML = String.Format(GetEncryptStringRequestXML, XmlEscape(request.AccountNumber), XmlEscape(request.AuditUser), XmlEscape(request.SourceIPAddress), XmlEscape(request.UserName))
 
         Dim response = New GetEncryptStringResponse()
-        Dim request1 As HttpWebRequest = DirectCast(WebRequest.Create(Url), HttpWebRequest)
-        request1.ContentType = "text/xml;charset=""utf-8"""
-        request1.Accept = "text/xml"
-        request1.Method = "POST"
+        Dim httpRequest As HttpWebRequest = DirectCast(WebRequest.Create(Url), HttpWebRequest)
+        httpRequest.ContentType = "text/xml;charset=""utf-8"""
+        httpRequest.Accept = "text/xml"
+        httpRequest.Method = "POST"
 
-        request1.Headers.Add("SOAPAction", "OSSRequest")
+        httpRequest.Headers.Add("SOAPAction", "OSSRequest")
 
         ' Disposing the writer flushes and closes the body, which must be complete before
         ' GetResponse.
-        Using requestStream = request1.GetRequestStream()
+        Using requestStream = httpRequest.GetRequestStream()
             Using writer = New StreamWriter(requestStream, System.Text.Encoding.ASCII)
-                writer.Write(GetEncryptStringResponseXML)
+                writer.Write(GetEncryptStringRequestXML)
             End Using
         End Using
 
         ' An HTTP error status makes GetResponse throw WebException instead of reaching the
         ' return-code check.
-        Using webResponse As WebResponse = request1.GetResponse()
+        Using webResponse As WebResponse = httpRequest.GetResponse()
             Using reader As New XmlTextReader(webResponse.GetResponseStream())
                 While reader.Read()
 
@@ -115,22 +115,22 @@ Public Class OSSApiClient
 
         Dim messageDoc = New XmlDocument()
         ' Escaping also covers quotes, since the value sits in a double-quoted attribute.
-        Dim GetLoginIDResponseXML As String = "<soap:Envelope xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:soapenc=""http://schemas.xmlsoap.org/soap/encoding/"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><OSSRequest method=""getLogin""  getAnswer=""true"" system=""mslogin""  accountNumber=""" & XmlEscape(request.AccountNumber) & """/></soap:Body></soap:Envelope>"
-        Dim request1 As HttpWebRequest = DirectCast(WebRequest.Create(Url), HttpWebRequest)
-        request1.ContentType = "text/xml;charset=""utf-8"""
-        request1.Accept = "text/xml"
-        request1.Method = "POST"
+        Dim GetLoginIDRequestXML As String = "<soap:Envelope xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:soapenc=""http://schemas.xmlsoap.org/soap/encoding/"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><OSSRequest method=""getLogin""  getAnswer=""true"" system=""mslogin""  accountNumber=""" & XmlEscape(request.AccountNumber) & """/></soap:Body></soap:Envelope>"
+        Dim httpRequest As HttpWebRequest = DirectCast(WebRequest.Create(Url), HttpWebRequest)
+        httpRequest.ContentType = "text/xml;charset=""utf-8"""
+        httpRequest.Accept = "text/xml"
+        httpRequest.Method = "POST"
         ' The request header must be set so that the HttpWebRequest 
         ' knows to use the SOAP action supplied in the Web reference.
-        request1.Headers.Add("SOAPAction", "OSSRequest")
+        httpRequest.Headers.Add("SOAPAction", "OSSRequest")
 
-        Using requestStream = request1.GetRequestStream()
+        Using requestStream = httpRequest.GetRequestStream()
             Using writer = New StreamWriter(requestStream, System.Text.Encoding.ASCII)
-                writer.Write(GetLoginIDResponseXML)
+                writer.Write(GetLoginIDRequestXML)
             End Using
         End Using
 
-        Using webResponse As WebResponse = request1.GetResponse()
+        Using webResponse As WebResponse = httpRequest.GetResponse()
             ' Load reads the full stream, so the returned document stays usable after the response
             ' is disposed.
             messageDoc.Load(webResponse.GetResponseStream())
@@ -145,22 +145,22 @@ Public Class OSSApiClient
     Function GetLoginIDByUserNameResponseXMLdoc(request As GetLoginRequest) As XmlDocument
 
         Dim messageDoc = New XmlDocument()
-        Dim GetLoginIDResponseXML As String = "<soap:Envelope xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:soapenc=""http://schemas.xmlsoap.org/soap/encoding/"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><OSSRequest method=""getLogin""  getAnswer=""true"" system=""mslogin""  username=""" & XmlEscape(request.AccountNumber) & """/></soap:Body></soap:Envelope>"
-        Dim request1 As HttpWebRequest = DirectCast(WebRequest.Create(Url), HttpWebRequest)
-        request1.ContentType = "text/xml;charset=""utf-8"""
-        request1.Accept = "text/xml"
-        request1.Method = "POST"
+        Dim GetLoginIDRequestXML As String = "<soap:Envelope xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:soapenc=""http://schemas.xmlsoap.org/soap/encoding/"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><OSSRequest method=""getLogin""  getAnswer=""true"" system=""mslogin""  username=""" & XmlEscape(request.AccountNumber) & """/></soap:Body></soap:Envelope>"
+        Dim httpRequest As HttpWebRequest = DirectCast(WebRequest.Create(Url), HttpWebRequest)
+        httpRequest.ContentType = "text/xml;charset=""utf-8"""
+        httpRequest.Accept = "text/xml"
+        httpRequest.Method = "POST"
         ' The request header must be set so that the HttpWebRequest 
         ' knows to use the SOAP action supplied in the Web reference.
-        request1.Headers.Add("SOAPAction", "OSSRequest")
+        httpRequest.Headers.Add("SOAPAction", "OSSRequest")
 
-        Using requestStream = request1.GetRequestStream()
+        Using requestStream = httpRequest.GetRequestStream()
             Using writer = New StreamWriter(requestStream, System.Text.Encoding.ASCII)
-                writer.Write(GetLoginIDResponseXML)
+                writer.Write(GetLoginIDRequestXML)
             End Using
         End Using
 
-        Using webResponse As WebResponse = request1.GetResponse()
+        Using webResponse As WebResponse = httpRequest.GetResponse()
             messageDoc.Load(webResponse.GetResponseStream())
             Return messageDoc
         End Using

@@ -357,14 +357,14 @@ Public Class ProviderManager
 
             ' The setting is read on every call, so a change in Application state takes effect
             ' on the next request.
-            Dim useRegistowrationWS As String = HttpContext.Current.Application("USE_REGISTRATION_WS")
+            Dim useRegistrationWS As String = HttpContext.Current.Application("USE_REGISTRATION_WS")
 
-            If Not useRegistowrationWS Is Nothing Then
-                If useRegistowrationWS.Trim <> "" Then
+            If Not useRegistrationWS Is Nothing Then
+                If useRegistrationWS.Trim <> "" Then
                     ' After trimming, only an exact upper-case "T" selects registration. " T "
                     ' does; "t" and "TRUE" do not. A missing or blank setting also uses
                     ' createMemberService.
-                    If useRegistowrationWS.Trim.Trim = "T" Then
+                    If useRegistrationWS.Trim.Trim = "T" Then
                         objTempResponse = MemberServicesWS.registration(objParameters)
                     Else
                         objTempResponse = MemberServicesWS.createMemberService(objParameters)
@@ -1829,33 +1829,33 @@ Public Class ProviderManager
                                             If Not objResponses.MSAuthenticateMsExResponse.accountNumber Is Nothing Then
                                                 ' CSG statements are requested by account number,
                                                 ' with an empty conversation id and region.
-                                                Dim csghg As New DraviVio.CommonEntities.Library.EntityEBSServices.GetCustomerStatementsRequest
-                                                Dim csggs As New DraviVio.CommonEntities.Library.EntityEBSServices.GetCustomerStatementsResponse
+                                                Dim csgStatementsReq As New DraviVio.CommonEntities.Library.EntityEBSServices.GetCustomerStatementsRequest
+                                                Dim csgStatementsResp As New DraviVio.CommonEntities.Library.EntityEBSServices.GetCustomerStatementsResponse
 
-                                                csghg.CsgHeaderInfo = New DraviVio.CommonEntities.Library.EntityEBSServices.CsgHeaderInfo
-                                                csghg.AccountId = objResponses.MSAuthenticateMsExResponse.accountNumber
-                                                csghg.CsgHeaderInfo.ConversationId = ""
-                                                csghg.CsgHeaderInfo.Region = ""
+                                                csgStatementsReq.CsgHeaderInfo = New DraviVio.CommonEntities.Library.EntityEBSServices.CsgHeaderInfo
+                                                csgStatementsReq.AccountId = objResponses.MSAuthenticateMsExResponse.accountNumber
+                                                csgStatementsReq.CsgHeaderInfo.ConversationId = ""
+                                                csgStatementsReq.CsgHeaderInfo.Region = ""
                                                 ' RoutingArea is the first six characters of the
                                                 ' account number followed by "00". For
                                                 ' "123456789012" it is "12345600". An account number
                                                 ' shorter than six characters makes Substring throw.
                                                 ' The outer Catch then reports that as an error
                                                 ' response with the stack trace.
-                                                csghg.CsgHeaderInfo.RoutingArea = objResponses.MSAuthenticateMsExResponse.accountNumber.Substring(0, 6) & "00"
+                                                csgStatementsReq.CsgHeaderInfo.RoutingArea = objResponses.MSAuthenticateMsExResponse.accountNumber.Substring(0, 6) & "00"
 
                                                 ' Statements are fetched before the transfer filter
                                                 ' is considered. When filtering does not apply, this
                                                 ' response is returned as it came back.
-                                                csggs = providerEBS.GetCustomerStatements(csghg)
+                                                csgStatementsResp = providerEBS.GetCustomerStatements(csgStatementsReq)
 
 
                                                 'GET CUSTOMER STATEMENT PACKAGE
                                                 If Not HttpContext.Current.Application("STRIPOUT_TRANSFER_ACCOUNTS_ENABLED") Is Nothing AndAlso _
                                                    HttpContext.Current.Application("STRIPOUT_TRANSFER_ACCOUNTS_ENABLED") = "T" AndAlso _
-                                                   Not csggs Is Nothing AndAlso _
-                                                   Not csggs.AccountStatementAllInfo Is Nothing AndAlso _
-                                                   csggs.AccountStatementAllInfo.Length > 1 Then
+                                                   Not csgStatementsResp Is Nothing AndAlso _
+                                                   Not csgStatementsResp.AccountStatementAllInfo Is Nothing AndAlso _
+                                                   csgStatementsResp.AccountStatementAllInfo.Length > 1 Then
 
                                                     ' Filtering runs only when
                                                     ' STRIPOUT_TRANSFER_ACCOUNTS_ENABLED is exactly "T"
@@ -1866,11 +1866,11 @@ Public Class ProviderManager
                                                     ' on the setting comes first in the AndAlso chain,
                                                     ' so a missing setting never reaches the string
                                                     ' comparison.
-                                                    Dim fiilteredCsggs As New DraviVio.CommonEntities.Library.EntityEBSServices.GetCustomerStatementsResponse
+                                                    Dim filteredCsgStatementsResp As New DraviVio.CommonEntities.Library.EntityEBSServices.GetCustomerStatementsResponse
                                                     ' The filtered list starts as a zero-length array.
                                                     ' Its GetUpperBound(0) is -1, so the first ReDim
                                                     ' below makes room for exactly one entry.
-                                                    fiilteredCsggs.AccountStatementAllInfo = (New DraviVio.CommonEntities.Library.EntityEBSServices.AccountStatementAllInfo() {})
+                                                    filteredCsgStatementsResp.AccountStatementAllInfo = (New DraviVio.CommonEntities.Library.EntityEBSServices.AccountStatementAllInfo() {})
 
                                                     Dim csgReq As New DraviVio.CommonEntities.Library.EntityEBSServices.GetDataRequest
                                                     Dim csgResp As New DraviVio.CommonEntities.Library.EntityEBSServices.GetDataResponse
@@ -1879,9 +1879,9 @@ Public Class ProviderManager
                                                     ' it, the transferred-accounts request goes out with
                                                     ' CustomerId unset, and the filtered response has
                                                     ' none either.
-                                                    If Not String.IsNullOrEmpty(csggs.CustomerId) Then
-                                                        fiilteredCsggs.CustomerId = csggs.CustomerId
-                                                        csgReq.CustomerId = csggs.CustomerId
+                                                    If Not String.IsNullOrEmpty(csgStatementsResp.CustomerId) Then
+                                                        filteredCsgStatementsResp.CustomerId = csgStatementsResp.CustomerId
+                                                        csgReq.CustomerId = csgStatementsResp.CustomerId
                                                     End If
 
                                                     'GET TRANSFERED ACCOUNTS
@@ -1908,17 +1908,17 @@ Public Class ProviderManager
                                                         ' are never kept. If the transferred list comes back
                                                         ' empty, nothing is appended and the response
                                                         ' carries a zero-length statement array.
-                                                        For Each csgStmtPkg As DraviVio.CommonEntities.Library.EntityEBSServices.AccountStatementAllInfo In csggs.AccountStatementAllInfo
+                                                        For Each csgStmtPkg As DraviVio.CommonEntities.Library.EntityEBSServices.AccountStatementAllInfo In csgStatementsResp.AccountStatementAllInfo
                                                             If Not csgStmtPkg Is Nothing AndAlso Not csgStmtPkg.AccountId Is Nothing AndAlso transferedCsgResp.Contains(csgStmtPkg.AccountId.Trim) Then
-                                                                With fiilteredCsggs
+                                                                With filteredCsgStatementsResp
                                                                     ' Grows the array by one slot per match and keeps
                                                                     ' the earlier entries. After two matches the upper
                                                                     ' bound is 1 and the array holds two packages.
-                                                                    ReDim Preserve .AccountStatementAllInfo(fiilteredCsggs.AccountStatementAllInfo.GetUpperBound(0) + 1)
+                                                                    ReDim Preserve .AccountStatementAllInfo(filteredCsgStatementsResp.AccountStatementAllInfo.GetUpperBound(0) + 1)
                                                                 End With
                                                                 ' The matching package goes into the new last slot,
                                                                 ' at the upper bound just raised.
-                                                                fiilteredCsggs.AccountStatementAllInfo(fiilteredCsggs.AccountStatementAllInfo.GetUpperBound(0)) = csgStmtPkg
+                                                                filteredCsgStatementsResp.AccountStatementAllInfo(filteredCsgStatementsResp.AccountStatementAllInfo.GetUpperBound(0)) = csgStmtPkg
                                                             Else
                                                             End If
                                                         Next
@@ -1927,10 +1927,10 @@ Public Class ProviderManager
 
                                                     ' This replaces the unfiltered statements.
                                                     ' CustomerId and the kept packages are the only
-                                                    ' parts of csggs carried over.
-                                                    objResponses.EAICustomerStatementsResponse = fiilteredCsggs
+                                                    ' parts of csgStatementsResp carried over.
+                                                    objResponses.EAICustomerStatementsResponse = filteredCsgStatementsResp
                                                 Else
-                                                    objResponses.EAICustomerStatementsResponse = csggs
+                                                    objResponses.EAICustomerStatementsResponse = csgStatementsResp
                                                 End If
 
                                             End If
