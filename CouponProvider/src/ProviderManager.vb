@@ -50,8 +50,8 @@ Public Class ProviderManager
                 If CType(context.Application("COUPONSERVICESPROVIDER_REDEEMWEBSERVICE.AUTHENTICATIONREQUIRED"), Boolean) = True Then
                     Dim user As New System.Net.NetworkCredential(context.Application("COUPONSERVICESPROVIDER_REDEEMWEBSERVICE.USER").ToString(), context.Application("COUPONSERVICESPROVIDER_REDEEMWEBSERVICE.PASSWORD").ToString(), "EXAMPLEDOM")
                     ' NetworkCredential.GetCredential returns the credential itself whatever URI
-                    ' and scheme are passed, so the cast only narrows the type to ICredentials.
-                    wsRedeemCouponService.Credentials = CType(user.GetCredential(url, "Basic"), System.Net.ICredentials)
+                    ' and scheme are passed.
+                    wsRedeemCouponService.Credentials = user.GetCredential(url, "Basic")
                     ' PreAuthenticate makes the proxy send the Authorization header on later
                     ' requests without waiting for a 401 challenge each time.
                     wsRedeemCouponService.PreAuthenticate = True
@@ -315,7 +315,7 @@ Public Class ProviderManager
 
                 If CType(context.Application("COUPONSERVICESPROVIDER_COUPONSTATUSWEBSERVICE.AUTHENTICATIONREQUIRED"), Boolean) = True Then
                     Dim user As New System.Net.NetworkCredential(context.Application("COUPONSERVICESPROVIDER_COUPONSTATUSWEBSERVICE.USER").ToString(), context.Application("COUPONSERVICESPROVIDER_COUPONSTATUSWEBSERVICE.PASSWORD").ToString(), "EXAMPLEDOM")
-                    wsCouponStatusService.Credentials = CType(user.GetCredential(url, "Basic"), System.Net.ICredentials)
+                    wsCouponStatusService.Credentials = user.GetCredential(url, "Basic")
                     wsCouponStatusService.PreAuthenticate = True
                 End If
 
@@ -562,7 +562,7 @@ Public Class ProviderManager
 
                 If CType(context.Application("COUPONSERVICESPROVIDER_CUSTOMERREDEMPTIONHISTORYWEBSERVICE.AUTHENTICATIONREQUIRED"), Boolean) = True Then
                     Dim user As New System.Net.NetworkCredential(context.Application("COUPONSERVICESPROVIDER_CUSTOMERREDEMPTIONHISTORYWEBSERVICE.USER").ToString(), context.Application("COUPONSERVICESPROVIDER_CUSTOMERREDEMPTIONHISTORYWEBSERVICE.PASSWORD").ToString(), "EXAMPLEDOM")
-                    wsCustomerRedemptionHistoryService.Credentials = CType(user.GetCredential(url, "Basic"), System.Net.ICredentials)
+                    wsCustomerRedemptionHistoryService.Credentials = user.GetCredential(url, "Basic")
                     wsCustomerRedemptionHistoryService.PreAuthenticate = True
                 End If
 
