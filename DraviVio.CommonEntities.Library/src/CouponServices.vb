@@ -59,12 +59,12 @@ Public Class CouponServices
 #Region "Redeem Coupon"
 
     ''' <summary>
-    ''' Ticket ID : 28826 : CouponRedemption Service
+    ''' CouponRedemption Service
     ''' Created : 28/02/2012
     ''' CouponRedemptionRequest
     ''' CouponRedemptionResponse
     ''' CouponRedemptionResult
-    ''' Ticket ID : 61929 : Coupon email redemption - adjust event code comparison
+    ''' Coupon email redemption - adjust event code comparison
     ''' added : 24/07/2013
     ''' RedeemedEvent
     ''' </summary>
@@ -522,7 +522,7 @@ Public Class CouponServices
 
 #Region "GetCouponStatus"
     ''' <summary>
-    ''' Ticket ID :28844 : CouponStatus
+    ''' CouponStatus
     ''' Created:29/03/2012
     ''' </summary>
     <System.SerializableAttribute()> _
@@ -1131,7 +1131,7 @@ Public Class CouponServices
 
 #Region "GetCustomerRedemptionHistory"
     ''' <summary>
-    '''  Ticket ID :28847 : CustomerRedemptionHistory
+    '''  CustomerRedemptionHistory
     '''  Created 01/04/2012
     ''' </summary>
     <System.SerializableAttribute()> _
@@ -1617,7 +1617,7 @@ Public Class CouponServices
 #Region "GiftCardLookup"
 
     ''' <summary>
-    ''' Ticket ID : 28828 : Services/PIN
+    ''' Services/PIN
     ''' </summary>
     <System.SerializableAttribute()> _
     Public Class GiftCardLookupRequest
@@ -1655,7 +1655,7 @@ Public Class CouponServices
     End Class
 
     ''' <summary>
-    ''' Ticket ID : 28828 : Services/PIN
+    ''' Services/PIN
     ''' </summary>
     <System.SerializableAttribute()> _
     Public Class GiftCardLookupResponse
@@ -1722,7 +1722,7 @@ Public Class CouponServices
 #Region "GiftCardRedemption"
 
     ''' <summary>
-    ''' Ticket ID : 28828 : Services/PIN
+    ''' Services/PIN
     ''' Created :  03/03/2012
     ''' </summary>
     <System.SerializableAttribute()> _

@@ -14,7 +14,7 @@ Public Class ServicePlan
     Private m_name As String
     Private m_description As String
     '-----------------------------------
-    'New properties for Changes related to SIR - RM5417
+    'New properties
     Private m_billingCode As String
     '-----------------------------------
 
@@ -327,7 +327,7 @@ Public Class ServicePlan
         End Set
     End Property
 
-    ' New property for Changes related to SIR - RM5417
+    ' New property
     Dim m_priceDescription As String = String.Empty
     ''' <summary>
     ''' price Field from Plans API (not sortable)
@@ -513,7 +513,7 @@ Public Class ServicePlan
 
 
     '-----------------------------------
-    'New properties for Changes related to SIR - RM5417
+    'New properties
     Dim m_contractLength As EntityWELRAVIOServices.ContractLengthRateEnum
     ''' <summary>
     ''' ContractLength property value. Also see <see cref="EntityWELRAVIOServices.ContractLengthRateEnum" />
