@@ -71,8 +71,7 @@ Public Class ProviderManager
         ' text. CStr throws InvalidCastException if the procedure returns null.
         DB.AddOutParameter(Me.CMD, "@xmlHeaderInfo", DbType.String, Integer.MaxValue)
         DB.ExecuteNonQuery(Me.CMD)
-        Dim strRet As String = CStr(Me.CMD.Parameters("@xmlHeaderInfo").Value)
-        Return strRet
+        Return CStr(Me.CMD.Parameters("@xmlHeaderInfo").Value)
     End Function
     Public Overrides Function GetTemplateContent(ByVal templateID As Integer) As String
         Me.CMD = DB.GetStoredProcCommand("dbo.GETTEMPLATECONTENT")
@@ -80,16 +79,14 @@ Public Class ProviderManager
 
         DB.AddOutParameter(Me.CMD, "@templateContent", DbType.String, Integer.MaxValue)
         DB.ExecuteNonQuery(Me.CMD)
-        Dim strRet As String = CStr(Me.CMD.Parameters("@templateContent").Value)
-        Return strRet
+        Return CStr(Me.CMD.Parameters("@templateContent").Value)
     End Function
     Public Overrides Function GetSiteContent() As String
         Me.CMD = DB.GetStoredProcCommand("dbo.GETSITECONTENT")
 
         DB.AddOutParameter(Me.CMD, "@siteContent", DbType.String, Integer.MaxValue)
         DB.ExecuteNonQuery(Me.CMD)
-        Dim strRet As String = CStr(Me.CMD.Parameters("@siteContent").Value)
-        Return strRet
+        Return CStr(Me.CMD.Parameters("@siteContent").Value)
     End Function
     ''' <summary>
     ''' Concatenates each top-level element of the procedure's XML output, one per line. Returns
@@ -772,8 +769,7 @@ Public Class ProviderManager
             End With
             ' Returns the procedure's first column of the first row as a string. That is
             ' Nothing when no row comes back, and CStr throws if the value is null.
-            Dim R As String = CStr(DB.ExecuteScalar(Me.CMD))
-            Return R
+            Return CStr(DB.ExecuteScalar(Me.CMD))
         Catch ex As Exception
             Throw ex
         Finally
@@ -1024,7 +1020,7 @@ Public Class ProviderManager
                 ' one wins. CInt on a null Order_ID throws InvalidCastException.
                 For Each g In ds.Tables("VISITOR").Rows
                     results.VisitorID = CInt(g("VISITOR_ID"))
-                    results.GUID = CStr(g("GUID").ToString())
+                    results.GUID = g("GUID").ToString()
                     results.OrderID = CInt(g("Order_ID"))
                     Dim address As Library.Address = New Library.Address
                     address.City = g("City").ToString()

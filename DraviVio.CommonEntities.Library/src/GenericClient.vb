@@ -178,7 +178,7 @@ Public MustInherit Class GenericClient
             End If
 
             Dim currentTime As DateTime = Now()
-            Dim midnightToday As DateTime = CDate(Date.Today)
+            Dim midnightToday As DateTime = Date.Today
             ' The 03:00 cutoff is fixed and does not follow NUM_OF_HOURS_TO_CACHE.
             Dim averageFlushTime As Boolean = currentTime > midnightToday.AddHours(3)
             Dim MidNightExpiration As DateTime

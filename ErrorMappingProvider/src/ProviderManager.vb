@@ -163,14 +163,11 @@ Public Class ProviderManager
                 Case "EBSSERVICESPROVIDER"
 
                 Case "RALMETEC"
-                    Dim strind As String = aryErrorList
-                    Return GetErrorMessageList_MEMBERSERVICESPROVIDER(strDataSourceName, strind, strErrorMessage)
+                    Return GetErrorMessageList_MEMBERSERVICESPROVIDER(strDataSourceName, aryErrorList, strErrorMessage)
                 Case "MEMBERSERVICESPROVIDER"
-                    Dim strind As String = aryErrorList
-                    Return GetErrorMessageList_MEMBERSERVICESPROVIDER(strDataSourceName, strind, strErrorMessage)
+                    Return GetErrorMessageList_MEMBERSERVICESPROVIDER(strDataSourceName, aryErrorList, strErrorMessage)
                 Case "MEMBERSERVICES"
-                    Dim strind As String = aryErrorList
-                    Return GetErrorMessageList_MEMBERSERVICESPROVIDER(strDataSourceName, strind, strErrorMessage)
+                    Return GetErrorMessageList_MEMBERSERVICESPROVIDER(strDataSourceName, aryErrorList, strErrorMessage)
                 Case "SEARCHPROVIDER"
 
                 Case "SUPPORTPROVIDER"

@@ -696,9 +696,7 @@ Public Class ProviderManager
             ' The five inputs are set first, then the object is passed to its own
             ' checkEligibilityStatus. The status string is returned unchanged, and exceptions
             ' propagate to the caller.
-            Dim checkEligibiliyStatus As String = myClsCheckLegacyWIFI.checkEligibilityStatus(myClsCheckLegacyWIFI)
-
-            Return checkEligibiliyStatus
+            Return myClsCheckLegacyWIFI.checkEligibilityStatus(myClsCheckLegacyWIFI)
 
         Catch Ex As Exception
             Throw Ex
@@ -1078,8 +1076,7 @@ Public Class ProviderManager
                 If ds.Tables(0).Rows.Count <> 0 Then
                     ' Column 0 is read as the name and column 1 as the bytes, and only the first
                     ' row is used. A row with other column types fails the cast.
-                    Dim kvp As KeyValuePair(Of String, Byte()) = New KeyValuePair(Of String, Byte())(CType(ds.Tables(0).Rows(0)(0), String), CType(ds.Tables(0).Rows(0)(1), Byte()))
-                    Return kvp
+                    Return New KeyValuePair(Of String, Byte())(CType(ds.Tables(0).Rows(0)(0), String), CType(ds.Tables(0).Rows(0)(1), Byte()))
                 End If
             End If
         Catch ex As Exception
