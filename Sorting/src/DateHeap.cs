@@ -163,8 +163,7 @@ public class DateHeap
    {
      if(bh.Length < 2)
        return;
-     int fixIndex = bh.LastInternalNodeIndex;
-     FixHeapMax(ref bh, fixIndex); 
+     FixHeapMax(ref bh, bh.LastInternalNodeIndex); 
      // The root holds the largest live date, and parking it at the end before shrinking Length
      // makes HeapSortMax earliest-first and HeapSortMin latest-first.
      bh.SwapValues(1, bh.Length); 
@@ -176,8 +175,7 @@ public class DateHeap
    {
      if(bh.Length < 2)
        return;
-     int fixIndex = bh.LastInternalNodeIndex;
-     FixHeapMin(ref bh, fixIndex); 
+     FixHeapMin(ref bh, bh.LastInternalNodeIndex); 
      bh.SwapValues(1, bh.Length); 
      bh.DecrementLength(); 
      if(bh.Length > 1)
