@@ -235,9 +235,7 @@ Public Class Common
             Dim zip4 As String
             ' An empty Zip4 held as String.Empty is passed on as Nothing.
             zip4 = If(address.Zip4 Is String.Empty, Nothing, address.Zip4)
-            Dim bi As New Address(address.Street1, address.Street2, address.City, address.State, address.Zip, zip4)
-
-            Return bi
+            Return New Address(address.Street1, address.Street2, address.City, address.State, address.Zip, zip4)
         Else
             Return Nothing
         End If
