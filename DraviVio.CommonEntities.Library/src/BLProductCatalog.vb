@@ -23,7 +23,7 @@ Imports System.Web
         For Each gwyPlan As ServicePlan In m_catalog.ServicePlans.Values
             Dim blService As BLServicePlan = New BLServicePlan(gwyPlan)
             ' The plan with ID "5500" is held back and added only after every other plan.
-            If gwyPlan.ID <> "5500" Then
+            If gwyPlan.ID <> Common.m_EBASIC_SERVICEPLAN_ID Then
                 m_servicePlans.Add(blService.ID, blService)
             Else
                 sp = blService
