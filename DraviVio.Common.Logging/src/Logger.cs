@@ -19,7 +19,7 @@ namespace DraviVio.Common.Logging
         static NLog.Logger serviceLogger = NLog.LogManager.GetLogger("serviceLog");
         static NLog.Logger idTheftLogger = NLog.LogManager.GetLogger("idTheftLog");
         static NLog.Logger idTheftEmailLogger = NLog.LogManager.GetLogger("idTheftEmailLog");
-		static NLog.Logger idQuartzEmailLogger = NLog.LogManager.GetLogger("quartzEmailLog");
+		static NLog.Logger quartzEmailLogger = NLog.LogManager.GetLogger("quartzEmailLog");
 
         public static string GetLogFilePath(string targetName)
         {
@@ -81,11 +81,11 @@ namespace DraviVio.Common.Logging
         /// <param name="message">The message to log</param>
         public static void ServiceLog(string message)
         {
-            string test = string.Format("{0},{1}", "[Service]", message);
+            string entry = string.Format("{0},{1}", "[Service]", message);
 
             try
             {
-                serviceLogger.Log(LogLevel.Info, test);
+                serviceLogger.Log(LogLevel.Info, entry);
             }
             catch (Exception ex)
             {
@@ -141,11 +141,11 @@ namespace DraviVio.Common.Logging
         {
             // The colon after the tag differs from the "[Service]," and "[quartz]," prefixes used
             // elsewhere.
-            string test = string.Format("{0}:,{1}", "[idtheft]", message);
+            string entry = string.Format("{0}:,{1}", "[idtheft]", message);
 
             try
             {
-                idTheftLogger.Log(LogLevel.Info, test);
+                idTheftLogger.Log(LogLevel.Info, entry);
             }
             catch (Exception ex)
             {
@@ -210,12 +210,12 @@ namespace DraviVio.Common.Logging
         /// <param name="message">The message to log</param>
         public static void QuartzLog(string message)
         {
-            string test = string.Format("{0},{1}", "[quartz]", message);
+            string entry = string.Format("{0},{1}", "[quartz]", message);
 
             try
             {
                 // Quartz messages go through the logger named quartzEmailLog.
-                idQuartzEmailLogger.Log(LogLevel.Info, test);
+                quartzEmailLogger.Log(LogLevel.Info, entry);
             }
             catch (Exception ex)
             {
