@@ -10,10 +10,10 @@ Public NotInheritable Class Gateway
     Public Const Url As String = "http://127.0.0.1:8081/"
     Public Const Db As String = "Server=127.0.0.1;Port=3307;User ID=root;Password=;Allow User Variables=true"
     Public Const MailFolder As String = "/tmp/backend/mail"
-    Private Shared ReadOnly Registered As New Object
+    Private Shared ReadOnly RegistrationLock As New Object
 
     Public Shared Function Provider(Of T)(ByVal name As String) As T
-        SyncLock Registered
+        SyncLock RegistrationLock
             If ChannelServices.GetChannel("http") Is Nothing Then
                 Dim props As New Hashtable From {{"name", "http"}}
                 Dim formatter As New BinaryClientFormatterSinkProvider() With {.Next = New ResponseClosingSink()}
