@@ -1039,7 +1039,7 @@ Public Class ProviderManager
                 Dim BundlesDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
 
                 Dim ChoicesDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
-                Dim temp1 As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim AllServicePlans As New System.Collections.Generic.Dictionary(Of String, Library.Items)
                 Dim ParentDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
 
                 Dim k As DataRow
@@ -1061,7 +1061,7 @@ Public Class ProviderManager
                 ' Attaches customizations to service plans through SP_TABLE_ID. The
                 ' customization row is found by its item ID, not its table key. If one
                 ' customization ID appears under two plans, both resolve to the first row's
-                ' SP_TABLE_ID. temp1 collects every service plan, keyed by plan ID.
+                ' SP_TABLE_ID. AllServicePlans collects every service plan, keyed by plan ID.
                 For Each h In ds.Tables("SERVICEPLANS").Rows
                     ServicePlanDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     Dim tID As Integer
@@ -1072,7 +1072,7 @@ Public Class ProviderManager
                         End If
 
                     Next
-                    temp1.Add(h("ID"), New Library.Items(h("ID"), h("DESCRIPTION"), Library.Enumerations.GwyItemType.ServicePlan, 0, Nothing, ServicePlanDictionary, "GWY"))
+                    AllServicePlans.Add(h("ID"), New Library.Items(h("ID"), h("DESCRIPTION"), Library.Enumerations.GwyItemType.ServicePlan, 0, Nothing, ServicePlanDictionary, "GWY"))
                 Next
 
                 Dim i As DataRow
@@ -1083,7 +1083,7 @@ Public Class ProviderManager
                     BundlesDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     Dim tID As Integer
 
-                    For Each j As Library.Items In temp1.Values
+                    For Each j As Library.Items In AllServicePlans.Values
                         tID = GetTableID(ds.Tables("SERVICEPLANS"), j.ID, "BUNDLE_TABLE_ID")
                         If tID = i("BUNDLE_TABLE_ID") Then
                             BundlesDictionary.Add(j.ID, New Library.Items(j.ID, j.Description, j.Type, 0, Nothing, j.SubItems, "GWY"))
@@ -1118,7 +1118,7 @@ Public Class ProviderManager
                             ' nothing is added on its account.
                             Dim tID As Integer = GetTableID(ds.Tables("SERVICEPLANS"), primaryServicePlan.ID, "BUNDLE_TABLE_ID")
 
-                            For Each ServicePlan As Library.Items In temp1.Values
+                            For Each ServicePlan As Library.Items In AllServicePlans.Values
 
                                 Dim tID2 As Integer = GetTableID(ds.Tables("SERVICEPLANS"), ServicePlan.ID, "BUNDLE_TABLE_ID")
 
@@ -1142,8 +1142,8 @@ Public Class ProviderManager
                     Next
 
                     'If we have a bundle in the shopping cart then we can't assume that only serviceplans are in it.
-                ElseIf MultipleBundles = (temp1.Count > 0) Then
-                    results.sShoppingCart = New Library.ShoppingCart(temp1)
+                ElseIf MultipleBundles = (AllServicePlans.Count > 0) Then
+                    results.sShoppingCart = New Library.ShoppingCart(AllServicePlans)
                 ElseIf MultipleBundles = (ChoicesDictionary.Count > 0) Then
                     results.sShoppingCart = New Library.ShoppingCart(ChoicesDictionary)
                 End If
