@@ -195,7 +195,7 @@ Public Class AccountManager
     End Function
 
     ''' <summary>Customer Zip Code Entry (by Phone Number)</summary>
-    Public Function LocalizeByPhone(ByVal phoneNumber As String, Optional ByVal affiliateID As Integer = 118700) As Boolean
+    Public Function LocalizeByPhone(ByVal phoneNumber As String, Optional ByVal affiliateID As Integer = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID) As Boolean
         ' Leaving out affiliateID gives 118700, the same default Localize uses. Keep the two
         ' defaults equal.
         Try
@@ -206,7 +206,7 @@ Public Class AccountManager
     End Function
 
     ''' <summary>Customer Zip Code Entry (by Address/Zip Code Entry)</summary>
-    Public Function Localize(ByVal addr1 As String, ByVal addr2 As String, ByVal zipCode As String, ByVal promoCode As String, Optional ByVal affliateID As Integer = 118700) As Boolean
+    Public Function Localize(ByVal addr1 As String, ByVal addr2 As String, ByVal zipCode As String, ByVal promoCode As String, Optional ByVal affliateID As Integer = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID) As Boolean
         Try
             Return AccountManagerProxy.Localize(TrackingID, addr1, addr2, zipCode, promoCode, affliateID)
         Catch ex As Exception

@@ -178,7 +178,7 @@ Partial Public Class BLAccountManager
             ' Affiliate 118700 keeps its catalog under "CatalogManager"; every other affiliate
             ' uses "AffiliateCatalogManager". The cached catalog is cleared only once a single
             ' location is confirmed, before the account is repopulated from it.
-            If account.AffliateID = 118700 Then
+            If account.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID Then
                 If Session("CatalogManager") IsNot Nothing Then
                     Dim cm As New BLCatalogManager(Session("CatalogManager"))
                     If cm.ProductCatalog IsNot Nothing Then

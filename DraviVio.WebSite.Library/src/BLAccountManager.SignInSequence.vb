@@ -54,7 +54,7 @@ Partial Public Class BLAccountManager
                         Case 0
                             ' An AffiliateID of 0 is replaced by this fixed ID. Any other
                             ' value is stored as given.
-                            account.AffliateID = 118700
+                            account.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID
                         Case Else
                             account.AffliateID = AffiliateID
                     End Select

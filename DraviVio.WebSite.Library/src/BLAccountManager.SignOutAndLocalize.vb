@@ -487,7 +487,7 @@ Partial Public Class BLAccountManager
 
             ' promoCode is applied to whichever catalog manager this branch picks, and that
             ' manager then replaces the one in session.
-            If affliateID <> 118700 Then 'Affliate
+            If affliateID <> CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID Then 'Affliate
                 Dim affiliateCatalogManager As New BLAffliateCatalogManager()
                 affiliateCatalogManager.PopulatePromoCodes(promoCode)
                 SetSession("AffiliateCatalogManager", affiliateCatalogManager.ValuesForSetSession)

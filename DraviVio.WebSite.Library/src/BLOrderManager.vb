@@ -122,7 +122,7 @@ Public Class BLOrderManager
             ' affiliate ID uses AffiliateCatalogManager. Every method in this class uses the
             ' same split. If one method used the other entry, the cart read and the cart saved
             ' would differ.
-            If (amgr.account.AffliateID = 118700) Then
+            If (amgr.account.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID) Then
                 Dim cmgr As BLCatalogManager = New BLCatalogManager(Session("CatalogManager"))
                 DirectCast(cmgr.ProductCatalog.Cart, BLShoppingCart).OrderSubmitted = True
                 SetSession("CatalogManager", cmgr.ValuesForSetSession)
@@ -151,7 +151,7 @@ Public Class BLOrderManager
         Dim objAcct As BLAccount = amgr.account
         Dim gwyFramework As List(Of OfferOrderTypeWELRAVIOOrder)
         Dim blnAffliate As Boolean = False
-        If (objAcct.AffliateID = 118700) Then
+        If (objAcct.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID) Then
             blnAffliate = False
         Else
             blnAffliate = True
@@ -488,7 +488,7 @@ Public Class BLOrderManager
 
                 Dim pm As BLProductCatalog
                 Dim objSDict As Dictionary(Of String, Object)
-                If amgr.account.AffliateID = 118700 Then
+                If amgr.account.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID Then
                     'Retrieve the catalog information from the catalog manager and process the catalog that has all the objects
                     objSDict = Session("CatalogManager")
                     Dim cxm As New BLCatalogManager(objSDict)
@@ -621,7 +621,7 @@ Public Class BLOrderManager
                 'Since all business colasses are managed by the BusinessLayer, get to the appropriate catalog object from the catalog manager 
                 Dim amgr As New BLAccountManager(Session("AccountManager"))
                 Dim ctlg As ICatalog
-                If amgr.account.AffliateID = 118700 Then
+                If amgr.account.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID Then
                     Dim cxm As New BLCatalogManager(Session("CatalogManager"))
                     ctlg = cxm.ProductCatalog
                 Else
@@ -931,7 +931,7 @@ Public Class BLOrderManager
 
             'Now get shopping cart
             Dim cart As ICart
-            If objAcct.AffliateID = 118700 Then
+            If objAcct.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID Then
                 'Retrieve the catalog information from the catalog manager and process the catalog that has all the objects
                 Dim cxm As New BLCatalogManager(Session("CatalogManager"))
                 cart = cxm.ProductCatalog.Cart
@@ -1020,7 +1020,7 @@ Public Class BLOrderManager
             Dim amgr As New BLAccountManager(Session("AccountManager"))
             ' The cleared catalog is saved back to the same session entry it was read from.
             ' Without that SetSession the cart would stay full on the next request.
-            If amgr.account.AffliateID = 118700 Then
+            If amgr.account.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID Then
                 'Retrieve the catalog information from the catalog manager and process the catalog that has all the objects
                 Dim cmgr As New BLCatalogManager(Session("CatalogManager"))
                 catalog = cmgr.ProductCatalog
@@ -1057,7 +1057,7 @@ Public Class BLOrderManager
             Dim accountx As IAccount = amgr.account
             Dim catalog As ICatalog
             'Fetch the current catalog from the session
-            If amgr.account.AffliateID = 118700 Then
+            If amgr.account.AffliateID = CommonEntities.Library.Common.m_RENNOTOR_AFFLIATE_ID Then
                 Dim cmgr As New BLCatalogManager(Session("CatalogManager"))
                 catalog = cmgr.ProductCatalog
             Else
