@@ -84,11 +84,8 @@ Partial Public Class ProviderManager
                 _intBillingStationID = objRequestParms.BillingStationID
                 _strFTAID = objRequestParms.FTA
 
-                ' Any affiliate ID other than 118700 sets the flag; nothing in this class sets it
-                ' back to False.
-                If Not (objAffiliateType.AffiliateID = Constant.AFFLIATE_ID) Then
-                    _blnaffiliate_notrennotor = True
-                End If
+                ' Each query sets the flag from its own affiliate ID: True for any other than 118700.
+                _blnaffiliate_notrennotor = Not (objAffiliateType.AffiliateID = Constant.AFFLIATE_ID)
 
                 ' Outside an ASP.NET request this is Nothing, and the next Application lookup
                 ' throws, ending in the generic 5001 result.

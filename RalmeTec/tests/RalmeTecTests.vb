@@ -11,8 +11,8 @@ Public Class RalmeTecTests
 
     Private Shared ReadOnly RalmeTec As IRalmeTec = Gateway.Provider(Of IRalmeTec)("RalmeTec")
 
-    Private Shared Function QueryOffers(ByVal zip As String) As WELRAVIOQueryOffersResponse
-        Return CType(RalmeTec.QueryOffers(New WELRAVIOQueryOffersRequest(New Address("1 Main St", "", "New York", "NY", zip), Nothing, 118700)), WELRAVIOQueryOffersResponse)
+    Private Shared Function QueryOffers(ByVal zip As String, Optional ByVal affiliate As Integer = 118700) As WELRAVIOQueryOffersResponse
+        Return CType(RalmeTec.QueryOffers(New WELRAVIOQueryOffersRequest(New Address("1 Main St", "", "New York", "NY", zip), Nothing, affiliate)), WELRAVIOQueryOffersResponse)
     End Function
 
     Private Shared Function SubmitOrder(ByVal offers As WELRAVIOQueryOffersResponse, ByVal offerID As String) As WELRAVIOSubmitOrderResponse
@@ -42,6 +42,19 @@ Public Class RalmeTecTests
         Assert.False(again.Exception, again.ExceptionMessage)
         Assert.True(again.ProductCatalog.Bundles.ContainsKey("400"))
         Assert.Equal(5, again.ItemsField.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AnAffiliatesQueryLeavesRennotorsBundleItsMarketingDetail()
+        Dim content As IContentProvider = Gateway.Provider(Of IContentProvider)("ContentProvider")
+        Dim id As Integer = CInt(content.AddContentAndContentVersion("offerdetail:body", 1, "400", 1, 0, 0, 0, Nothing, 0, 1, "Three services, one bill", "v1", Now))
+        Try
+            content.AddSchedule(CInt(MariaDb.Scalar("SELECT VersionID FROM CONTENT.CONTENT_VERSION WHERE ContentID = @p0", id)), Date.Today.AddDays(-1), Date.Today.AddDays(1), 1, Now)
+            Assert.False(QueryOffers("10001", 300500).Exception)
+            Assert.Equal("Three services, one bill", QueryOffers("10001").ProductCatalog.Bundles("400").MarketingDetail)
+        Finally
+            content.DeleteContent("offerdetail:body", 1, "400", 1, 0, 0, 0, 0)
+        End Try
     End Sub
 
     <Fact>
