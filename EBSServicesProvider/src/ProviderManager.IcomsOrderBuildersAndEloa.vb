@@ -248,7 +248,7 @@ Partial Public Class ProviderManager
             End If
 
             If objTempResponse.Result.StatusMessages IsNot Nothing Then
-                ReDim objCSGStatusMessage(objTempResponse.Result.StatusMessages.Length)
+                ReDim objCSGStatusMessage(objTempResponse.Result.StatusMessages.GetUpperBound(0))
                 For iCSGStatusMessageUpper = 0 To (objTempResponse.Result.StatusMessages.Length) - 1
                     objCSGStatusMessage(iCSGStatusMessageUpper) = New EntityEBSServices.CsgStatusMessage
                     objCSGStatusMessage(iCSGStatusMessageUpper).Code = objTempResponse.Result.StatusMessages(iCSGStatusMessageUpper).Code

@@ -127,8 +127,8 @@ Partial Public Class ProviderManager
                             For j = 0 To response1.House(i).LOB.GetUpperBound(0)
                                 results.House(i).LOB(j) = New Library.EntityEBSServices.GetCustomerOrderCriteriaResponseHouseLOB()
                                 results.House(i).LOB(j).Code = response1.House(i).LOB(j).Code
-                                results.House(i).LOB(j).Code = response1.House(i).LOB(j).Description
-                                results.House(i).LOB(j).Code = response1.House(i).LOB(j).Status
+                                results.House(i).LOB(j).Description = response1.House(i).LOB(j).Description
+                                results.House(i).LOB(j).Status = response1.House(i).LOB(j).Status
                             Next
                         End If
                         results.House(i).Principle = response1.House(i).Principle

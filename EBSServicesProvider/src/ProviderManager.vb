@@ -211,6 +211,7 @@ Partial Public Class ProviderManager
                 results.Result.Server = rsp.Result.Server
                 results.Result.Source = rsp.Result.Source
                 If Not rsp.Result.StatusMessages Is Nothing Then
+                    results.Result.StatusMessages = New EntityEBSServices.CsgStatusMessage(rsp.Result.StatusMessages.GetUpperBound(0)) {}
                     Dim _Index As Integer
                     For _Index = 0 To rsp.Result.StatusMessages.GetUpperBound(0)
                         results.Result.StatusMessages(_Index) = New EntityEBSServices.CsgStatusMessage()
@@ -315,6 +316,7 @@ Partial Public Class ProviderManager
                 results.Result.Server = rsp.Result.Server
                 results.Result.Source = rsp.Result.Source
                 If Not rsp.Result.StatusMessages Is Nothing Then
+                    results.Result.StatusMessages = New EntityEBSServices.CsgStatusMessage(rsp.Result.StatusMessages.GetUpperBound(0)) {}
                     Dim _Index As Integer
                     For _Index = 0 To rsp.Result.StatusMessages.GetUpperBound(0)
                         results.Result.StatusMessages(_Index) = New EntityEBSServices.CsgStatusMessage()
@@ -414,6 +416,7 @@ Partial Public Class ProviderManager
                 results.Result.Server = rsp.Result.Server
                 results.Result.Source = rsp.Result.Source
                 If Not rsp.Result.StatusMessages Is Nothing Then
+                    results.Result.StatusMessages = New EntityEBSServices.CsgStatusMessage(rsp.Result.StatusMessages.GetUpperBound(0)) {}
                     Dim _Index As Integer
                     For _Index = 0 To rsp.Result.StatusMessages.GetUpperBound(0)
                         results.Result.StatusMessages(_Index) = New EntityEBSServices.CsgStatusMessage()

@@ -169,6 +169,8 @@ Public Class EBSServicesProviderTests
         Dim criteria As GetCustomerOrderCriteriaResponse = Provider.GetCustomerOrderCriteria(New GetCustomerOrderCriteriaRequest With {.Criteria = New CustomerOrderCriteria With {.Item = house, .RequestType = CustomerOrderCriteriaRequestTYpe.House}})
         Assert.False(criteria.Exception, criteria.ExceptionMessage)
         Assert.Equal("O-5001", Assert.Single(Assert.Single(Assert.Single(criteria.House).Resident).Order).ID)
+        Dim lob As GetCustomerOrderCriteriaResponseHouseLOB = Assert.Single(Assert.Single(criteria.House).LOB)
+        Assert.Equal({"VID100", "Digital video", "Open"}, {lob.Code, lob.Description, lob.Status})
     End Sub
 
 End Class
