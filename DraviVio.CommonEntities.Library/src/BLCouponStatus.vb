@@ -87,10 +87,11 @@ Public Class BLCouponStatus
 
     ''' <summary>
     ''' The setter keeps only the first character of the assigned string, and the getter returns
-    ''' a one-character string. For example, "ACTIVE" reads back as "A".
+    ''' a one-character string, or an empty string when no status is set. For example, "ACTIVE" reads back as "A".
     ''' </summary>
     Public Property CouponStatus() As String Implements ICouponStatus.CouponStatus
         Get
+            If m_couponStatus = ChrW(0) Then Return String.Empty
             Return m_couponStatus
         End Get
         Set(ByVal value As String)
