@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Text
 Imports DraviVio.CommonEntities.Library.Enumerations
 
-<System.Diagnostics.DebuggerDisplay("Bundle: ID={_id}, Name={_name}, Description={_description}, Price={_price.ToString()}, {_children.Count} Plans")> _
+<System.Diagnostics.DebuggerDisplay("Bundle: ID={m_id}, Name={m_name}, Description={m_description}, Price={m_price.ToString()}, {m_children.Count} Plans")> _
 <Serializable()> Public Class Bundle
     Dim m_id As String
     Dim m_name As String
@@ -438,11 +438,13 @@ Imports DraviVio.CommonEntities.Library.Enumerations
                 result.Append("<BR/>&nbsp;&nbsp;&nbsp;" & p.Name & " (<i>" & pt.PropertyType.Name & "</i>) : " & pt.GetValue(Me, Nothing))
             ElseIf Me.GetType.GetProperty(p.Name).PropertyType.AssemblyQualifiedName.ToUpper.IndexOf("DraviVio.CommonEntities.Library.ServicePlan".ToUpper) > -1 Then
                 result.Append("<h4>Service Plans</h4>")
-                ' Enumerating requires ServicePlans to be set. A bundle made with the
+                ' Enumerating is skipped when ServicePlans is not set. A bundle made with the
                 ' parameterless constructor has no plans dictionary.
-                For Each sp As KeyValuePair(Of String, ServicePlan) In pt.GetValue(Me, Nothing)
-                    result.Append("<BR/>" & sp.ToString)
-                Next
+                If pt.GetValue(Me, Nothing) IsNot Nothing Then
+                    For Each sp As KeyValuePair(Of String, ServicePlan) In pt.GetValue(Me, Nothing)
+                        result.Append("<BR/>" & sp.ToString)
+                    Next
+                End If
             End If
         Next
 
