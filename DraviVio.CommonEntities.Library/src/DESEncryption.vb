@@ -12,7 +12,7 @@ Public Class DESEncryption
     Dim EncryptorStream As CryptoStream = Nothing
 
     Try
-      Data = Encoding.ASCII.GetBytes(strData)
+      Data = Encoding.UTF8.GetBytes(strData)
       DESProvider = New DESCryptoServiceProvider
       If key Is Nothing Then
         DESProvider.GenerateKey()
@@ -37,9 +37,8 @@ Public Class DESEncryption
     Catch ex As Exception
       Throw New ApplicationException("Cannot Encrypt")
     Finally
-      DataStream.Close()
-      EncryptorStream = Nothing
       If EncryptorStream IsNot Nothing Then EncryptorStream.Close()
+      DataStream.Close()
     End Try
   End Function
 
@@ -60,14 +59,17 @@ Public Class DESEncryption
       DataStream.Position = 0
       ReDim Decrypted(CInt(DataStream.Length - 1))
       DataStream.Read(Decrypted, 0, CInt(DataStream.Length))
-      Return Encoding.ASCII.GetString(Decrypted)
+      Return Encoding.UTF8.GetString(Decrypted)
     Catch
       Throw New ApplicationException("Cannot Decrypt")
     Finally
-      DataStream.Close()
       If DecryptDataStream IsNot Nothing Then
-        DecryptDataStream.Close()
+        Try
+          DecryptDataStream.Close()
+        Catch
+        End Try
       End If
+      DataStream.Close()
     End Try
   End Function
 End Class
