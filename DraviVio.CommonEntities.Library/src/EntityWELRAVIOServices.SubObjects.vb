@@ -368,7 +368,7 @@ Partial Public Class EntityWELRAVIOServices
                 sb.Append("<BR/>Contract Description: " & Utility.DefaultString(Me.m_descriptionField) & _
                             "<BR/>Contract Type: Early Term Fee: " & Me.EarlyTermFee.ToString() & _
                             " Length: " & Me.LengthRate.ToString() & _
-                            " Value:" & Me.Value.ToString() & "<BR/> Terms:" & Me.m_termsField.ToString & "<BR/>")
+                            " Value:" & Me.Value.ToString() & "<BR/> Terms:" & Utility.DefaultString(Me.m_termsField) & "<BR/>")
                 Return sb.ToString
             Catch ex As Exception
                 Debug.WriteLine(ex.ToString())
@@ -987,9 +987,11 @@ Partial Public Class EntityWELRAVIOServices
 
                 sb.Append("<BR/><B>Included Items</B><BR/>")
                 sb.Append(Me.Name & "<BR/>Category: " & Me.Category.ToString)
-                For ii As Integer = 0 To Me.Item.Length - 1
-                    sb.Append("<BR/>" & Me.Item(ii).ToString)
-                Next
+                If Not Me.m_itemField Is Nothing Then
+                    For ii As Integer = 0 To Me.Item.Length - 1
+                        sb.Append("<BR/>" & Me.Item(ii).ToString)
+                    Next
+                End If
                 sb.Append("<BR/>")
                 Return sb.ToString
             Catch ex As Exception
@@ -1170,13 +1172,17 @@ Partial Public Class EntityWELRAVIOServices
 
                 sb.Append("<BR/><B>WELRAVIO Marketing Info</B>")
                 sb.Append("<BR/>" & Me.m_mainField & "<BR/>Bullets:")
-                For ii As Integer = 0 To Me.m_bulletField.Length - 1
-                    sb.Append("<BR/>" & Me.m_bulletField(ii).ToString)
-                Next
+                If Not Me.m_bulletField Is Nothing Then
+                    For ii As Integer = 0 To Me.m_bulletField.Length - 1
+                        sb.Append("<BR/>" & Me.m_bulletField(ii).ToString)
+                    Next
+                End If
                 sb.Append("<BR/>Text:")
-                For ii As Integer = 0 To Me.m_textField.Length - 1
-                    sb.Append("<BR/>" & Me.m_textField(ii).ToString)
-                Next
+                If Not Me.m_textField Is Nothing Then
+                    For ii As Integer = 0 To Me.m_textField.Length - 1
+                        sb.Append("<BR/>" & Me.m_textField(ii).ToString)
+                    Next
+                End If
                 sb.Append("<BR/>")
 
                 Return sb.ToString
@@ -1872,16 +1878,16 @@ Partial Public Class EntityWELRAVIOServices
             Try
                 ' Dates print in the current culture. An unset date is 1 January 0001, shown
                 ' as 1/1/0001 12:00:00 AM under en-US.
-                sb.Append("<BR/><B>Promotion: " & Me.PromotionID.ToString() & "</B><BR/>" & _
-                          "Name: " & Me.Name.ToString() & _
+                sb.Append("<BR/><B>Promotion: " & Utility.DefaultString(Me.PromotionID) & "</B><BR/>" & _
+                          "Name: " & Utility.DefaultString(Me.Name) & _
                           "<BR/>Start Date: " & Me.StartDate.ToString() & _
                           "<BR/>Start Date Specified: " & Me.StartDateSpecified.ToString() & _
                           "<BR/>End Date: " & Me.EndDate.ToString() & _
                           "<BR/>End Date Specified: " & Me.EndDateSpecified.ToString() & _
-                          "<BR/>Disclaimer: " & Me.Disclaimer.ToString() & _
+                          "<BR/>Disclaimer: " & Utility.DefaultString(Me.Disclaimer) & _
                           "<BR/>Value: " & Me.Value.ToString() & _
                           "<BR/>Value Specified: " & Me.ValueSpecified.ToString() & _
-                          "<BR/>Value1: " & Me.Value1.ToString())
+                          "<BR/>Value1: " & Utility.DefaultString(Me.Value1))
                 Return sb.ToString
             Catch ex As Exception
                 Debug.WriteLine(ex.ToString())
@@ -2746,8 +2752,9 @@ Partial Public Class EntityWELRAVIOServices
                         sb.Append("<BR/>Existing Customer: " & ExistingCustomer.ToString)
                     Next
 
+                Else
+                    sb.Append(" Null<BR/>")
                 End If
-                sb.Append(" Null<BR/>")
 
                 Return sb.ToString
             Catch ex As Exception
