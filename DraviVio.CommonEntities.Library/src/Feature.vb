@@ -117,9 +117,13 @@ Public Class Feature
         Me._inputType = inputType
 
 
-        ' The selection list always starts empty, so DisplayFunc reports 0 selection choices for a
-        ' new feature.
-        Me._choiceSelection = New List(Of String)()
+        ' The selection list starts as the passed list. When none is passed it starts empty, so
+        ' DisplayFunc reports 0 selection choices for a new feature.
+        If (cSelection IsNot Nothing) Then
+            Me._choiceSelection = cSelection
+        Else
+            Me._choiceSelection = New List(Of String)()
+        End If
     End Sub
 
     Public ReadOnly Property ID() As String
@@ -308,10 +312,9 @@ Public Class Feature
 
             Dim info As Reflection.PropertyInfo = Me.GetType.GetProperty(pType.Name)
 
-            ' Only primitive and String values are printed. Decimal and enum types are not
-            ' primitive, so Price, ListPrice, Category and the other enum properties fall to the
-            ' branch below and get an empty cell.
-            If (info.PropertyType.IsPrimitive OrElse info.PropertyType.Name = "String") AndAlso info.PropertyType.ToString().IndexOf("Dictionary") = -1 Then
+            ' Primitive, String, Decimal and enum values, such as Price, ListPrice and Category,
+            ' are printed; other types fall to the branch below.
+            If (info.PropertyType.IsPrimitive OrElse info.PropertyType.Name = "String" OrElse info.PropertyType Is GetType(Decimal) OrElse info.PropertyType.IsEnum) AndAlso info.PropertyType.ToString().IndexOf("Dictionary") = -1 Then
 
                 ' propCount counts cells in the open row. At 2 the row is closed and a new one is
                 ' started, so every row holds two cells.
