@@ -46,8 +46,9 @@ Public MustInherit Class GenericClient
 
     Public Function Destroy(ByVal trackingid As String) As Boolean
         ' This needs a live HttpContext and throws outside a request. The entry removed is the
-        ' one keyed by the tracking ID this client holds.
-        HttpContext.Current.Application.Remove(_trackingID)
+        ' one keyed by the tracking ID passed in.
+        HttpContext.Current.Application.Remove(trackingid)
+        Return True
 
     End Function
 
@@ -179,18 +180,18 @@ Public MustInherit Class GenericClient
 
             Dim currentTime As DateTime = Now()
             Dim midnightToday As DateTime = Date.Today
-            ' The 03:00 cutoff is fixed and does not follow NUM_OF_HOURS_TO_CACHE.
-            Dim averageFlushTime As Boolean = currentTime > midnightToday.AddHours(3)
+            ' The cutoff follows NUM_OF_HOURS_TO_CACHE (03:00 with the defaults).
+            Dim averageFlushTime As Boolean = currentTime > midnightToday.AddHours(NumOfHoursToCache)
             Dim MidNightExpiration As DateTime
 
-            ' After 03:00 the expiry is today's midnight plus the day count plus the hour
+            ' After the cutoff the expiry is today's midnight plus the day count plus the hour
             ' count. With the defaults at 10:00, that is 03:00 two days later.
             If averageFlushTime = True Then
                 Dim tomorrowMidnight As DateTime = Date.Today.AddDays(NumOfDaysToCache).AddHours(NumOfHoursToCache)
 
                 MidNightExpiration = tomorrowMidnight
             Else
-                ' At or before 03:00 only the hours are added to today's midnight. With the
+                ' At or before the cutoff only the hours are added to today's midnight. With the
                 ' defaults at 01:30, that is 03:00 today.
                 Dim tomorrowMidnight As DateTime = Date.Today.AddHours(NumOfHoursToCache)
                 MidNightExpiration = tomorrowMidnight
