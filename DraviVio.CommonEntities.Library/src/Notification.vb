@@ -95,7 +95,7 @@ Public Class Notification
         nSource = source
         fromItem = fItem
         toItem = tItem
-        rCode = rCode
+        rCode = CType([Enum].Parse(GetType(NotificationCode), Code), NotificationCode)
         rSeverity = severity
     End Sub
     ''' <summary>
