@@ -1,4 +1,4 @@
-<Serializable(), DebuggerDisplay("Product Catalog: {_bundles.Count} Bundles, {_ServicePlans.Count} Plans")> _
+<Serializable(), DebuggerDisplay("Product Catalog: {m_bundles.Count} Bundles, {m_ServicePlans.Count} Plans")> _
 Public Class ProductCatalog
 
     Private m_bundles As Dictionary(Of String, Bundle)
