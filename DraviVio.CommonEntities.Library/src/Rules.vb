@@ -54,8 +54,9 @@ Imports DraviVio.CommonEntities.Library.Enumerations
                         Return serviceID1
                     End If
                 Else
-                    ' If serviceID1 has no priority entry it wins even when serviceID2 has one. If
+                    ' If serviceID1 has no priority entry, serviceID2 wins when it has one. If
                     ' both are Nothing, Nothing is returned.
+                    If m_servicePlansPriority.ContainsKey(serviceID2) Then Return serviceID2
                     Return serviceID1
                 End If
             Else
