@@ -8,7 +8,7 @@ Imports System.Reflection
 ''' fails.
 ''' </summary>
 <Serializable()> _
-<System.Diagnostics.DebuggerDisplay("ID: {_id}, Name {_name} Price {_price.ToString()} Promo {_promoName} Service Type {_serviceType}")> _
+<System.Diagnostics.DebuggerDisplay("ID: {m_id}, Name {m_name} Price {m_price.ToString()} Promo {m_promoName} Service Type {m_serviceType}")> _
 Public Class ServicePlan
     Private m_id As String
     Private m_name As String
@@ -978,7 +978,7 @@ Public Class ServicePlan
                 ' and if a multi level property, then the nested layer is handled.
                 ' There are also other objects that are still ok to deal with as a single line 
                 ' with ToString outputs (i.e. String, Double, Decimal, etc...)
-                If (ptr.PropertyType.IsPrimitive OrElse ptr.PropertyType.Name = "String") AndAlso ptr.PropertyType.ToString.IndexOf("Dictionary") = -1 Then
+                If (ptr.PropertyType.IsPrimitive OrElse ptr.PropertyType.Name = "String" OrElse ptr.PropertyType Is GetType(Decimal) OrElse ptr.PropertyType.IsEnum OrElse ptr.PropertyType Is GetType(EntityWELRAVIOServices.MarketingInfoType)) AndAlso ptr.PropertyType.ToString.IndexOf("Dictionary") = -1 Then
 
                     ' Special Section for Marketing Info objects
 
@@ -990,14 +990,18 @@ Public Class ServicePlan
                             sb.Append("<BR/>Marketing Info from WELRAVIO:</BR> " + m_MarketingInfoWELRAVIO.Main + "<BR/>Bullets:")
 
                             ' Add bullets from Marketing Info WELRAVIO (new)
-                            For intIdx As Integer = 0 To m_MarketingInfoWELRAVIO.Bullet.Length - 1
-                                sb.Append("<BR/>" + m_MarketingInfoWELRAVIO.Bullet(intIdx))
-                            Next
+                            If Not m_MarketingInfoWELRAVIO.Bullet Is Nothing Then
+                                For intIdx As Integer = 0 To m_MarketingInfoWELRAVIO.Bullet.Length - 1
+                                    sb.Append("<BR/>" + m_MarketingInfoWELRAVIO.Bullet(intIdx))
+                                Next
+                            End If
 
                             ' Add text from Marketing Info WELRAVIO (new)
-                            For intIdx As Integer = 0 To m_MarketingInfoWELRAVIO.Text.Length - 1
-                                sb.Append("<BR/>" + m_MarketingInfoWELRAVIO.Text(intIdx))
-                            Next
+                            If Not m_MarketingInfoWELRAVIO.Text Is Nothing Then
+                                For intIdx As Integer = 0 To m_MarketingInfoWELRAVIO.Text.Length - 1
+                                    sb.Append("<BR/>" + m_MarketingInfoWELRAVIO.Text(intIdx))
+                                Next
+                            End If
 
                         End If
 
