@@ -11,7 +11,7 @@ Public Class TripleDESEncryption
     Dim EncryptorStream As CryptoStream = Nothing
 
     Try
-      Data = Encoding.ASCII.GetBytes(strData)
+      Data = Encoding.UTF8.GetBytes(strData)
       DESProvider = New TripleDESCryptoServiceProvider
       If key Is Nothing Then
         Return Nothing
@@ -58,14 +58,17 @@ Public Class TripleDESEncryption
       DataStream.Position = 0
       ReDim Decrypted(CInt(DataStream.Length - 1))
       DataStream.Read(Decrypted, 0, CInt(DataStream.Length))
-      Return Encoding.ASCII.GetString(Decrypted)
+      Return Encoding.UTF8.GetString(Decrypted)
     Catch
       Throw New ApplicationException("Cannot Decrypt")
     Finally
-      DataStream.Close()
       If DecryptDataStream IsNot Nothing Then
-        DecryptDataStream.Close()
+        Try
+          DecryptDataStream.Close()
+        Catch
+        End Try
       End If
+      DataStream.Close()
     End Try
   End Function
 End Class
