@@ -96,10 +96,10 @@ Public Class ProviderManager
 
         Dim cmd As System.Data.Common.DbCommand = Nothing
         Dim xmlContent As New StringBuilder
+        Dim xmlR As XmlReader = Nothing
         Try
             cmd = DB.GetStoredProcCommand("CONTENT.GET_ORGANIZATION_STRUCTURE_FIX")
 
-            Dim xmlR As XmlReader
             xmlR = DB.ExecuteXmlReader(cmd)
             While (Not xmlR.EOF)
                 If xmlR.IsStartElement Then
@@ -118,7 +118,13 @@ Public Class ProviderManager
             Throw ex
         Finally
             xmlContent = Nothing
+            If Not xmlR Is Nothing Then
+                xmlR.Close()
+            End If
             If Not cmd Is Nothing Then
+                If Not cmd.Connection Is Nothing Then
+                    cmd.Connection.Close()
+                End If
                 cmd.Dispose()
             End If
         End Try
@@ -974,7 +980,6 @@ Public Class ProviderManager
                             End If
                         Next
                     End If
-                    Exit For
                 End If
             Next
             Return visitorID
