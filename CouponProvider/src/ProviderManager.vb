@@ -286,8 +286,9 @@ Public Class ProviderManager
 
     ''' <summary>
     ''' Unlike the redeem calls, this builds a new status proxy from the Application settings on
-    ''' every call. It sets results.Exception only in the Catch, so a failure code from the service
-    ''' is reported through DraviVio_Friendly_Messages and Result, not through the Exception flag.
+    ''' every call. It sets results.Exception only for a missing reply or Result and in the Catch, so
+    ''' a failure code from the service is reported through DraviVio_Friendly_Messages and Result,
+    ''' not through the Exception flag.
     ''' </summary>
     Public Overrides Function GetCouponStatus(ByVal obj As DraviVio.CommonEntities.Library.IProviderParameters) As DraviVio.CommonEntities.Library.IProviderResults
         Dim wsRequest As New WSRedemptionServiceStatus.CouponStatusRequest
@@ -326,11 +327,15 @@ Public Class ProviderManager
                     Dim em As New ErrorMappingProvider.ProviderManager
                     results.DraviVio_Friendly_Messages = em.GetErrorMessageList("COUPONSERVICES", "X", _
                      "Web service did not return any data")
+                    results.Exception = True
+                    Return results
                 End If
                 If wsResponse.Result Is Nothing Then
                     Dim em As New ErrorMappingProvider.ProviderManager
                     results.DraviVio_Friendly_Messages = em.GetErrorMessageList("COUPONSERVICES", "X", _
                      "Web service did not return any data")
+                    results.Exception = True
+                    Return results
                 End If
                 ' BusinessRuleNotMet and NoDataFound are not treated as errors here, so the coupon
                 ' data and Result are still copied for them. Any other failure code has its enum
@@ -427,6 +432,7 @@ Public Class ProviderManager
                     results.Result.Server = wsResponse.Result.Server
                     results.Result.Source = wsResponse.Result.Source
                     If Not wsResponse.Result.StatusMessages Is Nothing Then
+                        ReDim results.Result.StatusMessages(wsResponse.Result.StatusMessages.GetUpperBound(0))
                         For X As Integer = 0 To wsResponse.Result.StatusMessages.GetUpperBound(0)
                             results.Result.StatusMessages(X) = New CouponServices.CsgStatusMessageCoupon
                             results.Result.StatusMessages(X).Code = wsResponse.Result.StatusMessages(X).Code
@@ -535,8 +541,8 @@ Public Class ProviderManager
 
     ''' <summary>
     ''' This builds a new history proxy on every call, in the same way as GetCouponStatus.
-    ''' results.Exception is set only when something throws. A null obj returns a response with
-    ''' nothing mapped.
+    ''' results.Exception is set only for a missing reply or Result and when something throws. A
+    ''' null obj returns a response with nothing mapped.
     ''' </summary>
     Public Overrides Function GetCustomerRedemptionHistory(ByVal obj As DraviVio.CommonEntities.Library.IProviderParameters) As DraviVio.CommonEntities.Library.IProviderResults
         Dim wsRequest As New WSRedemptionServiceHistory.CouponRedemptionHistoryRequest
@@ -573,11 +579,15 @@ Public Class ProviderManager
                     Dim em As New ErrorMappingProvider.ProviderManager
                     results.DraviVio_Friendly_Messages = em.GetErrorMessageList("COUPONSERVICES", "X", _
                      "Web service did not return any data")
+                    results.Exception = True
+                    Return results
                 End If
                 If wsResponse.Result Is Nothing Then
                     Dim em As New ErrorMappingProvider.ProviderManager
                     results.DraviVio_Friendly_Messages = em.GetErrorMessageList("COUPONSERVICES", "X", _
                      "Web service did not return any data")
+                    results.Exception = True
+                    Return results
                 End If
                 ' History lookups use the same rule: Success, NoDataFound and BusinessRuleNotMet
                 ' produce no friendly message, and other codes are looked up by their enum name.
@@ -659,6 +669,7 @@ Public Class ProviderManager
                     results.Result.Server = wsResponse.Result.Server
                     results.Result.Source = wsResponse.Result.Source
                     If Not wsResponse.Result.StatusMessages Is Nothing Then
+                        ReDim results.Result.StatusMessages(wsResponse.Result.StatusMessages.GetUpperBound(0))
                         For X As Integer = 0 To wsResponse.Result.StatusMessages.GetUpperBound(0)
                             results.Result.StatusMessages(X) = New CouponServices.CsgStatusMessageCoupon
                             results.Result.StatusMessages(X).Code = wsResponse.Result.StatusMessages(X).Code
