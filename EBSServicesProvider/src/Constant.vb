@@ -260,7 +260,7 @@ Public Class Constant
     ''' <summary>
     ''' key  of  provider for Location Web Service   authentication from Config file
     ''' </summary>
-    Public Const EBSSERVICESPROVIDER_LOCATIONWEBSERVICE_AUTHENTICATIONREQUIRED As String = "EBSSERVICESPROVIDER_SERVICEABILITYWEBSERVICE.AUTHENTICATIONREQUIRED"
+    Public Const EBSSERVICESPROVIDER_LOCATIONWEBSERVICE_AUTHENTICATIONREQUIRED As String = "EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.AUTHENTICATIONREQUIRED"
 
     ''' <summary>
     ''' key  of  provider for Location Web Service  password
