@@ -502,7 +502,7 @@ Partial Public Class ProviderManager
             wsLocation.Url = LocationWebServiceURI.AbsoluteUri
             wsLocation.PreAuthenticate = True
 
-            If _appContext.Application("EBSSERVICESPROVIDER_SERVICEABILITYWEBSERVICE.AUTHENTICATIONREQUIRED") Then
+            If _appContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.AUTHENTICATIONREQUIRED") Then
                 ' Turned off so the process identity is not offered in place of the configured
                 ' user.
                 wsLocation.UseDefaultCredentials = False
