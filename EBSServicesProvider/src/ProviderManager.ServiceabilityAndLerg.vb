@@ -120,8 +120,8 @@ Partial Public Class ProviderManager
 
                     ProviderResult.ServiceabilityResult(i) = New EntityEBSServices.GetServiceabilityResponseServiceabilityResult()
 
-                    ' Resident services are copied only inside this branch. An entry whose
-                    ' LocationAvailableServices is Nothing therefore also loses its
+                    ' Available and resident services are copied independently. An entry whose
+                    ' LocationAvailableServices is Nothing still keeps its
                     ' LocationResidentServices in the result.
                     If Not wsResponse.ServiceabilityResult(i).LocationAvailableServices Is Nothing Then
                         'Location Available Services
@@ -161,6 +161,7 @@ Partial Public Class ProviderManager
                         ProviderResult.ServiceabilityResult(i).LocationAvailableServices.ZipCode4 = servAvailServ.ZipCode4
 
                         servAvailServ = Nothing
+                    End If
 
                         If Not wsResponse.ServiceabilityResult(i).LocationResidentServices Is Nothing Then
                             'Location Resident Services
@@ -200,12 +201,10 @@ Partial Public Class ProviderManager
 
                         End If
 
-                    End If
-
                     ' Result was already checked for Nothing before the loop, so this is
                     ' always true when reached. It runs once per non-null entry and writes the
-                    ' same value each time. If the response array is empty or every entry is
-                    ' Nothing, ProviderResult.Result stays unset.
+                    ' same value each time. It is also set after the loop, so an empty response
+                    ' array or one holding only Nothing entries still carries the Result.
                     If Not wsResponse.Result Is Nothing Then
                         'Result
                         ProviderResult.Result = GetResultObj(wsResponse)
@@ -213,6 +212,8 @@ Partial Public Class ProviderManager
 
                 End If
             Next
+
+            ProviderResult.Result = GetResultObj(wsResponse)
 
             Return ProviderResult
         Catch ex As Exception
