@@ -44,7 +44,7 @@ Partial Public Class ProviderManager
                 ' process identity.
                 wsDataService.UseDefaultCredentials = False
 
-                Dim _Credential As New System.Net.NetworkCredential(hc.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), _
+                Dim _Credential As New System.Net.NetworkCredential(hc.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.USER").ToString(), _
                                                               hc.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
                 ' For a NetworkCredential, GetCredential returns the same credential whatever
                 ' URI and scheme are passed. This line only copies it onto the inherited
