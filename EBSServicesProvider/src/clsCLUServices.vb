@@ -46,11 +46,10 @@ Public Class clsCLUServices
         Try
 
             'Map param
-            objWSGetLineupBySystemFTARequest.SystemFTA = CInt(GetLineupRequest.systemFTA)
-            ' TranId is assigned only after the systemFTA conversion. If CInt throws, the catch
-            ' block logs under the TranId left by the previous call on this instance, or
-            ' Guid.Empty on the first.
+            ' TranId is assigned before the systemFTA conversion, so if CInt throws, the catch
+            ' block logs under this call's own TranId.
             objCLUHeaderInfoValue.TranId = Guid.NewGuid()
+            objWSGetLineupBySystemFTARequest.SystemFTA = CInt(GetLineupRequest.systemFTA)
             objCLUHeaderInfoValue.LogOnly = blnLogOnly
             ' The enum cast goes by underlying number, so both override enums must keep matching
             ' values.
@@ -121,8 +120,8 @@ Public Class clsCLUServices
 
         End Try
 
-        ' Everything from here runs outside the Try. If any lineup has LineupChannels set to
-        ' Nothing, the inner For Each throws NullReferenceException straight to the caller.
+        ' Everything from here runs outside the Try. A lineup with LineupChannels set to
+        ' Nothing gets an empty channel array.
         If Not objWSGetLineupBySystemFTAResponse Is Nothing AndAlso Not objWSGetLineupBySystemFTAResponse.Result Is Nothing Then
 
             GetLineupResponse.CsgTransactionId = objWSGetLineupBySystemFTAResponse.Result.ReferenceCode
@@ -161,6 +160,7 @@ Public Class clsCLUServices
 
 
                     ' Create List of Channels for the object - also get values
+                    If Not item.LineupChannels Is Nothing Then
                     For Each channel As WSCLU.SingleChannel In item.LineupChannels
                         Dim objCLUChannel As New CLUChannel()
 
@@ -174,6 +174,7 @@ Public Class clsCLUServices
                         lstCLUChannel.Add(objCLUChannel)
 
                     Next
+                    End If
 
                     'Set Channel list to the object
                     objCLULineup.CLUChannelItems = lstCLUChannel.ToArray()
@@ -294,8 +295,8 @@ Public Class clsCLUServices
 
         End Try
 
-        ' Mapping runs outside the Try. A lineup whose LineupChannels is Nothing throws to the
-        ' caller.
+        ' Mapping runs outside the Try. A lineup whose LineupChannels is Nothing gets an empty
+        ' channel array.
         If Not objWSGetLineupByIDResponse Is Nothing AndAlso Not objWSGetLineupByIDResponse.Result Is Nothing Then
 
             GetLineupByIdResponse.CsgTransactionId = objWSGetLineupByIDResponse.Result.ReferenceCode
@@ -331,6 +332,7 @@ Public Class clsCLUServices
                     objCLULineup.LineupID = CInt(item.LineupID)
 
                     ' Create List of Channels for the object - also get values
+                    If Not item.LineupChannels Is Nothing Then
                     For Each channel As WSCLU.SingleChannel In item.LineupChannels
                         Dim objCLUChannel As New CLUChannel()
 
@@ -343,6 +345,7 @@ Public Class clsCLUServices
                         lstCLUChannel.Add(objCLUChannel)
 
                     Next
+                    End If
 
                     'Set Channel list to the object
                     objCLULineup.CLUChannelItems = lstCLUChannel.ToArray()
@@ -461,8 +464,8 @@ Public Class clsCLUServices
 
         End Try
 
-        ' Mapping runs outside the Try. A lineup with LineupChannels set to Nothing throws to the
-        ' caller.
+        ' Mapping runs outside the Try. A lineup with LineupChannels set to Nothing gets an empty
+        ' channel array.
         If Not objWSGetLineupByZipZip4Response Is Nothing AndAlso Not objWSGetLineupByZipZip4Response.Result Is Nothing Then
 
             GetLineupByZipZip4Response.CsgTransactionId = objWSGetLineupByZipZip4Response.Result.ReferenceCode
@@ -509,6 +512,7 @@ Public Class clsCLUServices
 
 
                     ' Create List of Channels for the object - also get values
+                    If Not item.LineupChannels Is Nothing Then
                     For Each channel As WSCLU.SingleChannel In item.LineupChannels
                         Dim objCLUChannel As New CLUChannel()
 
@@ -521,6 +525,7 @@ Public Class clsCLUServices
                         lstCLUChannel.Add(objCLUChannel)
 
                     Next
+                    End If
 
                     'Set Channel list to the object
                     objCLULineup.CLUChannelItems = lstCLUChannel.ToArray()
