@@ -52,14 +52,16 @@ Public Class ProviderManager
         Try
             ' Needs a current HTTP request, because the SMTP host is read from application state.
             Dim strSMTPServer As String = System.Web.HttpContext.Current.Application("SMTP_SERVER")
-            Dim ce_smtp As New System.Net.Mail.SmtpClient(strSMTPServer)
-            Dim ce_mail As New System.Net.Mail.MailMessage(FromMailID, ToMailID)
+            Using ce_smtp As New System.Net.Mail.SmtpClient(strSMTPServer)
+            Using ce_mail As New System.Net.Mail.MailMessage(FromMailID, ToMailID)
             With ce_mail
                 .Subject = Subject
                 .Body = Body
             End With
             ce_mail.IsBodyHtml = isHTML
             ce_smtp.Send(ce_mail)
+            End Using
+            End Using
         Catch ex As Exception
 
         End Try
@@ -154,8 +156,8 @@ Public Class ProviderManager
     ''' </summary>
     Public Function GetErrorMessageList(ByVal strDataSourceName As String, ByVal aryErrorList As Object, ByVal strErrorMessage As String) As String Implements DraviVio.CommonEntities.Library.IErrorMappingProvider.GetErrorMessageList
         If Not (strDataSourceName Is Nothing) Then
-            ' Matching ignores case and surrounding spaces, but the untrimmed, original name is
-            ' what the cache keys use.
+            ' Matching ignores case and surrounding spaces; the cache lookups trim the name and
+            ' the reloaded cache ignores case.
             Select Case strDataSourceName.Trim.ToUpper
 
                 Case "CONTENTPROVIDER"
@@ -191,6 +193,7 @@ Public Class ProviderManager
         Try
             Dim aryListOfMessages() As String
             Dim strMessages As String
+            strDataSourceName = strDataSourceName.Trim
             If commaDelimitedErrorCodes Is Nothing Then
                 Return Nothing
             End If
@@ -260,7 +263,8 @@ Public Class ProviderManager
         Dim strSQLStatement As String = "SELECT * FROM Admin.ERROR_CODE_MAPPING"
         Me.CMD = Me.DB.GetSqlStringCommand(strSQLStatement)
         Dim dsDataSet As DataSet = Me.DB.ExecuteDataSet(Me.CMD)
-        Dim colErrorMapping As System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord) = New System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord)
+        Me.CMD.Dispose()
+        Dim colErrorMapping As System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord) = New System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord)(StringComparer.OrdinalIgnoreCase)
         Dim dsError As DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord
         ' NULL columns leave the record's field at its default value.
         For Each drRow As DataRow In dsDataSet.Tables(0).Rows
