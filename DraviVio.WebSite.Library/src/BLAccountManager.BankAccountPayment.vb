@@ -132,10 +132,10 @@ Partial Public Class BLAccountManager
                             ' payment in the response.
                             confirm = New BLConfirmation(eaer_CSG.Payment(0).BatchDetailNumber, "Success")
                             Account.Paid = True
-                            ' A bill is marked paid only if its number equals accountNumberStr,
-                            ' which holds a value only when the bill list was built above.
+                            ' A bill is marked paid only if its number equals the account number
+                            ' of the first bill, which is the account that was charged.
                             For Each bill As BLAccount.BillSummary In Account.Bill
-                                If bill.AccountNumber = accountNumberStr Then
+                                If bill.AccountNumber = Account.Bill(0).AccountNumber Then
                                     bill.BillPaid = True
                                     Exit For
                                 End If
@@ -235,7 +235,7 @@ Partial Public Class BLAccountManager
                             confirm = New BLConfirmation(CStr(eaer_ICOMS.EFTPayment(0).StatementCode), "Success")
                             Account.Paid = True
                             For Each bill As BLAccount.BillSummary In Account.Bill
-                                If bill.AccountNumber = accountNumberStr Then
+                                If bill.AccountNumber = Account.Bill(0).AccountNumber Then
                                     bill.BillPaid = True
                                     Exit For
                                 End If
