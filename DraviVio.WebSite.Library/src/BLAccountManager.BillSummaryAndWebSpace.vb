@@ -146,6 +146,7 @@ Partial Public Class BLAccountManager
                         Dim strACNo As String
                         Dim str3ACNo As String
                         Dim strActNo As String
+                        Dim _lstnewaccount As New List(Of IAccount.IBill)
 
                         For Each item As BLAccount.BillSummary In _lstIBills
                             Dim _NewAccountInfo As BLAccount.BillSummary
@@ -175,12 +176,10 @@ Partial Public Class BLAccountManager
                             _GetAccountStatementsRequestICOMS = New EntityEBSServices.GetAccountStatementsAllRequestICOMS(_IcomsHeaderInfo, strACNo)
                             Dim _GetAccountStatementsResponseICOMS As EntityEBSServices.GetAccountStatementsAllResponseICOMS = ProviderEBSServices.GetAccountStatementsAllICOMS(_GetAccountStatementsRequestICOMS)
 
-                            ' Both branches below exit the function, so only the first bill
-                            ' summary in the list is looked up. Later summaries are never sent
-                            ' to ICOMS.
+                            ' Statements from every bill summary in the list are collected. A
+                            ' summary with no statements is skipped.
                             If (_GetAccountStatementsResponseICOMS.AccountStatementAllInfo IsNot Nothing) AndAlso (_GetAccountStatementsResponseICOMS.AccountStatementAllInfo.Statement IsNot Nothing) Then
 
-                                Dim _lstnewaccount As New List(Of IAccount.IBill)
                                 For Each _item As EntityEBSServices.StatementAll In _GetAccountStatementsResponseICOMS.AccountStatementAllInfo.Statement
                                     ' The new id joins the full account number and the
                                     ' statement code, so "200123456789" and "01" give
@@ -189,32 +188,24 @@ Partial Public Class BLAccountManager
                                     _NewAccountInfo.AccountNumber = item.AccountNumber & _item.StatementCode
                                     _NewAccountInfo.BillAmount = _item.BalanceLastStatement
                                     _NewAccountInfo.BillDescription = _item.StatementDescription
-                                    ' LastStatementDate is read as yyyyMMdd and rewritten as
-                                    ' MM/dd/yyyy. Any other length, including Nothing, leaves
+                                    ' LastStatementDate is read as yyyyMMdd with the invariant
+                                    ' culture. Any other length, including Nothing, leaves
                                     ' BillDuedDate unset.
                                     If Len(_item.LastStatementDate) = 8 Then
-                                        _NewAccountInfo.BillDuedDate = _item.LastStatementDate.Substring(4, 2) + "/" + _item.LastStatementDate.Substring(6, 2) + "/" + _item.LastStatementDate.Substring(0, 4)
+                                        _NewAccountInfo.BillDuedDate = DateTime.ParseExact(_item.LastStatementDate, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                                     End If
 
                                     _lstnewaccount.Add(_NewAccountInfo)
                                 Next
-                                SetSession("AccountManager", ValuesForSetSession)
-                                MyAccount = _lstnewaccount
-                                Exit Function
-
-
-                            Else
-                                SetSession("AccountManager", ValuesForSetSession)
-                                MyAccount = Nothing
-                                Exit Function
                             End If
 
                         Next
+                        If _lstnewaccount.Count > 0 Then MyAccount = _lstnewaccount
                 End Select
 
                 SetSession("AccountManager", ValuesForSetSession)
 
-                ' MyAccount is never assigned on this path, so the result is Nothing.
+                ' MyAccount stays Nothing on this path unless ICOMS returned statements.
                 Exit Function
             End If
 
