@@ -107,7 +107,7 @@ Partial Public Class BLAccountManager
                 End If
             Else
                 Dim ComeResponse As Boolean = True
-                If ComeResponse = (oResults.DraviVio_Friendly_Messages IsNot Nothing) Then
+                If oResults IsNot Nothing AndAlso ComeResponse = (oResults.DraviVio_Friendly_Messages IsNot Nothing) Then
                     _LastCCOMDisplayFriendlyExceptionMessage = oResults.DraviVio_Friendly_Messages
                 Else
                     _LastCCOMDisplayFriendlyExceptionMessage = "Sorry, we're unable to take your request at this time."
