@@ -19,6 +19,10 @@ Partial Public Class BLAccountManager
             search = CouponProvider
             result = DirectCast(search.GiftCardLookup(params), CouponServices.GiftCardLookupResponse)
             ValidateResponse(result)
+
+            ' Only reached when validation passed; the type is trimmed and upper-cased, so " giftcard
+            ' " also counts.
+            Return result.CouponType.Trim.ToUpper = "GIFTCARD"
         Catch ex As Exception
             ' Result starts as an empty response, so a lookup that throws before assignment still
             ' reaches this check and falls back to the default message.
@@ -32,10 +36,6 @@ Partial Public Class BLAccountManager
         Finally
             search = Nothing
         End Try
-
-        ' Only reached when validation passed; the type is trimmed and upper-cased, so " giftcard
-        ' " also counts.
-        Return result.CouponType.Trim.ToUpper = "GIFTCARD"
     End Function
 
     ''' <summary>
