@@ -418,7 +418,7 @@ Partial Public Class BLAccountManager
                                                         End If
 
 
-                                                        If Not responseICOMS.Exception Then
+                                                        If Not responseICOMS.Exception AndAlso Not resGetData.PreConversionICOMSAccountNumber Is Nothing Then
 
                                                             getICOMSBillStatements(resGetData.PreConversionICOMSAccountNumber, responseICOMS)
 
@@ -533,11 +533,10 @@ Partial Public Class BLAccountManager
 
                                                         If Not (stmntData.LastStatementDate Is Nothing) Then
                                                             If stmntData.LastStatementDate.Trim.Length > 7 Then
-                                                                ' A yyyyMMdd string is rearranged into MM/dd/yyyy
-                                                                ' before CDate parses it, so the parse depends on
-                                                                ' the current culture. Only the length is checked,
-                                                                ' not the digits.
-                                                                bsn.LastStatementDate_ICOMS_ONLY = CDate(stmntData.LastStatementDate.Substring(4, 2) & "/" & stmntData.LastStatementDate.Substring(6, 2) & "/" & stmntData.LastStatementDate.Substring(0, 4))
+                                                                ' The first eight characters are parsed as yyyyMMdd
+                                                                ' with the invariant culture. Only the length is
+                                                                ' checked, not the digits.
+                                                                bsn.LastStatementDate_ICOMS_ONLY = DateTime.ParseExact(stmntData.LastStatementDate.Substring(0, 8), "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                                                             End If
 
                                                         End If
@@ -547,7 +546,7 @@ Partial Public Class BLAccountManager
                                                             ' trimming. The "9999999" test compares the
                                                             ' untrimmed value.
                                                             If Len(stmntData.StatementDueDate.Trim) = 8 Then
-                                                                bsn.StatementDueDate_ICOMS_ONLY = CDate(stmntData.StatementDueDate.Trim.Substring(4, 2) & "/" & stmntData.StatementDueDate.Trim.Substring(6, 2) & "/" & stmntData.StatementDueDate.Trim.Substring(0, 4))
+                                                                bsn.StatementDueDate_ICOMS_ONLY = DateTime.ParseExact(stmntData.StatementDueDate.Trim, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                                                             ElseIf stmntData.StatementDueDate = "9999999" Then 'value CSG/ICOMS returns if there is no past due date for this bill 
                                                                 bsn.BillDueUponReceipt = True
                                                             Else
