@@ -73,11 +73,10 @@ Partial Public Class BLAccountManager
                         End If
                         If Not statement.LastStatementDate Is Nothing Then
                             If statement.LastStatementDate.Trim.Length > 7 Then
-                                ' The source layout is yyyyMMdd and is rearranged to MM/dd/yyyy
-                                ' before CDate, which parses with the current culture. Only the
-                                ' trimmed length is checked; the substrings come from the
-                                ' untrimmed value.
-                                newBillSummary.LastStatementDate_ICOMS_ONLY = CDate(statement.LastStatementDate.Substring(4, 2) & "/" & statement.LastStatementDate.Substring(6, 2) & "/" & statement.LastStatementDate.Substring(0, 4))
+                                ' The first eight characters are parsed as yyyyMMdd with the
+                                ' invariant culture. Only the trimmed length is checked; the
+                                ' characters come from the untrimmed value.
+                                newBillSummary.LastStatementDate_ICOMS_ONLY = DateTime.ParseExact(statement.LastStatementDate.Substring(0, 8), "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                             End If
                         End If
                         If Not statement.StatementDueDate Is Nothing Then
@@ -85,7 +84,7 @@ Partial Public Class BLAccountManager
                             ' seven-nines value instead marks the bill as due upon receipt and
                             ' leaves StatementDueDate_ICOMS_ONLY unset.
                             If Len(statement.StatementDueDate.Trim) = 8 Then
-                                newBillSummary.StatementDueDate_ICOMS_ONLY = CDate(statement.StatementDueDate.Trim.Substring(4, 2) & "/" & statement.StatementDueDate.Trim.Substring(6, 2) & "/" & statement.StatementDueDate.Trim.Substring(0, 4))
+                                newBillSummary.StatementDueDate_ICOMS_ONLY = DateTime.ParseExact(statement.StatementDueDate.Trim, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                             ElseIf statement.StatementDueDate = "9999999" Then
                                 newBillSummary.BillDueUponReceipt = True
                             End If
@@ -481,6 +480,8 @@ Partial Public Class BLAccountManager
             Return False
 
         Catch ex As Exception
+
+            Common.LogException(ex, CommonEntities.Library.Enumerations.ExceptionSeverity.Handled)
 
             ' The response objects are created before the Try, so they are non-null here unless a
             ' service call returned Nothing.
