@@ -96,6 +96,8 @@ Partial Public Class BLAccountManager
                                         Else
                                             account.Address.Zip = response.Accounts(0).ZipCode
                                         End If
+                                        account.Address.City = response.Accounts(0).City
+                                        account.Address.State = response.Accounts(0).State
                                     Else
                                         fetchBill = False
                                     End If
@@ -124,6 +126,7 @@ Partial Public Class BLAccountManager
                                     End If
                                     ' Each line of business is added to ExistingLOB at most
                                     ' once, even across several bills.
+                                    item.BillDescription = String.Empty
                                     For Each lineOfBusiness As EntityEBSServices.LineOfBusiness In cAccount.LinesOfBusiness
                                         Select Case lineOfBusiness.Type
                                             Case EntityEBSServices.LineOfBusinessTypeCSG.INT
@@ -198,11 +201,10 @@ Partial Public Class BLAccountManager
                                     item.BillAmount = CDec(billStatements.BalanceLastStatement)
                                     item.BillDescription = billStatements.StatementDescription
                                     If Len(billStatements.LastStatementDate) = 8 Then
-                                        ' LastStatementDate arrives as yyyyMMdd and is
-                                        ' rearranged to MM/dd/yyyy before CDate, which parses
-                                        ' by the current culture. Any other length leaves the
-                                        ' due date unchanged.
-                                        item.BillDuedDate = CDate(billStatements.LastStatementDate.Substring(4, 2) & "/" & billStatements.LastStatementDate.Substring(6, 2) & "/" & billStatements.LastStatementDate.Substring(0, 4))
+                                        ' LastStatementDate arrives as yyyyMMdd and is parsed
+                                        ' as such with the invariant culture. Any other length
+                                        ' leaves the due date unchanged.
+                                        item.BillDuedDate = DateTime.ParseExact(billStatements.LastStatementDate, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                                     End If
                                 Next
                             End If
@@ -376,7 +378,7 @@ Partial Public Class BLAccountManager
 
     ''' <summary>
     ''' Fills the {StreetAddress}, {Apt} and {Zipcode} placeholders of BB_REDIRECT_URL, and a
-    ''' missing value becomes the HTML-encoded space. Values are inserted as given:
+    ''' missing value becomes the URL-encoded space. Values are URL-encoded when inserted:
     ''' "zip={Zipcode}" with "12345" gives "zip=12345". Returns Nothing when the setting is
     ''' absent or blank, which callers treat as no redirect.
     ''' </summary>
@@ -385,19 +387,19 @@ Partial Public Class BLAccountManager
         If Not System.Web.HttpContext.Current.Application("BB_REDIRECT_URL") Is Nothing AndAlso System.Web.HttpContext.Current.Application("BB_REDIRECT_URL").ToString.Trim() <> "" Then
             url = System.Web.HttpContext.Current.Application("BB_REDIRECT_URL").ToString()
             If street1 Is Nothing Then
-                url = url.Replace("{StreetAddress}", System.Web.HttpContext.Current.Server.HtmlEncode(" "))
+                url = url.Replace("{StreetAddress}", System.Web.HttpContext.Current.Server.UrlEncode(" "))
             Else
-                url = url.Replace("{StreetAddress}", street1)
+                url = url.Replace("{StreetAddress}", System.Web.HttpContext.Current.Server.UrlEncode(street1))
             End If
             If street2 Is Nothing Then
-                url = url.Replace("{Apt}", System.Web.HttpContext.Current.Server.HtmlEncode(" "))
+                url = url.Replace("{Apt}", System.Web.HttpContext.Current.Server.UrlEncode(" "))
             Else
-                url = url.Replace("{Apt}", street2)
+                url = url.Replace("{Apt}", System.Web.HttpContext.Current.Server.UrlEncode(street2))
             End If
             If zip Is Nothing Then
-                url = url.Replace("{Zipcode}", System.Web.HttpContext.Current.Server.HtmlEncode(" "))
+                url = url.Replace("{Zipcode}", System.Web.HttpContext.Current.Server.UrlEncode(" "))
             Else
-                url = url.Replace("{Zipcode}", zip)
+                url = url.Replace("{Zipcode}", System.Web.HttpContext.Current.Server.UrlEncode(zip))
             End If
             Return url
         Else
