@@ -200,7 +200,7 @@ Partial Public Class BLAccountManager
             Me.PopulateUsingServiceabilityResult(results.ServiceabilityResult(0)) 'only if no error
             serviceabilityResults = results
 
-            SetSession("AffiliateCatalogManager", ValuesForSetSession)
+            SetSession("AccountManager", ValuesForSetSession)
 
             ' A location with no available service resets the account and returns False, so it is
             ' handled the same as no match.
@@ -264,6 +264,7 @@ Partial Public Class BLAccountManager
             End If
 
             Me.PopulateUsingServiceabilityResult(results.ServiceabilityResult(0))
+            Return True
         Catch ex As Exception
             Throw ex
         Finally
