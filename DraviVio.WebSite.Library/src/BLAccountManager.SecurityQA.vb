@@ -73,7 +73,7 @@ Partial Public Class BLAccountManager
             Common.LogException(ex, ExceptionSeverity.Error)
             Throw ex
         End Try
-        Return True
+        Return False
     End Function
 
     Public Overrides Sub UpdateMemberInformation(ByVal trackingid As String, ByVal lName As String, ByVal fName As String, ByVal phone As String, ByVal email As String, Optional ByVal street1 As String = Nothing, Optional ByVal street2 As String = Nothing, Optional ByVal city As String = Nothing, Optional ByVal state As String = Nothing, Optional ByVal zip As String = Nothing, Optional ByVal isShippingAddress As Boolean = False)
