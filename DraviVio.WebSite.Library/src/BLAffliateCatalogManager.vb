@@ -785,12 +785,15 @@ Public Class BLAffliateCatalogManager
                             selections(1) = "2" & choiceID
                         End If
                     Case BLCommon.Receivers.TV_3
-                        ' TV 3 is appended only when exactly two slots exist. Otherwise index
-                        ' 2 is overwritten.
+                        ' TV 3 is appended only when exactly two slots exist. With more slots,
+                        ' index 2 is overwritten. With fewer, nothing changes.
                         If selections.Count = 2 Then
                             selections.Add("3" & choiceID)
-                        Else
+                        ElseIf selections.Count > 2 Then
                             selections(2) = "3" & choiceID
+                        Else
+                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.NotificationNotApplicable, Enumerations.NotificationSeverity.IsMessage)
+                            Return Nothing
                         End If
                     Case BLCommon.Receivers.TV_4
                         ' TV 4 is appended only when exactly three slots exist. Otherwise
@@ -1386,7 +1389,9 @@ Public Class BLAffliateCatalogManager
             End If
             Dim item As ISubCartItem = Nothing
             Dim cs As CartSelections
-            featureList.TryGetValue(itemID, item)
+            If Not featureList.TryGetValue(itemID, item) Then
+                Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
+            End If
             Dim sp As BLServicePlan
             For Each st As ICartItem In Me.catalog.Cart.CartItems.Values
                 If st.Type = Enumerations.ItemType.Bundle Then
@@ -1455,7 +1460,9 @@ Public Class BLAffliateCatalogManager
             Dim item As ISubCartItem = Nothing
             Dim cs As CartSelections
             featureList.TryGetValue(itemID, item)
-            featureList.TryGetValue(itemID, item)
+            If Not featureList.TryGetValue(itemID, item) Then
+                Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
+            End If
             Dim sp As BLServicePlan
             For Each st As ICartItem In Me.catalog.Cart.CartItems.Values
                 If st.Type = Enumerations.ItemType.Bundle Then
