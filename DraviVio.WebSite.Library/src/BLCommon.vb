@@ -271,7 +271,7 @@ Public Class BLCommon
       Dim gwyadd As Address
       ' A missing address gives Nothing instead of throwing.
       If (Not address Is Nothing) Then
-         gwyadd = New Address(address.Street1, address.Street2, address.City, address.State, address.Zip, If(address.Zip4 Is String.Empty, Nothing, address.Zip4))
+         gwyadd = New Address(address.Street1, address.Street2, address.City, address.State, address.Zip, If(String.IsNullOrEmpty(address.Zip4), Nothing, address.Zip4))
          Return gwyadd
       Else
          Return Nothing
@@ -303,6 +303,7 @@ Public Class BLCommon
          Case BLServiceType.VOD
             type = ServiceType.VOD
          Case BLServiceType.Digital
+            type = ServiceType.Digital
          Case Else
             type = ServiceType.UnKnown
       End Select
