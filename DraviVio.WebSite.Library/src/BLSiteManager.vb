@@ -404,8 +404,8 @@ Public Class BLSiteManager
             ss = Activator.GetObject(GetType(ISupportProvider), HttpContext.Current.Application.Item("RemoteURL_SupportProvider"))
             Return ss.GetBinaryDocument(ID)
         Catch ex As Exception
-            ' The caller receives only this fixed message, whatever the provider raised.
-            Dim exception As New ApplicationException("Error retriving Document")
+            ' The caller receives this fixed message, with the provider's exception inside.
+            Dim exception As New ApplicationException("Error retriving Document", ex)
             BLCommon.LogException(exception, ExceptionSeverity.Standard)
             Throw exception
         End Try
@@ -760,8 +760,8 @@ Public Class BLSiteManager
             lsupport = Activator.GetObject(GetType(ISupportProvider), HttpContext.Current.Application.Item("RemoteURL_SupportProvider"))
 
             ' The subject goes into a mail header, so line breaks are flattened first. The
-            ' visitor's address is used as the sender.
-            lsupport.SendEMail(fromEmail, toEmail, ToSingleLine(subject), body.ToString, True)
+            ' visitor's address is used as the sender, also flattened.
+            lsupport.SendEMail(ToSingleLine(fromEmail), toEmail, ToSingleLine(subject), body.ToString, True)
             Return True
         Catch ex As Exception
             ' The wrapped exception is logged at low severity, but the original exception is what
@@ -932,9 +932,9 @@ Public Class BLSiteManager
             Dim lsupport As ISupportProvider
             lsupport = Activator.GetObject(GetType(ISupportProvider), HttpContext.Current.Application.Item("RemoteURL_SupportProvider"))
 
-            ' The visitor's e-mail is used as the sender. The fixed subject has no line breaks, so
-            ' it is not flattened.
-            lsupport.SendEMail(email, toEmail, subject, template.ToString, True)
+            ' The visitor's e-mail is used as the sender, with its line breaks flattened. The fixed
+            ' subject has no line breaks, so it is not flattened.
+            lsupport.SendEMail(ToSingleLine(email), toEmail, subject, template.ToString, True)
             Return True
         Else
             Return False
