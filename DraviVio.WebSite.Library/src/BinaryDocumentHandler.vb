@@ -79,9 +79,9 @@ Public Class BinaryDocumentHandler
                         context.Response.BinaryWrite(bdata)
 
                         context.Response.Flush()
-                        ' Ends the response after the flush so no later page output is
+                        ' Completes the request after the flush so no later page output is
                         ' appended to the binary body.
-                        context.Response.End()
+                        context.ApplicationInstance.CompleteRequest()
                     End If
                 Else
                     Common.LogException(New Exception("Need Document ID to retrive Document"), DraviVio.CommonEntities.Library.Enumerations.ExceptionSeverity.Informational)
