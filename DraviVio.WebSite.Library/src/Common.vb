@@ -12,6 +12,7 @@ Public Class Common
     Friend Const OrderManagerKey As String = "OrderManager"
     Friend Const SiteManagerKey As String = "SiteManager"
     Friend Const MyAccountRetUNameKey As String = "MyAccountRetUName"
+    Private Shared ReadOnly channelLock As New Object()
 
     ''' <summary>
     ''' Registers one binary-formatted HTTP remoting channel named Channel1, only when no channel at
@@ -23,6 +24,7 @@ Public Class Common
         Dim properties As System.Collections.IDictionary = Nothing
         Try
             'Register our binary channel
+            SyncLock channelLock
             If System.Runtime.Remoting.Channels.ChannelServices.RegisteredChannels.Length = 0 Then
                 properties = New System.Collections.Hashtable()
                 properties("name") = "Channel1"
@@ -33,6 +35,7 @@ Public Class Common
                 ' False registers the channel without requiring security.
                 System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(channel, False)
             End If
+            End SyncLock
         Catch ex As Exception
             Throw ex
         Finally
