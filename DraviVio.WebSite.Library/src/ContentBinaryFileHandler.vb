@@ -63,10 +63,11 @@ Public Class ContentBinaryFileHandler
             If context.Cache("*CMSBinaryFiles*" & BinaryFileName & BinaryFileExtension) Is Nothing Then
                 'Retrive BinaryFile from database
                 Try
-                    ' A lookup failure is swallowed here, and the checks below decide what
-                    ' gets cached.
+                    ' A lookup failure ends the request here without caching anything, so the
+                    ' next request tries the lookup again.
                     BinaryFileItem = GetBinaryFile(BinaryFileName, BinaryFileExtension)
                 Catch ex As Exception
+                    Return
                 End Try
                 'Binary file wasnt in the Database at this point Nothing is returned in and exception is thrown
                 'Exprired content has already been pulled at this point the only thing left to do is publish it
@@ -78,8 +79,8 @@ Public Class ContentBinaryFileHandler
                 ' expiration, so cache hits never extend an entry's life.
                 Dim cacheExpiration As DateTime = cm.GenerateContentCacheExpirationDate
 
-                ' When no data came back, a two-byte zero array is cached instead,
-                ' NotRemovable until cacheExpiration. Repeat requests for a missing file then
+                ' When no data came back, a two-byte zero array is cached instead, at low
+                ' priority until cacheExpiration. Repeat requests for a missing file then
                 ' skip the database and receive those two bytes.
                 If Not BinaryFileItem.m_BinaryFileData Is Nothing Then
                     'determine the apropriate position of this entry in the cache based on the content type
@@ -109,8 +110,8 @@ Public Class ContentBinaryFileHandler
                     'Try setting the BinaryFile data to something non nothing so we dont get a NullReference exception
                     Dim nullBinaryFileData(1) As Byte
 
-                    'Cache the placeholder and make sure that this item cant be removed from the cache
-                    context.Cache.Insert("*CMSBinaryFiles*" & BinaryFileName & BinaryFileExtension, nullBinaryFileData, Nothing, cacheExpiration, Web.Caching.Cache.NoSlidingExpiration, Web.Caching.CacheItemPriority.NotRemovable, Nothing)
+                    'Cache the placeholder and let the cache evict it under memory pressure
+                    context.Cache.Insert("*CMSBinaryFiles*" & BinaryFileName & BinaryFileExtension, nullBinaryFileData, Nothing, cacheExpiration, Web.Caching.Cache.NoSlidingExpiration, Web.Caching.CacheItemPriority.Low, Nothing)
 
                 End If
 
