@@ -48,10 +48,11 @@ Public Class ContentImageHandler
             If context.Cache("*CMSImages*" & ImageName) Is Nothing Then
                 'Retrive Image from database
                 Try
-                    ' A lookup failure is swallowed, and the checks below decide what gets
-                    ' cached.
+                    ' A lookup failure ends the request without caching anything, and the
+                    ' checks below decide what gets cached.
                     imagi = GetImage(ImageName)
                 Catch ex As Exception
+                    Return
                 End Try
                 'Image wasnt in the Database at this point Nothing is returned in and exception is thrown
                 'Create a new instance of the content manager for the published state content
@@ -60,7 +61,7 @@ Public Class ContentImageHandler
 
                 ' Found images are cached NotRemovable until the absolute expiry, so memory
                 ' pressure never evicts them. A missing image caches a two-byte zero
-                ' placeholder the same way, so repeat misses skip the database.
+                ' placeholder at low priority, so repeat misses skip the database.
                 If Not imagi.m_ImageData Is Nothing Then
                     'Cache the content so that the application can forget about it
                     context.Cache.Insert("*CMSImages*" & ImageName, imagi.m_ImageData, Nothing, cacheExpiration, Web.Caching.Cache.NoSlidingExpiration, Web.Caching.CacheItemPriority.NotRemovable, Nothing)
@@ -71,8 +72,8 @@ Public Class ContentImageHandler
 
                     'Try setting the imagi data to something non nothing so we dont get a NullReference exception
                     Dim nullImagData(1) As Byte
-                    'Cache the placeholder and make sure that this item cant be removed from the cache
-                    context.Cache.Insert("*CMSImages*" & ImageName, nullImagData, Nothing, cacheExpiration, Web.Caching.Cache.NoSlidingExpiration, Web.Caching.CacheItemPriority.NotRemovable, Nothing)
+                    'Cache the placeholder and let the cache evict it under memory pressure
+                    context.Cache.Insert("*CMSImages*" & ImageName, nullImagData, Nothing, cacheExpiration, Web.Caching.Cache.NoSlidingExpiration, Web.Caching.CacheItemPriority.Low, Nothing)
 
                 End If
 
