@@ -267,8 +267,8 @@ Public Class ContentManager
 
     ''' <summary>
     ''' Content is cached per user control, owner ID and owner type, joined after the
-    ''' "*CMSVersion*" prefix. Example: control "Header", owner "5", type Foo gives
-    ''' "*CMSVersion*Header5Foo".
+    ''' "*CMSVersion*" prefix and the control name's length. Example: control "Header", owner "5", type Foo gives
+    ''' "*CMSVersion*6|Header5|Foo".
     ''' </summary>
     Public Function GetContent(ByVal UserControl As String, ByVal OwnerID As String, ByVal Ownertype As Enumerations.OwnerType) As String
         Try
@@ -301,7 +301,9 @@ Public Class ContentManager
 
 
                 'If not in cache, retrieve and add to cache
-                If (.Cache.Item("*CMSVersion*" & UserControl & OwnerID & Ownertype.ToString) Is Nothing) Then
+                Dim cacheKey As String = "*CMSVersion*" & UserControl.Length & "|" & UserControl & OwnerID & "|" & Ownertype.ToString
+                Dim cachedContent As Object = .Cache.Item(cacheKey)
+                If (cachedContent Is Nothing) Then
 
                     'Retrieve through web service
                     Dim ssRetrieveContent As String = ContentManagerProxy.GetContent(TrackingID, UserControl, OwnerID, Ownertype.ToString)
@@ -314,12 +316,12 @@ Public Class ContentManager
                     Dim expirationDate As DateTime = bLManager.GenerateContentCacheExpirationDate()
                     ' With NotRemovable, memory pressure does not drop the entry. It leaves
                     ' only at the absolute expiration date or when its dependency key changes.
-                    .Cache.Insert("*CMSVersion*" & UserControl & OwnerID & Ownertype.ToString, ssRetrieveContent, New Web.Caching.CacheDependency(Nothing, CacheDependencyKeys), expirationDate, System.Web.Caching.Cache.NoSlidingExpiration, Web.Caching.CacheItemPriority.NotRemovable, Nothing)
+                    .Cache.Insert(cacheKey, ssRetrieveContent, New Web.Caching.CacheDependency(Nothing, CacheDependencyKeys), expirationDate, System.Web.Caching.Cache.NoSlidingExpiration, Web.Caching.CacheItemPriority.NotRemovable, Nothing)
 
                     Return ssRetrieveContent
                 Else
                     'Retrieve content from cache if available.
-                    Return CType(.Cache.Item("*CMSVersion*" & UserControl & OwnerID & Ownertype.ToString), String)
+                    Return CType(cachedContent, String)
                 End If
 
             End With
