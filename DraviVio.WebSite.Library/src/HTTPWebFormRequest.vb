@@ -28,12 +28,13 @@ Public Class HTTPWebFormRequest
             request.UserAgent = "Mozilla/4.0+"
 
             'open up the request stream
-            Dim myDataStream As Stream = request.GetRequestStream()
-            'write the form values to the request
-            myDataStream.Write(postData, 0, postData.Length)
-            'you MUST close off the stream.
-            'Otherwise, your data will not be transmitted and um, frustration will ensue.
-            myDataStream.Close()
+            Using myDataStream As Stream = request.GetRequestStream()
+                'write the form values to the request
+                myDataStream.Write(postData, 0, postData.Length)
+                'you MUST close off the stream.
+                'Otherwise, your data will not be transmitted and um, frustration will ensue.
+                myDataStream.Close()
+            End Using
 
             'send the request and retrieve the response
             If Not request Is Nothing Then
