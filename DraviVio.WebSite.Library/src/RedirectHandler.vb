@@ -60,7 +60,7 @@ Public Class RedirectHandler : Implements IHttpHandler
     ''' case-insensitively and the first match wins. Returns Nothing if no child matches. Every
     ''' child must carry currentURL, page and activeURL attributes.
     ''' </summary>
-    Private Function RedirectURL(ByVal currentURL As String, ByVal pageName As String) As String
+    Private Function RedirectURL(ByVal currentURL As String, ByRef pageName As String) As String
         Dim xmlRedirect As New XmlDocument
         ' With a null resolver, no external DTDs or entities are fetched while loading.
         xmlRedirect.XmlResolver = Nothing
