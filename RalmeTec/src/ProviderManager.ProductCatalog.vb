@@ -171,6 +171,8 @@ Partial Public Class ProviderManager
 
                             If Not (objOfferType.MarketingInfo Is Nothing) Then
                                 objMarketing = ConvertMarketingInfo(objOfferType.MarketingInfo)
+                            Else
+                                objMarketing = Nothing
                             End If
 
                             'Add the Promotions here
