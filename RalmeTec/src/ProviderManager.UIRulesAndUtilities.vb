@@ -85,10 +85,10 @@ Partial Public Class ProviderManager
         Try
             'Server Config
             Dim server As String = CStr(HttpContext.Current.Application("SMTP_SERVER"))
-            Dim smtp As New Net.Mail.SmtpClient(server)
+            Using smtp As New Net.Mail.SmtpClient(server)
 
             'Setup your message
-            Dim email As New Net.Mail.MailMessage(FromMailID, ToMailID)
+            Using email As New Net.Mail.MailMessage(FromMailID, ToMailID)
             With email
                 .Subject = Subject
                 .Body = Body
@@ -98,6 +98,8 @@ Partial Public Class ProviderManager
 
             'Send
             smtp.Send(email)
+            End Using
+            End Using
 
         Catch ex As Exception
 
