@@ -379,8 +379,7 @@ Public Class ProviderManager
                 .DbType = DbType.String
                 .Direction = ParameterDirection.Input
                 .ParameterName = "@name"
-                ' The name is stored HTML-encoded. The folder lists decode it, but GetFolder does
-                ' not.
+                ' The name is stored HTML-encoded. The folder lists and GetFolder decode it.
                 .Value = HtmlEncode(Name)
             End With
             parm2 = cmd.CreateParameter
@@ -546,10 +545,9 @@ Public Class ProviderManager
                 .DbType = DbType.String
                 .Direction = ParameterDirection.Input
                 .ParameterName = "@KeyWord"
-                ' The keyword is passed as given, not HTML-encoded, while stored keywords are
-                ' encoded. For example, a keyword containing "&" is compared against text holding
-                ' "&amp;".
-                .Value = Keyword
+                ' The keyword is HTML-encoded like the stored keywords. For example, a keyword
+                ' containing "&" is compared as "&amp;".
+                .Value = HtmlEncode(Keyword)
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
@@ -825,9 +823,9 @@ Public Class ProviderManager
                 ' The keys are fixed, so a second row would throw a duplicate-key
                 ' ArgumentException. No row gives an empty dictionary.
                 Results.Add("DocumentFolderID", dr("DocumentFolderID"))
-                ' DocumentFolderName is returned as stored, still HTML-encoded, unlike the folder
-                ' lists that decode it. For example, a name "A&B" comes back as "A&amp;B".
-                Results.Add("DocumentFolderName", dr("DocumentFolderName"))
+                ' DocumentFolderName is decoded, as in the folder lists. For example, a stored
+                ' "A&amp;B" comes back as "A&B".
+                Results.Add("DocumentFolderName", HtmlDecode(CStr(dr("DocumentFolderName"))))
                 Results.Add("ParentFolderID", dr("ParentFolderID"))
             Loop
             dr.Close()
@@ -1081,9 +1079,9 @@ Public Class ProviderManager
             End If
         Catch ex As Exception
             ' Every failure inside the Try, including a bad cast of either column, surfaces as
-            ' this ApplicationException, and the original exception is not attached. Errors from
+            ' this ApplicationException, with the original exception inside. Errors from
             ' building the command above the Try are not wrapped.
-            Throw New ApplicationException("Error retriving Document")
+            Throw New ApplicationException("Error retriving Document", ex)
         End Try
     End Function
 
@@ -1095,8 +1093,8 @@ Public Class ProviderManager
             ' The SMTP host comes from application state under "SMTP_SERVER", so this needs a live
             ' HttpContext. Outside a request, HttpContext.Current is Nothing and the call fails.
             smtpServer = CStr(HttpContext.Current.Application("SMTP_SERVER"))
-            Dim client As New SmtpClient(smtpServer)
-            Dim message As New MailMessage(FromMailID, ToMailID)
+            Using client As New SmtpClient(smtpServer)
+            Using message As New MailMessage(FromMailID, ToMailID)
             With message
                 .Subject = Subject
                 .Body = Body
@@ -1106,6 +1104,8 @@ Public Class ProviderManager
             ' Every exception, including a failed send or a bad address, is swallowed, so callers
             ' cannot tell whether the mail went out.
             client.Send(message)
+            End Using
+            End Using
 
         Catch ex As Exception
         End Try
