@@ -79,7 +79,7 @@ Partial Public Class ProviderManager
             wsCustomerOrderCriteria.PreAuthenticate = True
             ' CType of a missing setting to Boolean yields False, so a missing flag means the call
             ' is sent without these credentials.
-            If CType(CurrentContext.Application("EBSSERVICESPROVIDER_ICOMSACCOUNTWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
+            If CType(CurrentContext.Application("EBSSERVICESPROVIDER_CUSTOMERORDERCRITERIAWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
                 wsCustomerOrderCriteria.UseDefaultCredentials = False
                 ' ToString on a missing user or password setting throws, and the error is reported
                 ' through the catch block.
@@ -238,9 +238,7 @@ Partial Public Class ProviderManager
             wsDataService.PreAuthenticate = True
             If CType(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
                 wsDataService.UseDefaultCredentials = False
-                ' The user name comes from the LOCATIONWEBSERVICE key, while the password comes
-                ' from the DATASERVICEWEBSERVICE key.
-                Dim myCred As NetworkCredential = New NetworkCredential(CurrentContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
+                Dim myCred As NetworkCredential = New NetworkCredential(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.USER").ToString(), CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
                 Credentials = myCred.GetCredential(Uri, "Basic")
                 wsDataService.Credentials = Credentials
             End If
@@ -335,7 +333,7 @@ Partial Public Class ProviderManager
             wsDataService.PreAuthenticate = True
             If CType(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.AUTHENTICATIONREQUIRED"), System.Boolean) Then
                 wsDataService.UseDefaultCredentials = False
-                Dim myCred As NetworkCredential = New NetworkCredential(CurrentContext.Application("EBSSERVICESPROVIDER_LOCATIONWEBSERVICE.USER").ToString(), CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
+                Dim myCred As NetworkCredential = New NetworkCredential(CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.USER").ToString(), CurrentContext.Application("EBSSERVICESPROVIDER_DATASERVICEWEBSERVICE.PASSWORD").ToString())
                 Credentials = myCred.GetCredential(Uri, "Basic")
                 wsDataService.Credentials = Credentials
             End If
