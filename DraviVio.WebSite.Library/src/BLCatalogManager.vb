@@ -1731,13 +1731,16 @@ Public Class BLCatalogManager
                         End If
 
                     Case BLCommon.Receivers.TV_3
-                        ' TV 3 is appended only when exactly two slots are filled. Otherwise
-                        ' position 2 is overwritten, so with fewer than two entries the write
-                        ' has no position and throws. TV 4 follows the same rule with three.
+                        ' TV 3 is appended only when exactly two slots are filled. With more,
+                        ' position 2 is overwritten. With fewer, nothing changes and the
+                        ' notice says so. TV 4 appends with three and otherwise writes position 3.
                         If selections.Count = 2 Then
                             selections.Add(CType(3, String) & choiceID)
-                        Else
+                        ElseIf selections.Count > 2 Then
                             selections(2) = CType(3, String) & choiceID
+                        Else
+                            _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
+                            Return Nothing
                         End If
                     Case BLCommon.Receivers.TV_4
                         If selections.Count = 3 Then
@@ -2560,7 +2563,8 @@ Public Class BLCatalogManager
     Public Overrides Function AddSubCartItem(ByVal trackingid As String, ByVal itemID As String, ByVal Quantity As Integer) As INotification
         ' Sets a quantity on a feature of the plan in the cart for the item's category, and
         ' Quantity 0 deselects it. itemID must be in featureList, because its category picks
-        ' the plan. trackingid Nothing uses the current fields without reloading.
+        ' the plan; one that is not gives Item Not Found. trackingid Nothing uses the current
+        ' fields without reloading.
         Try
             If Not trackingid Is Nothing Then
                 PopulateLocalVariables(trackingid)
@@ -2579,7 +2583,9 @@ Public Class BLCatalogManager
 
             Dim sp As BLServicePlan = Nothing
 
-            featureList.TryGetValue(itemID, itemslist)
+            If Not featureList.TryGetValue(itemID, itemslist) Then
+                Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.TvOptionsExceeded)
+            End If
 
             For Each i As ICartItem In catalog.Cart.CartItems.Values
 
@@ -2663,7 +2669,9 @@ Public Class BLCatalogManager
             Dim sp As BLServicePlan = Nothing
 
             featureList.TryGetValue(itemID, itemslist)
-            featureList.TryGetValue(itemID, itemslist)
+            If Not featureList.TryGetValue(itemID, itemslist) Then
+                Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.TvOptionsExceeded)
+            End If
 
 
             For Each i As ICartItem In catalog.Cart.CartItems.Values
