@@ -233,8 +233,8 @@ Public Class Common
 
         If Not address Is Nothing Then
             Dim zip4 As String
-            ' An empty Zip4 held as String.Empty is passed on as Nothing.
-            zip4 = If(address.Zip4 Is String.Empty, Nothing, address.Zip4)
+            ' An empty Zip4 is passed on as Nothing.
+            zip4 = If(String.IsNullOrEmpty(address.Zip4), Nothing, address.Zip4)
             Return New Address(address.Street1, address.Street2, address.City, address.State, address.Zip, zip4)
         Else
             Return Nothing
