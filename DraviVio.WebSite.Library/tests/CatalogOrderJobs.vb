@@ -65,6 +65,28 @@ Public Module CatalogOrderJobs
         Return String.Join("|", steps)
     End Function
 
+    ''' <summary>The notices of a quantity and of a text entry for an ID that is no option, with a
+    ''' plan in the cart, from the site's catalog or an affiliate's.</summary>
+    Public Function OptionNotOffered(ByVal affiliate As Integer) As String
+        Locate("1 Main St", "62701", affiliate)
+        Dim notices As New List(Of String)
+        Dim notice As DraviVio.CommonEntities.Library.Common.Notify = Sub(n) notices.Add(n.Source & " " & n.ResultCode.ToString())
+        If affiliate = 118700 Then
+            Dim cm As CatalogManager = CatalogManager.Instance()
+            cm.GetCatalog()
+            cm.AddCartItem("2100", notice)
+            cm.AddSubCartItem("0", 1, notice)
+            cm.AddSubCartItem("0", "text", notice)
+        Else
+            Dim am As AffliateCatalogManager = AffliateCatalogManager.Instance()
+            am.GetCatalog()
+            am.AddCartItem("2100", notice)
+            am.AddSubCartItem("0", 1, notice)
+            am.AddSubCartItem("0", "text", notice)
+        End If
+        Return String.Join(",", notices.Skip(1))
+    End Function
+
     Public Function OptionPages() As String
         Locate("1 Main St", "62701", 118700)
         Dim cm As CatalogManager = CatalogManager.Instance()

@@ -30,6 +30,12 @@ Public Class CatalogOrderTests
     End Sub
 
     <Fact>
+    Public Sub OptionNotOfferedIsReportedNotFound()
+        Assert.Equal("Item Not Found TvOptionsExceeded,Item Not Found TvOptionsExceeded", Site.Run("OptionNotOffered", 118700))
+        Assert.Equal("Item Not Found NotificationNotApplicable,Item Not Found NotificationNotApplicable", Site.Run("OptionNotOffered", 200100))
+    End Sub
+
+    <Fact>
     Public Sub OptionPagesGetTheirXml()
         Assert.Equal("<ChooseOptions><Option id=""100"" /><Option id=""200"" /><Option id=""300"" /></ChooseOptions>|<BuildYourOwn><Service id=""100"" /><Service id=""200"" /><Service id=""300"" /></BuildYourOwn>|100,200,300", Site.Run("OptionPages"))
     End Sub
