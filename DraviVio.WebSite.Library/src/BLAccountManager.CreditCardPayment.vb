@@ -102,7 +102,7 @@ Partial Public Class BLAccountManager
                             account.Paid = True
 
                             For Each bill As BLAccount.BillSummary In account.Bill
-                                If bill.AccountNumber = accountNum Then
+                                If bill.AccountNumber = account.Bill(0).AccountNumber Then
                                     bill.BillPaid = True
                                     Exit For
                                 End If
@@ -203,7 +203,7 @@ Partial Public Class BLAccountManager
                             account.Paid = True
 
                             For Each bill As BLAccount.BillSummary In account.Bill
-                                If bill.AccountNumber = accountNum Then
+                                If bill.AccountNumber = account.Bill(0).AccountNumber Then
                                     bill.BillPaid = True
                                     Exit For
                                 End If
