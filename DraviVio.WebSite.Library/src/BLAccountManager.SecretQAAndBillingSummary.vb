@@ -368,10 +368,10 @@ Partial Public Class BLAccountManager
                                 objBill.AccountNumber = AccountNumber & objStatement.StatementCode
                                 objBill.BillAmount = objStatement.BalanceLastStatement
                                 objBill.BillDescription = objStatement.StatementDescription
-                                ' An eight-character yyyyMMdd value becomes MM/dd/yyyy. Any
-                                ' other length leaves the due date unset.
+                                ' An eight-character yyyyMMdd value is parsed with the
+                                ' invariant culture. Any other length leaves the due date unset.
                                 If Len(objStatement.LastStatementDate) = 8 Then
-                                    objBill.BillDuedDate = objStatement.LastStatementDate.Substring(4, 2) & "/" & objStatement.LastStatementDate.Substring(6, 2) & "/" & objStatement.LastStatementDate.Substring(0, 4)
+                                    objBill.BillDuedDate = DateTime.ParseExact(objStatement.LastStatementDate, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                                 End If
                                 arrBillObj.Add(objBill)
                             Next
