@@ -188,6 +188,34 @@ Public Module AccountJobs
         Return String.Join("|", result)
     End Function
 
+    ''' <summary>A signed-in member pays by bank account or by card: the first bill and whether it shows as paid.</summary>
+    Public Function MemberPaysBill(ByVal login As String, ByVal accountNumber As String, ByVal byBank As Boolean) As String
+        Dim am As AccountManager = AccountManager.Instance()
+        SignedIn(login, accountNumber)
+        If byBank Then
+            am.PayByBankAccount(10D, "First Bank", "011000015", "123456789", Enumerations.BankAccountType.Checking, login & "@mail.example")
+        Else
+            am.PayByCreditCard(12.5D, "John Roe", Enumerations.CreditCardType.Master, "5555555555554444", Today.AddYears(2), login & "@mail.example")
+        End If
+        Return Account().Bill(0).AccountNumber & "=" & Account().Bill(0).Paid
+    End Function
+
+    ''' <summary>On a server with a day-first date culture: the statement and due dates of an ICOMS member's bill at sign-in, and the due date of an ICOMS guest's bill.</summary>
+    Public Function IcomsBillDates(ByVal login As String, ByVal accountNumber As String, ByVal phone As String, ByVal zip As String) As String
+        Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-GB")
+        SignedIn(login, accountNumber)
+        Dim bill As IAccount.IBill = Account().Bill(0)
+        Dim guest As IAccount.IBill = AccountManager.Instance().GetBillSummary(phone, zip, login & "@mail.example")(0)
+        Return String.Join("|", {bill.LastStatementDate_ICOMS_ONLY, bill.StatementDueDate_ICOMS_ONLY, guest.DueDate}.Select(Function(d) d.ToString("yyyy-MM-dd")))
+    End Function
+
+    ''' <summary>Localizes a visitor of an affiliate's site with a promotion code: the codes the affiliate catalog keeps.</summary>
+    Public Function AffiliateLocate(ByVal line1 As String, ByVal zip As String, ByVal promoCode As String, ByVal affiliateID As Integer) As String
+        Dim located As Boolean = AccountManager.Instance().Localize(line1, "", zip, promoCode, affiliateID)
+        Dim catalog As Dictionary(Of String, Object) = CType(HttpContext.Current.Session("AffiliateCatalogManager"), Dictionary(Of String, Object))
+        Return located & " " & If(catalog.ContainsKey("promoCode"), String.Join(",", CType(catalog("promoCode"), Dictionary(Of String, String)).Keys), "none")
+    End Function
+
     Public Function CPNISecurityCode(ByVal accountNumber As String, ByVal customerId As String, ByVal code As String) As String
         Dim am As AccountManager = AccountManager.Instance()
         Return am.UpdateCPNISecurityCode(accountNumber, customerId, code) & "|" & am.GetCPNISecurityCode(accountNumber, customerId)

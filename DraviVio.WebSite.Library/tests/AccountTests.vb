@@ -101,6 +101,24 @@ Public Class AccountTests
     End Sub
 
     <Fact>
+    Public Sub PaidBillOfAMemberShowsAsPaid()
+        Assert.Equal("8155100010000123=True", CStr(Site.Run("MemberPaysBill", Unique("jane"), "8155100010000123", True)))
+        Assert.EndsWith("=True", CStr(Site.Run("MemberPaysBill", Unique("mary"), "1001004005000101", False)))
+    End Sub
+
+    <Fact>
+    Public Sub IcomsBillDatesReadAlikeInADayFirstCulture()
+        Dim issued As New Date(Today.Year, Today.Month, 1)
+        Assert.Equal({issued.ToString("yyyy-MM-dd"), issued.AddDays(20).ToString("yyyy-MM-dd"), issued.ToString("yyyy-MM-dd")},
+                     Run("IcomsBillDates", Unique("mary"), "1001004005000101", "2175550122", "62702"))
+    End Sub
+
+    <Fact>
+    Public Sub AffiliateVisitorKeepsThePromotionCodeWhenLocated()
+        Assert.Equal("True SPRING5", CStr(Site.Run("AffiliateLocate", "12 Elm St", "62701", "SPRING5", 4242)))
+    End Sub
+
+    <Fact>
     Public Sub SignedInMemberIsServiceable()
         Assert.Equal("True 7 Pine Rd Basic,HSD", CStr(Site.Run("MemberServiceability", Unique("mary"), "1001004005000101")))
     End Sub
