@@ -362,7 +362,7 @@ Public Class SiteManager
             For Each row As DataRow In result.Rows
                 Dim tempFolder As CachedFolder
                 tempFolder.ID = CInt(row("DocumentFolderID"))
-                tempFolder.Name = CStr(row("DocumentFolderName"))
+                tempFolder.Name = System.Web.HttpUtility.HtmlDecode(CStr(row("DocumentFolderName")))
                 tempFolder.ParentID = CInt(row("ParentFolderID"))
                 contain.Add(tempFolder)
             Next
