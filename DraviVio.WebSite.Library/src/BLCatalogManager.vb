@@ -2199,8 +2199,6 @@ Public Class BLCatalogManager
                             End If
 
                         End If
-                        ' Offers after the first bundle offer are not processed.
-                        Exit For
                     End If
                 Next
             End If
