@@ -233,6 +233,19 @@ Public Class ContentProviderTests
     End Sub
 
     <Fact>
+    Public Sub PersistedCartKeepsThePlanAfterABundle()
+        Dim inBundle As New Items("12", "Plan in bundle", Enumerations.GwyItemType.ServicePlan)
+        Dim bundle As New Items("2", "Bundle", Enumerations.GwyItemType.Bundle, 0, Nothing, New Dictionary(Of String, Items) From {{"12", inBundle}})
+        Dim alone As New Items("13", "Plan alone", Enumerations.GwyItemType.ServicePlan)
+        Dim guid As String = Tag()
+        Content.PersistCart(New EntityContent.PersistCartRequest With {.GUID = guid, .OrderID = 42, .aAddress = New Address With {.Zip = "80202"},
+            .sShoppingCart = New ShoppingCart(New Dictionary(Of String, Items) From {{"2", bundle}, {"13", alone}})})
+
+        Dim cart = CType(Content.GetCart(guid), EntityContent.GetCartReponse)
+        Assert.Equal(New String() {"13", "2"}, cart.sShoppingCart.Offers.Keys.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub ContentAuthorsSignInWithTheirPassword()
         Dim user As String = "author" & Tag()
         Arrange("INSERT INTO CONTENT.CONTENT_USER VALUES (@p0, 'secret')", user)

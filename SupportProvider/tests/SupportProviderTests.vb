@@ -76,6 +76,15 @@ Public Class SupportProviderTests
     End Sub
 
     <Fact>
+    Public Sub AmpersandKeywordFindsItsDocumentAndFolderNameReadsAsWritten()
+        Dim keyword As String = "Q&A " & Tag()
+        Dim id As Integer = NewDocument(1, "Answers", keyword)
+        Assert.Equal(id, CInt(Only(Support.GetDocumentByKeyword(keyword))("HTMLDOcumentID")))
+        Dim name As String = "Cable & Modem " & Tag()
+        Assert.Equal(name, Support.GetFolder(Support.AddFolder(0, name, 0, 0, 99))("DocumentFolderName"))
+    End Sub
+
+    <Fact>
     Public Sub CommentIsStoredTrimmed()
         Dim id As Integer = NewDocument(1, "Rated", "c")
         Dim request As New EntitySupport.AddDocumentCommentsRequest With {.DocumentID = id, .Helpful = True, .Rating = 4, .Comments = " Clear steps "}
