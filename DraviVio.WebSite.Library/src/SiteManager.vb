@@ -288,11 +288,11 @@ Public Class SiteManager
 
 
                 Dim final As DateTime
-                ' Expiry is absolute. After 03:00 the entry lives until today plus the day count,
-                ' at the hour count. With the defaults, a fetch at 10:00 expires at 03:00 two days
-                ' later. Before 03:00 it expires today at the hour count, which is 03:00 by
-                ' default. The 03:00 cut-off is fixed and does not follow NUM_OF_HOURS_TO_CACHE.
-                If Now() > (Date.Today.AddHours(3)) Then
+                ' Expiry is absolute. After the hour count the entry lives until today plus the day
+                ' count, at the hour count. With the defaults, a fetch at 10:00 expires at 03:00 two
+                ' days later. Before the hour count it expires today at the hour count, which is
+                ' 03:00 by default.
+                If Now() > (Date.Today.AddHours(cachingHoursToAdd)) Then
                     final = Date.Today.AddDays(cachingDaysToAdd).AddHours(cachingHoursToAdd)
                 Else
                     final = Date.Today.AddHours(cachingHoursToAdd)
