@@ -21,6 +21,24 @@ Public Class EncryptionTests
         Assert.Equal("123-45-6789", TripleDESEncryption.Decrypt(data, key, iv))
         Assert.Null(TripleDESEncryption.Decrypt(data, key, Nothing))
     End Sub
+
+    <Fact>
+    Public Sub AccentedTextComesBackUnchanged()
+        Dim iv As Byte() = Nothing
+        Dim key As Byte() = Guid.NewGuid().ToByteArray()
+        Assert.Equal("Zoë Müller", TripleDESEncryption.Decrypt(TripleDESEncryption.Encrypt("Zoë Müller", key, iv), key, iv))
+        Dim key8 As Byte() = {1, 2, 3, 4, 5, 6, 7, 8}
+        Assert.Equal("Zoë Müller", DESEncryption.Decrypt(DESEncryption.Encrypt("Zoë Müller", key8), key8))
+    End Sub
+
+    <Fact>
+    Public Sub AWrongKeyGivesCannotDecrypt()
+        Dim iv As Byte() = {1, 2, 3, 4, 5, 6, 7, 8}
+        Dim data As Byte() = TripleDESEncryption.Encrypt("123-45-6789", Text.Encoding.ASCII.GetBytes("a 24-byte TripleDES key!"), iv)
+        Assert.Equal("Cannot Decrypt", Assert.Throws(Of ApplicationException)(Function() TripleDESEncryption.Decrypt(data, Text.Encoding.ASCII.GetBytes("another 24-byte TDES key"), iv)).Message)
+        Dim data8 As Byte() = DESEncryption.Encrypt("123-45-6789", Text.Encoding.ASCII.GetBytes("8bytekey"))
+        Assert.Equal("Cannot Decrypt", Assert.Throws(Of ApplicationException)(Function() DESEncryption.Decrypt(data8, Text.Encoding.ASCII.GetBytes("otherkey"))).Message)
+    End Sub
 End Class
 
 Public Class RulesTests
@@ -50,5 +68,12 @@ Public Class RulesTests
         Assert.Equal("22", rules.GetPriorityServicePlan(New List(Of String) From {"21", "22", "99"}))
         Assert.Equal("", rules.GetPriorityServicePlan(New List(Of String) From {"23"}))
         Assert.Equal("22", rules.GetPriorityServicePlan(GWYCategory.Video))
+    End Sub
+
+    <Fact>
+    Public Sub APlanWithAPriorityWinsOverOneWithout()
+        Dim rules As Rules = MakeRules()
+        Assert.Equal("22", rules.PriorityServicePlan("99", "22"))
+        Assert.Equal("98", rules.PriorityServicePlan("98", "99"))
     End Sub
 End Class
