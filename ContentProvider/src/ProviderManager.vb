@@ -1039,28 +1039,28 @@ Public Class ProviderManager
                 Next
 
                 'get customizations and choices
-                Dim CustomizationsDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
-                Dim ServicePlanDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
-                Dim BundlesDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim CustomizationChoices As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim PlanCustomizations As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim BundlePlans As New System.Collections.Generic.Dictionary(Of String, Library.Items)
 
-                Dim ChoicesDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim AllCustomizations As New System.Collections.Generic.Dictionary(Of String, Library.Items)
                 Dim AllServicePlans As New System.Collections.Generic.Dictionary(Of String, Library.Items)
-                Dim ParentDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim AllBundles As New System.Collections.Generic.Dictionary(Of String, Library.Items)
 
                 Dim k As DataRow
-                ' ChoicesDictionary is keyed by customization ID and holds Customization items
-                ' whose sub-items are choices. CustomizationsDictionary holds only the choices
+                ' AllCustomizations is keyed by customization ID and holds Customization items
+                ' whose sub-items are choices. CustomizationChoices holds only the choices
                 ' of the current customization and is recreated on each pass, so no two items
                 ' share one. Dictionary.Add throws ArgumentException on a repeated ID at
                 ' either level.
                 For Each k In ds.Tables("CUSTOMIZATIONS").Rows
-                    CustomizationsDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                    CustomizationChoices = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     For Each l As DataRow In ds.Tables("CHOICES").Rows
                         If l("CUSTOMIZATION_TABLE_ID") = k("CUSTOMIZATION_TABLE_ID") Then
-                            CustomizationsDictionary.Add(l("ID"), New Library.Items(l("ID"), l("DESCRIPTION"), Library.Enumerations.GwyItemType.Choice, 0, Nothing, Nothing, "GWY"))
+                            CustomizationChoices.Add(l("ID"), New Library.Items(l("ID"), l("DESCRIPTION"), Library.Enumerations.GwyItemType.Choice, 0, Nothing, Nothing, "GWY"))
                         End If
                     Next
-                    ChoicesDictionary.Add(k("ID"), New Library.Items(k("ID"), k("DESCRIPTION"), Library.Enumerations.GwyItemType.Customization, 0, Nothing, CustomizationsDictionary, "GWY"))
+                    AllCustomizations.Add(k("ID"), New Library.Items(k("ID"), k("DESCRIPTION"), Library.Enumerations.GwyItemType.Customization, 0, Nothing, CustomizationChoices, "GWY"))
                 Next
                 Dim h As DataRow
                 ' Attaches customizations to service plans through SP_TABLE_ID. The
@@ -1068,16 +1068,16 @@ Public Class ProviderManager
                 ' customization ID appears under two plans, both resolve to the first row's
                 ' SP_TABLE_ID. AllServicePlans collects every service plan, keyed by plan ID.
                 For Each h In ds.Tables("SERVICEPLANS").Rows
-                    ServicePlanDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                    PlanCustomizations = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     Dim tID As Integer
-                    For Each f As Library.Items In ChoicesDictionary.Values
+                    For Each f As Library.Items In AllCustomizations.Values
                         tID = GetTableID(ds.Tables("CUSTOMIZATIONS"), f.ID, "SP_TABLE_ID")
                         If tID = h("TABLE_ID") Then
-                            ServicePlanDictionary.Add(f.ID, New Library.Items(f.ID, f.Description, f.Type, 0, Nothing, f.SubItems, "GWY"))
+                            PlanCustomizations.Add(f.ID, New Library.Items(f.ID, f.Description, f.Type, 0, Nothing, f.SubItems, "GWY"))
                         End If
 
                     Next
-                    AllServicePlans.Add(h("ID"), New Library.Items(h("ID"), h("DESCRIPTION"), Library.Enumerations.GwyItemType.ServicePlan, 0, Nothing, ServicePlanDictionary, "GWY"))
+                    AllServicePlans.Add(h("ID"), New Library.Items(h("ID"), h("DESCRIPTION"), Library.Enumerations.GwyItemType.ServicePlan, 0, Nothing, PlanCustomizations, "GWY"))
                 Next
 
                 Dim i As DataRow
@@ -1085,16 +1085,16 @@ Public Class ProviderManager
                 ' the step above. A plan with a null BUNDLE_TABLE_ID reads as 0 and joins no
                 ' bundle whose key is nonzero.
                 For Each i In ds.Tables("BUNDLES").Rows
-                    BundlesDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                    BundlePlans = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     Dim tID As Integer
 
                     For Each j As Library.Items In AllServicePlans.Values
                         tID = GetTableID(ds.Tables("SERVICEPLANS"), j.ID, "BUNDLE_TABLE_ID")
                         If tID = i("BUNDLE_TABLE_ID") Then
-                            BundlesDictionary.Add(j.ID, New Library.Items(j.ID, j.Description, j.Type, 0, Nothing, j.SubItems, "GWY"))
+                            BundlePlans.Add(j.ID, New Library.Items(j.ID, j.Description, j.Type, 0, Nothing, j.SubItems, "GWY"))
                         End If
                     Next
-                    ParentDictionary.Add(i("ID"), New Library.Items(i("ID"), i("DESCRIPTION"), Library.Enumerations.GwyItemType.Bundle, 0, Nothing, BundlesDictionary, "GWY"))
+                    AllBundles.Add(i("ID"), New Library.Items(i("ID"), i("DESCRIPTION"), Library.Enumerations.GwyItemType.Bundle, 0, Nothing, BundlePlans, "GWY"))
                 Next
 
 
@@ -1105,11 +1105,11 @@ Public Class ProviderManager
                 ' is built from the first level that has items: bundles, then service plans,
                 ' then customizations. When all three are empty, sShoppingCart is left unset
                 ' but the response is still returned.
-                If MultipleBundles = (ParentDictionary.Count > 0) Then
+                If MultipleBundles = (AllBundles.Count > 0) Then
                     results.sShoppingCart = New Library.ShoppingCart(New System.Collections.Generic.Dictionary(Of String, Library.Items))
 
 
-                    For Each SubBundle As Library.Items In ParentDictionary.Values
+                    For Each SubBundle As Library.Items In AllBundles.Values
                         'First we need to look for overlapping serviceplans
                         For Each primaryServicePlan As Library.Items In SubBundle.SubItems.Values
 
@@ -1139,7 +1139,7 @@ Public Class ProviderManager
 
 
                     'Next we need to add the bundles
-                    For Each SubBundle As Library.Items In ParentDictionary.Values
+                    For Each SubBundle As Library.Items In AllBundles.Values
                         ' Bundles are added after the standalone plans. Offers is keyed by
                         ' item ID, so Add throws if a bundle ID equals a plan ID already added
                         ' above.
@@ -1149,8 +1149,8 @@ Public Class ProviderManager
                     'If we have a bundle in the shopping cart then we can't assume that only serviceplans are in it.
                 ElseIf MultipleBundles = (AllServicePlans.Count > 0) Then
                     results.sShoppingCart = New Library.ShoppingCart(AllServicePlans)
-                ElseIf MultipleBundles = (ChoicesDictionary.Count > 0) Then
-                    results.sShoppingCart = New Library.ShoppingCart(ChoicesDictionary)
+                ElseIf MultipleBundles = (AllCustomizations.Count > 0) Then
+                    results.sShoppingCart = New Library.ShoppingCart(AllCustomizations)
                 End If
             Else
                 results = Nothing
