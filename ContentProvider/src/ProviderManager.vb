@@ -605,7 +605,7 @@ Public Class ProviderManager
     Private Sub SynchronizeContentStatus()
         Try
             Me.CMD = DB.GetStoredProcCommand("CONTENT.UPDATE_CONTENT_STATUS")
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -626,7 +626,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@CONTENTTEXT", DbType.String, ContentText)
                 .AddInParameter(Me.CMD, "@CONTENTName", DbType.String, ContentName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -649,7 +649,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@Caption", DbType.String, Caption)
                 .AddInParameter(Me.CMD, "@ImageName", DbType.String, ImageName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -676,7 +676,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension.ToLower())
                 .AddInParameter(Me.CMD, "@BinaryFileType", DbType.String, BinaryFileType)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -695,7 +695,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@VersionID", DbType.Int32, VersionID)
                 .AddInParameter(Me.CMD, "@ImageID", DbType.Int32, ImageID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -721,7 +721,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_CREATEBY_USERID", DbType.Int32, CreatedBy)
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_CREATEDATE", DbType.DateTime, CreateDate)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             ' Runs after the insert so that content status is recomputed from the schedule
             ' just saved. It replaces Me.CMD with its own command and disposes it.
             SynchronizeContentStatus()
@@ -812,7 +812,7 @@ Public Class ProviderManager
 
                 .AddInParameter(Me.CMD, "@CONTENTID", DbType.Int32, contentID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1276,7 +1276,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@Thumbnail", DbType.Binary, Thumbnail)
                 .AddInParameter(Me.CMD, "@Caption", DbType.String, Caption)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1295,7 +1295,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@ImageName", DbType.String, ImageName)
                 .AddInParameter(Me.CMD, "@ImageData", DbType.Binary, ImageData)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1325,7 +1325,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension.ToLower())
                 .AddInParameter(Me.CMD, "@BinaryFileType", DbType.String, BinaryFileType)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1346,7 +1346,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension)
                 .AddInParameter(Me.CMD, "@BinaryFileData", DbType.Binary, BinaryFileData)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1368,7 +1368,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_STARTDATE", DbType.DateTime, StartDate)
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_ENDDATE", DbType.DateTime, EndDate)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             ' Recomputes content status after the schedule change, as in AddSchedule.
             SynchronizeContentStatus()
             Return
@@ -1395,7 +1395,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@VersionName", DbType.String, VersionName)
                 .AddInParameter(Me.CMD, "@SearchResultDisplayable", DbType.Boolean, SearchResultDisplayable)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1445,7 +1445,7 @@ Public Class ProviderManager
 
                 .AddInParameter(Me.CMD, "@CONTENT_FTA", DbType.Int32, SOURCEFTACODE)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1466,7 +1466,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@ImageName", DbType.Int32, ImageName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1487,7 +1487,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@ImageName", DbType.String, ImageName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1504,7 +1504,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@BinaryFileID", DbType.Int32, BinaryFileID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1522,7 +1522,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileName", DbType.String, BinaryFileName)
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1540,7 +1540,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@VersionID", DbType.Int32, VersionID)
                 .AddInParameter(Me.CMD, "@ImageID", DbType.Int32, ImageID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1558,7 +1558,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@ScheduleID", DbType.Int32, ScheduleID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             ' Status is recomputed after the delete, so it no longer counts the removed
             ' schedule.
             SynchronizeContentStatus()
@@ -1601,7 +1601,7 @@ Public Class ProviderManager
                 DB.AddInParameter(Me.CMD, "@SOURCE_FTA_CODE", DbType.Int32, SOURCEFTACODE)
             End If
 
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1618,7 +1618,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@VersionID", DbType.Int32, VersionID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
