@@ -73,7 +73,6 @@ Public Class ProviderManager
     ''' </summary>
     Private Sub AddNewError(ByVal DataSourceName As String, ByVal DataSourceLocation As String, ByVal DataSourceErrorCode As String, _
                             ByVal DataSourceErrorMessage As String, ByVal CCOMRelatedErrorCode As String, ByVal CCOMDisplayMessage As String)
-        Dim intResult As Integer
         Try
             Me.CMD =
                     Me.DB.GetStoredProcCommand("ADMIN.ADD_NEW_ERROR_RECORD_ON_DEMAND_FROM_DRAVIVIO")
@@ -134,7 +133,7 @@ Public Class ProviderManager
             End If
 
             ' The notification mail is sent only if the procedure call returns without throwing.
-            intResult = Me.DB.ExecuteNonQuery(Me.CMD)
+            Me.DB.ExecuteNonQuery(Me.CMD)
             SendEMail(System.Web.HttpContext.Current.Application("EXCEPTION_EMAIL_SENDER"), System.Web.HttpContext.Current.Application("EXCEPTION_MAIL_RECEIVER"), _
                 "A NEW EXCEPTION RECORD WAS ADDED FROM - " & System.Environment.MachineName().ToLower, "A NEW EXCEPTION RECORD WAS ADDED FROM - " & System.Environment.MachineName().ToLower & ".  Please find the table and update the site.example friendly display message. <br> " & _
                 "ERROR CODE: " & DataSourceErrorCode & "<BR> ERROR MESSAGE: " & DataSourceErrorMessage, True)
