@@ -565,14 +565,6 @@ Public Class ProviderManager
                 ' gaps.
                 Try
                     ErrorHandle = CInt(docID)
-                    Dim mytitle As Object
-                    mytitle = dr("Title")
-
-                    Dim mytitle2 As Object = dr("Title")
-
-                    Dim mytitle3 As Object = dr("Title")
-                    Dim mytitle4 As Object = dr("Title")
-
                     ' NULL text columns become "" so that every record has all five keys.
                     record.Add("HTMLDOcumentID", HtmlDecode(CStr(IIf(dr("HTMLDOcumentID") Is DBNull.Value, -1, dr("HTMLDOcumentID")))))
                     record.Add("Title", HtmlDecode(CStr(IIf(dr("Title") Is DBNull.Value, "", dr("Title")))))
@@ -636,14 +628,12 @@ Public Class ProviderManager
     End Function
 
     Public Overrides Function GetDocument(documentID As Integer) As Dictionary(Of String, Object)
-        Dim doc As HTMLDocument
         Dim Results As Dictionary(Of String, Object)
         Dim cmd As DbCommand
         Dim parm As DbParameter
         Dim dr As IDataReader
 
         Try
-            doc = New HTMLDocument
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_DOCUMENT")
             parm = cmd.CreateParameter
             With parm
@@ -800,14 +790,12 @@ Public Class ProviderManager
     End Function
 
     Public Overrides Function GetFolder(folderID As Integer) As Dictionary(Of String, Object)
-        Dim f As DocumentFolder
         Dim Results As Dictionary(Of String, Object)
         Dim cmd As DbCommand
         Dim parm As DbParameter
         Dim dr As IDataReader
 
         Try
-            f = New DocumentFolder
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_FOLDER")
             parm = cmd.CreateParameter
             With parm
@@ -873,14 +861,6 @@ Public Class ProviderManager
                 ' row is skipped. col is not advanced, so the keys stay contiguous from "0".
                 Try
                     ErrorHandle = CInt(docID)
-                    Dim mytitle As Object
-                    mytitle = dr("Title")
-
-                    Dim mytitle2 As Object = dr("Title")
-
-                    Dim mytitle3 As Object = dr("Title")
-                    Dim mytitle4 As Object = dr("Title")
-
                     ' NULL text columns become "" so that every record has all five keys.
                     record.Add("HTMLDOcumentID", HtmlDecode(CStr(IIf(dr("HTMLDOcumentID") Is DBNull.Value, -1, dr("HTMLDOcumentID")))))
                     record.Add("Title", HtmlDecode(CStr(IIf(dr("Title") Is DBNull.Value, "", dr("Title")))))
