@@ -158,16 +158,16 @@ Public Class ProviderManager
                 .Add(parm)
             End With
             dr = Me.DB.ExecuteReader(cmd)
-            Dim col As Integer
-            col = 0
+            Dim rowNumber As Integer
+            rowNumber = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("HTMLDOcumentID", HtmlDecode(CStr(dr("HTMLDOcumentID"))))
                 record.Add("Title", HtmlDecode(CStr(dr("Title"))))
-                ' Results is keyed by String, so the Integer col becomes "0", "1" and so on, one
+                ' Results is keyed by String, so the Integer rowNumber becomes "0", "1" and so on, one
                 ' key per row in reader order. Callers look rows up by these strings.
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -226,13 +226,13 @@ Public Class ProviderManager
             ' A NULL in either column makes CStr throw.
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_ALL_DOCUMENTS")
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("HTMLDOcumentID", HtmlDecode(CStr(dr("HTMLDOcumentID"))))
                 record.Add("Title", HtmlDecode(CStr(dr("Title"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -512,12 +512,12 @@ Public Class ProviderManager
             Results = New Dictionary(Of String, Object)
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_DISTINCT_KEYWORDS")
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("KEYWORDS", HtmlDecode(CStr(dr("KEYWORDS"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -551,7 +551,7 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             docID = Nothing
             Do While dr.Read()
                 Dim ErrorHandle As Integer
@@ -561,7 +561,7 @@ Public Class ProviderManager
                 ' call with an exception instead of skipping the row.
                 docID = HtmlDecode(CStr(dr("HTMLDOcumentID")))
                 ' If a row's HTMLDOcumentID does not convert to an Integer, CInt throws and the
-                ' row is skipped. col is not advanced, so the keys stay "0", "1", "2" with no
+                ' row is skipped. rowNumber is not advanced, so the keys stay "0", "1", "2" with no
                 ' gaps.
                 Try
                     ErrorHandle = CInt(docID)
@@ -571,8 +571,8 @@ Public Class ProviderManager
                     record.Add("Summary", HtmlDecode(CStr(IIf(dr("Summary") Is DBNull.Value, "", dr("Summary")))))
                     record.Add("HTML", HtmlDecode(CStr(IIf(dr("HTML") Is DBNull.Value, "", dr("HTML")))))
                     record.Add("KEYWORDS", HtmlDecode(CStr(IIf(dr("KEYWORDS") Is DBNull.Value, "", dr("KEYWORDS")))))
-                    Results.Add(col, record)
-                    col = col + 1
+                    Results.Add(rowNumber, record)
+                    rowNumber = rowNumber + 1
                 Catch ex As Exception
                     Console.WriteLine("message")
                 End Try
@@ -607,14 +607,14 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 ' DocumentFolderID keeps the type the database returns; only the name is decoded.
                 record.Add("DocumentFolderID", dr("DocumentFolderID"))
                 record.Add("DocumentFolderName", HtmlDecode(CStr(dr("DocumentFolderName"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -729,14 +729,14 @@ Public Class ProviderManager
             Results = New Dictionary(Of String, Object)
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_DOCUMENTFOLDERS")
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 ' DocumentFolderID keeps the type the database returns; only the name is decoded.
                 record.Add("DocumentFolderID", dr("DocumentFolderID"))
                 record.Add("DocumentFolderName", HtmlDecode(CStr(dr("DocumentFolderName"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -767,7 +767,7 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("DocumentFolderID", dr("DocumentFolderID"))
@@ -775,8 +775,8 @@ Public Class ProviderManager
                 ' NumberOfChildren is turned into a string, so callers receive text such as "3",
                 ' not an Integer.
                 record.Add("NumberOfChildren", HtmlDecode(CStr(dr("NumberOfChildren"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -848,7 +848,7 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             docID = Nothing
             Do While dr.Read()
                 Dim ErrorHandle As Integer
@@ -858,7 +858,7 @@ Public Class ProviderManager
                 ' call with an exception instead of skipping the row.
                 docID = HtmlDecode(CStr(dr("HTMLDOcumentID")))
                 ' If a row's HTMLDOcumentID does not convert to an Integer, CInt throws and the
-                ' row is skipped. col is not advanced, so the keys stay contiguous from "0".
+                ' row is skipped. rowNumber is not advanced, so the keys stay contiguous from "0".
                 Try
                     ErrorHandle = CInt(docID)
                     ' NULL text columns become "" so that every record has all five keys.
@@ -867,8 +867,8 @@ Public Class ProviderManager
                     record.Add("Summary", HtmlDecode(CStr(IIf(dr("Summary") Is DBNull.Value, "", dr("Summary")))))
                     record.Add("HTML", HtmlDecode(CStr(IIf(dr("HTML") Is DBNull.Value, "", dr("HTML")))))
                     record.Add("KEYWORDS", HtmlDecode(CStr(IIf(dr("KEYWORDS") Is DBNull.Value, "", dr("KEYWORDS")))))
-                    Results.Add(col, record)
-                    col = col + 1
+                    Results.Add(rowNumber, record)
+                    rowNumber = rowNumber + 1
                 Catch ex As Exception
                     Console.WriteLine("message")
                 End Try
