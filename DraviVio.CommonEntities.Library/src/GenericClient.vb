@@ -181,24 +181,21 @@ Public MustInherit Class GenericClient
             Dim currentTime As DateTime = Now()
             Dim midnightToday As DateTime = Date.Today
             ' The cutoff follows NUM_OF_HOURS_TO_CACHE (03:00 with the defaults).
-            Dim averageFlushTime As Boolean = currentTime > midnightToday.AddHours(NumOfHoursToCache)
-            Dim MidNightExpiration As DateTime
+            Dim pastCutoff As Boolean = currentTime > midnightToday.AddHours(NumOfHoursToCache)
+            Dim expiration As DateTime
 
             ' After the cutoff the expiry is today's midnight plus the day count plus the hour
             ' count. With the defaults at 10:00, that is 03:00 two days later.
-            If averageFlushTime = True Then
-                Dim tomorrowMidnight As DateTime = Date.Today.AddDays(NumOfDaysToCache).AddHours(NumOfHoursToCache)
-
-                MidNightExpiration = tomorrowMidnight
+            If pastCutoff = True Then
+                expiration = Date.Today.AddDays(NumOfDaysToCache).AddHours(NumOfHoursToCache)
             Else
                 ' At or before the cutoff only the hours are added to today's midnight. With the
                 ' defaults at 01:30, that is 03:00 today.
-                Dim tomorrowMidnight As DateTime = Date.Today.AddHours(NumOfHoursToCache)
-                MidNightExpiration = tomorrowMidnight
+                expiration = Date.Today.AddHours(NumOfHoursToCache)
             End If
 
 
-            Return MidNightExpiration
+            Return expiration
 
         Catch ex As Exception
 
