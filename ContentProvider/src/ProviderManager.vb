@@ -1098,14 +1098,10 @@ Public Class ProviderManager
                 Next
 
 
-                Dim MultipleBundles As Boolean = True
-
-
-                ' MultipleBundles is always True, so each test reduces to Count > 0. The cart
-                ' is built from the first level that has items: bundles, then service plans,
-                ' then customizations. When all three are empty, sShoppingCart is left unset
-                ' but the response is still returned.
-                If MultipleBundles = (AllBundles.Count > 0) Then
+                ' The cart is built from the first level that has items: bundles, then service
+                ' plans, then customizations. When all three are empty, sShoppingCart is left
+                ' unset but the response is still returned.
+                If AllBundles.Count > 0 Then
                     results.sShoppingCart = New Library.ShoppingCart(New System.Collections.Generic.Dictionary(Of String, Library.Items))
 
 
@@ -1147,9 +1143,9 @@ Public Class ProviderManager
                     Next
 
                     'If we have a bundle in the shopping cart then we can't assume that only serviceplans are in it.
-                ElseIf MultipleBundles = (AllServicePlans.Count > 0) Then
+                ElseIf AllServicePlans.Count > 0 Then
                     results.sShoppingCart = New Library.ShoppingCart(AllServicePlans)
-                ElseIf MultipleBundles = (AllCustomizations.Count > 0) Then
+                ElseIf AllCustomizations.Count > 0 Then
                     results.sShoppingCart = New Library.ShoppingCart(AllCustomizations)
                 End If
             Else
