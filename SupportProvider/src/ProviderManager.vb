@@ -702,15 +702,9 @@ Public Class ProviderManager
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_All_FOLDERS")
             ds = DB.ExecuteDataSet(cmd)
             Using ds
-                Dim num As Integer
                 ' The first table of the result is returned, or Nothing when the call yields no
                 ' DataSet or no tables.
-                If ds Is Nothing OrElse ds.Tables.Count = 0 Then
-                    num = 0
-                Else
-                    num = 1
-                End If
-                If num <> 0 Then
+                If ds IsNot Nothing AndAlso ds.Tables.Count <> 0 Then
                     Return ds.Tables(0)
                 End If
             End Using
@@ -1042,15 +1036,9 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             ds = DB.ExecuteDataSet(cmd)
-            Dim num As Integer
-            If ds Is Nothing OrElse ds.Tables.Count = 0 Then
-                num = 0
-            Else
-                num = 1
-            End If
             ' With no table or no row, the function falls through and returns the default
             ' KeyValuePair, whose Key and Value are both Nothing.
-            If num <> 0 Then
+            If ds IsNot Nothing AndAlso ds.Tables.Count <> 0 Then
                 If ds.Tables(0).Rows.Count <> 0 Then
                     ' Column 0 is read as the name and column 1 as the bytes, and only the first
                     ' row is used. A row with other column types fails the cast.
