@@ -264,54 +264,54 @@ Public Class ProviderManager
         Dim dsDataSet As DataSet = Me.DB.ExecuteDataSet(Me.CMD)
         Me.CMD.Dispose()
         Dim colErrorMapping As System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord) = New System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord)(StringComparer.OrdinalIgnoreCase)
-        Dim dsError As DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord
+        Dim errorRecord As DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord
         ' NULL columns leave the record's field at its default value.
         For Each drRow As DataRow In dsDataSet.Tables(0).Rows
-            dsError = New DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord()
+            errorRecord = New DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord()
             If Not (drRow("ID") Is DBNull.Value) Then
                 If Not (drRow("ID") Is Nothing) Then
-                    dsError.DB_ID = drRow("ID")
+                    errorRecord.DB_ID = drRow("ID")
                 End If
             End If
             If Not drRow("DATA_SOURCE_NAME") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_NAME") Is Nothing) Then
-                    dsError.dataSourceName = drRow("DATA_SOURCE_NAME")
+                    errorRecord.dataSourceName = drRow("DATA_SOURCE_NAME")
                 End If
             End If
             If Not drRow("DATA_SOURCE_LOCATION") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_LOCATION") Is Nothing) Then
-                    dsError.dataSourceLocation = drRow("DATA_SOURCE_LOCATION")
+                    errorRecord.dataSourceLocation = drRow("DATA_SOURCE_LOCATION")
                 End If
             End If
             If Not drRow("DATA_SOURCE_ERROR_CODE") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_ERROR_CODE") Is Nothing) Then
-                    dsError.dataSourceErrorCode = drRow("DATA_SOURCE_ERROR_CODE")
+                    errorRecord.dataSourceErrorCode = drRow("DATA_SOURCE_ERROR_CODE")
                 End If
             End If
             If Not drRow("DATA_SOURCE_ERROR_MESSAGE") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_ERROR_MESSAGE") Is Nothing) Then
-                    dsError.dataSourceErrorMessage = drRow("DATA_SOURCE_ERROR_MESSAGE")
+                    errorRecord.dataSourceErrorMessage = drRow("DATA_SOURCE_ERROR_MESSAGE")
                 End If
             End If
             If Not drRow("CCOM_RELATED_ERROR_CODE") Is DBNull.Value Then
                 If Not (drRow("CCOM_RELATED_ERROR_CODE") Is Nothing) Then
-                    dsError.ccomRelatedErrorCode = drRow("CCOM_RELATED_ERROR_CODE")
+                    errorRecord.ccomRelatedErrorCode = drRow("CCOM_RELATED_ERROR_CODE")
                 End If
             End If
             If Not drRow("CCOM_DISPLAY_MESSAGE") Is DBNull.Value Then
                 If Not (drRow("CCOM_DISPLAY_MESSAGE") Is Nothing) Then
-                    dsError.ccomDisplayMessage = drRow("CCOM_DISPLAY_MESSAGE")
+                    errorRecord.ccomDisplayMessage = drRow("CCOM_DISPLAY_MESSAGE")
                 End If
             End If
             If Not drRow("CREATE_DATE") Is DBNull.Value Then
                 If Not (drRow("CREATE_DATE") Is Nothing) Then
-                    dsError.createDate = drRow("CREATE_DATE")
+                    errorRecord.createDate = drRow("CREATE_DATE")
                 End If
             End If
 
             ' A row with NULL name is keyed by code alone; a repeated name and code pair makes Add
             ' throw, leaving the old cache in place.
-            colErrorMapping.Add(dsError.dataSourceName & dsError.dataSourceErrorCode, dsError)
+            colErrorMapping.Add(errorRecord.dataSourceName & errorRecord.dataSourceErrorCode, errorRecord)
         Next
         ' Locking keeps other requests from seeing the key absent between Remove and Add; readers
         ' holding the old dictionary are unaffected because it is replaced, not changed.
