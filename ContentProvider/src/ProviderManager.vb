@@ -605,7 +605,7 @@ Public Class ProviderManager
     Private Sub SynchronizeContentStatus()
         Try
             Me.CMD = DB.GetStoredProcCommand("CONTENT.UPDATE_CONTENT_STATUS")
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -626,7 +626,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@CONTENTTEXT", DbType.String, ContentText)
                 .AddInParameter(Me.CMD, "@CONTENTName", DbType.String, ContentName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -649,7 +649,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@Caption", DbType.String, Caption)
                 .AddInParameter(Me.CMD, "@ImageName", DbType.String, ImageName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -676,7 +676,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension.ToLower())
                 .AddInParameter(Me.CMD, "@BinaryFileType", DbType.String, BinaryFileType)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -695,7 +695,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@VersionID", DbType.Int32, VersionID)
                 .AddInParameter(Me.CMD, "@ImageID", DbType.Int32, ImageID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -721,7 +721,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_CREATEBY_USERID", DbType.Int32, CreatedBy)
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_CREATEDATE", DbType.DateTime, CreateDate)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             ' Runs after the insert so that content status is recomputed from the schedule
             ' just saved. It replaces Me.CMD with its own command and disposes it.
             SynchronizeContentStatus()
@@ -812,7 +812,7 @@ Public Class ProviderManager
 
                 .AddInParameter(Me.CMD, "@CONTENTID", DbType.Int32, contentID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1039,28 +1039,28 @@ Public Class ProviderManager
                 Next
 
                 'get customizations and choices
-                Dim CustomizationsDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
-                Dim ServicePlanDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
-                Dim BundlesDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim CustomizationChoices As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim PlanCustomizations As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim BundlePlans As New System.Collections.Generic.Dictionary(Of String, Library.Items)
 
-                Dim ChoicesDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim AllCustomizations As New System.Collections.Generic.Dictionary(Of String, Library.Items)
                 Dim AllServicePlans As New System.Collections.Generic.Dictionary(Of String, Library.Items)
-                Dim ParentDictionary As New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                Dim AllBundles As New System.Collections.Generic.Dictionary(Of String, Library.Items)
 
                 Dim k As DataRow
-                ' ChoicesDictionary is keyed by customization ID and holds Customization items
-                ' whose sub-items are choices. CustomizationsDictionary holds only the choices
+                ' AllCustomizations is keyed by customization ID and holds Customization items
+                ' whose sub-items are choices. CustomizationChoices holds only the choices
                 ' of the current customization and is recreated on each pass, so no two items
                 ' share one. Dictionary.Add throws ArgumentException on a repeated ID at
                 ' either level.
                 For Each k In ds.Tables("CUSTOMIZATIONS").Rows
-                    CustomizationsDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                    CustomizationChoices = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     For Each l As DataRow In ds.Tables("CHOICES").Rows
                         If l("CUSTOMIZATION_TABLE_ID") = k("CUSTOMIZATION_TABLE_ID") Then
-                            CustomizationsDictionary.Add(l("ID"), New Library.Items(l("ID"), l("DESCRIPTION"), Library.Enumerations.GwyItemType.Choice, 0, Nothing, Nothing, "GWY"))
+                            CustomizationChoices.Add(l("ID"), New Library.Items(l("ID"), l("DESCRIPTION"), Library.Enumerations.GwyItemType.Choice, 0, Nothing, Nothing, "GWY"))
                         End If
                     Next
-                    ChoicesDictionary.Add(k("ID"), New Library.Items(k("ID"), k("DESCRIPTION"), Library.Enumerations.GwyItemType.Customization, 0, Nothing, CustomizationsDictionary, "GWY"))
+                    AllCustomizations.Add(k("ID"), New Library.Items(k("ID"), k("DESCRIPTION"), Library.Enumerations.GwyItemType.Customization, 0, Nothing, CustomizationChoices, "GWY"))
                 Next
                 Dim h As DataRow
                 ' Attaches customizations to service plans through SP_TABLE_ID. The
@@ -1068,16 +1068,16 @@ Public Class ProviderManager
                 ' customization ID appears under two plans, both resolve to the first row's
                 ' SP_TABLE_ID. AllServicePlans collects every service plan, keyed by plan ID.
                 For Each h In ds.Tables("SERVICEPLANS").Rows
-                    ServicePlanDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                    PlanCustomizations = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     Dim tID As Integer
-                    For Each f As Library.Items In ChoicesDictionary.Values
+                    For Each f As Library.Items In AllCustomizations.Values
                         tID = GetTableID(ds.Tables("CUSTOMIZATIONS"), f.ID, "SP_TABLE_ID")
                         If tID = h("TABLE_ID") Then
-                            ServicePlanDictionary.Add(f.ID, New Library.Items(f.ID, f.Description, f.Type, 0, Nothing, f.SubItems, "GWY"))
+                            PlanCustomizations.Add(f.ID, New Library.Items(f.ID, f.Description, f.Type, 0, Nothing, f.SubItems, "GWY"))
                         End If
 
                     Next
-                    AllServicePlans.Add(h("ID"), New Library.Items(h("ID"), h("DESCRIPTION"), Library.Enumerations.GwyItemType.ServicePlan, 0, Nothing, ServicePlanDictionary, "GWY"))
+                    AllServicePlans.Add(h("ID"), New Library.Items(h("ID"), h("DESCRIPTION"), Library.Enumerations.GwyItemType.ServicePlan, 0, Nothing, PlanCustomizations, "GWY"))
                 Next
 
                 Dim i As DataRow
@@ -1085,31 +1085,27 @@ Public Class ProviderManager
                 ' the step above. A plan with a null BUNDLE_TABLE_ID reads as 0 and joins no
                 ' bundle whose key is nonzero.
                 For Each i In ds.Tables("BUNDLES").Rows
-                    BundlesDictionary = New System.Collections.Generic.Dictionary(Of String, Library.Items)
+                    BundlePlans = New System.Collections.Generic.Dictionary(Of String, Library.Items)
                     Dim tID As Integer
 
                     For Each j As Library.Items In AllServicePlans.Values
                         tID = GetTableID(ds.Tables("SERVICEPLANS"), j.ID, "BUNDLE_TABLE_ID")
                         If tID = i("BUNDLE_TABLE_ID") Then
-                            BundlesDictionary.Add(j.ID, New Library.Items(j.ID, j.Description, j.Type, 0, Nothing, j.SubItems, "GWY"))
+                            BundlePlans.Add(j.ID, New Library.Items(j.ID, j.Description, j.Type, 0, Nothing, j.SubItems, "GWY"))
                         End If
                     Next
-                    ParentDictionary.Add(i("ID"), New Library.Items(i("ID"), i("DESCRIPTION"), Library.Enumerations.GwyItemType.Bundle, 0, Nothing, BundlesDictionary, "GWY"))
+                    AllBundles.Add(i("ID"), New Library.Items(i("ID"), i("DESCRIPTION"), Library.Enumerations.GwyItemType.Bundle, 0, Nothing, BundlePlans, "GWY"))
                 Next
 
 
-                Dim MultipleBundles As Boolean = True
-
-
-                ' MultipleBundles is always True, so each test reduces to Count > 0. The cart
-                ' is built from the first level that has items: bundles, then service plans,
-                ' then customizations. When all three are empty, sShoppingCart is left unset
-                ' but the response is still returned.
-                If MultipleBundles = (ParentDictionary.Count > 0) Then
+                ' The cart is built from the first level that has items: bundles, then service
+                ' plans, then customizations. When all three are empty, sShoppingCart is left
+                ' unset but the response is still returned.
+                If AllBundles.Count > 0 Then
                     results.sShoppingCart = New Library.ShoppingCart(New System.Collections.Generic.Dictionary(Of String, Library.Items))
 
 
-                    For Each SubBundle As Library.Items In ParentDictionary.Values
+                    For Each SubBundle As Library.Items In AllBundles.Values
                         'First we need to look for overlapping serviceplans
                         For Each primaryServicePlan As Library.Items In SubBundle.SubItems.Values
 
@@ -1139,7 +1135,7 @@ Public Class ProviderManager
 
 
                     'Next we need to add the bundles
-                    For Each SubBundle As Library.Items In ParentDictionary.Values
+                    For Each SubBundle As Library.Items In AllBundles.Values
                         ' Bundles are added after the standalone plans. Offers is keyed by
                         ' item ID, so Add throws if a bundle ID equals a plan ID already added
                         ' above.
@@ -1147,10 +1143,10 @@ Public Class ProviderManager
                     Next
 
                     'If we have a bundle in the shopping cart then we can't assume that only serviceplans are in it.
-                ElseIf MultipleBundles = (AllServicePlans.Count > 0) Then
+                ElseIf AllServicePlans.Count > 0 Then
                     results.sShoppingCart = New Library.ShoppingCart(AllServicePlans)
-                ElseIf MultipleBundles = (ChoicesDictionary.Count > 0) Then
-                    results.sShoppingCart = New Library.ShoppingCart(ChoicesDictionary)
+                ElseIf AllCustomizations.Count > 0 Then
+                    results.sShoppingCart = New Library.ShoppingCart(AllCustomizations)
                 End If
             Else
                 results = Nothing
@@ -1276,7 +1272,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@Thumbnail", DbType.Binary, Thumbnail)
                 .AddInParameter(Me.CMD, "@Caption", DbType.String, Caption)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1295,7 +1291,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@ImageName", DbType.String, ImageName)
                 .AddInParameter(Me.CMD, "@ImageData", DbType.Binary, ImageData)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1325,7 +1321,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension.ToLower())
                 .AddInParameter(Me.CMD, "@BinaryFileType", DbType.String, BinaryFileType)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1346,7 +1342,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension)
                 .AddInParameter(Me.CMD, "@BinaryFileData", DbType.Binary, BinaryFileData)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1368,7 +1364,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_STARTDATE", DbType.DateTime, StartDate)
                 .AddInParameter(Me.CMD, "@CONTENT_SCHEDULE_ENDDATE", DbType.DateTime, EndDate)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             ' Recomputes content status after the schedule change, as in AddSchedule.
             SynchronizeContentStatus()
             Return
@@ -1395,7 +1391,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@VersionName", DbType.String, VersionName)
                 .AddInParameter(Me.CMD, "@SearchResultDisplayable", DbType.Boolean, SearchResultDisplayable)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1445,7 +1441,7 @@ Public Class ProviderManager
 
                 .AddInParameter(Me.CMD, "@CONTENT_FTA", DbType.Int32, SOURCEFTACODE)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
 
         Catch ex As Exception
@@ -1466,7 +1462,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@ImageName", DbType.Int32, ImageName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1487,7 +1483,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@ImageName", DbType.String, ImageName)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1504,7 +1500,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@BinaryFileID", DbType.Int32, BinaryFileID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1522,7 +1518,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@BinaryFileName", DbType.String, BinaryFileName)
                 .AddInParameter(Me.CMD, "@BinaryFileExtension", DbType.String, BinaryFileExtension)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1540,7 +1536,7 @@ Public Class ProviderManager
                 .AddInParameter(Me.CMD, "@VersionID", DbType.Int32, VersionID)
                 .AddInParameter(Me.CMD, "@ImageID", DbType.Int32, ImageID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1558,7 +1554,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@ScheduleID", DbType.Int32, ScheduleID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             ' Status is recomputed after the delete, so it no longer counts the removed
             ' schedule.
             SynchronizeContentStatus()
@@ -1601,7 +1597,7 @@ Public Class ProviderManager
                 DB.AddInParameter(Me.CMD, "@SOURCE_FTA_CODE", DbType.Int32, SOURCEFTACODE)
             End If
 
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex
@@ -1618,7 +1614,7 @@ Public Class ProviderManager
             With DB
                 .AddInParameter(Me.CMD, "@VersionID", DbType.Int32, VersionID)
             End With
-            Dim R As Integer = DB.ExecuteNonQuery(Me.CMD)
+            DB.ExecuteNonQuery(Me.CMD)
             Return
         Catch ex As Exception
             Throw ex

@@ -73,7 +73,6 @@ Public Class ProviderManager
     ''' </summary>
     Private Sub AddNewError(ByVal DataSourceName As String, ByVal DataSourceLocation As String, ByVal DataSourceErrorCode As String, _
                             ByVal DataSourceErrorMessage As String, ByVal CCOMRelatedErrorCode As String, ByVal CCOMDisplayMessage As String)
-        Dim intResult As Integer
         Try
             Me.CMD =
                     Me.DB.GetStoredProcCommand("ADMIN.ADD_NEW_ERROR_RECORD_ON_DEMAND_FROM_DRAVIVIO")
@@ -134,7 +133,7 @@ Public Class ProviderManager
             End If
 
             ' The notification mail is sent only if the procedure call returns without throwing.
-            intResult = Me.DB.ExecuteNonQuery(Me.CMD)
+            Me.DB.ExecuteNonQuery(Me.CMD)
             SendEMail(System.Web.HttpContext.Current.Application("EXCEPTION_EMAIL_SENDER"), System.Web.HttpContext.Current.Application("EXCEPTION_MAIL_RECEIVER"), _
                 "A NEW EXCEPTION RECORD WAS ADDED FROM - " & System.Environment.MachineName().ToLower, "A NEW EXCEPTION RECORD WAS ADDED FROM - " & System.Environment.MachineName().ToLower & ".  Please find the table and update the site.example friendly display message. <br> " & _
                 "ERROR CODE: " & DataSourceErrorCode & "<BR> ERROR MESSAGE: " & DataSourceErrorMessage, True)
@@ -265,54 +264,54 @@ Public Class ProviderManager
         Dim dsDataSet As DataSet = Me.DB.ExecuteDataSet(Me.CMD)
         Me.CMD.Dispose()
         Dim colErrorMapping As System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord) = New System.Collections.Generic.Dictionary(Of String, DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord)(StringComparer.OrdinalIgnoreCase)
-        Dim dsError As DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord
+        Dim errorRecord As DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord
         ' NULL columns leave the record's field at its default value.
         For Each drRow As DataRow In dsDataSet.Tables(0).Rows
-            dsError = New DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord()
+            errorRecord = New DraviVio.CommonEntities.Library.ErrorCodes.ErrorMapRecord()
             If Not (drRow("ID") Is DBNull.Value) Then
                 If Not (drRow("ID") Is Nothing) Then
-                    dsError.DB_ID = drRow("ID")
+                    errorRecord.DB_ID = drRow("ID")
                 End If
             End If
             If Not drRow("DATA_SOURCE_NAME") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_NAME") Is Nothing) Then
-                    dsError.dataSourceName = drRow("DATA_SOURCE_NAME")
+                    errorRecord.dataSourceName = drRow("DATA_SOURCE_NAME")
                 End If
             End If
             If Not drRow("DATA_SOURCE_LOCATION") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_LOCATION") Is Nothing) Then
-                    dsError.dataSourceLocation = drRow("DATA_SOURCE_LOCATION")
+                    errorRecord.dataSourceLocation = drRow("DATA_SOURCE_LOCATION")
                 End If
             End If
             If Not drRow("DATA_SOURCE_ERROR_CODE") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_ERROR_CODE") Is Nothing) Then
-                    dsError.dataSourceErrorCode = drRow("DATA_SOURCE_ERROR_CODE")
+                    errorRecord.dataSourceErrorCode = drRow("DATA_SOURCE_ERROR_CODE")
                 End If
             End If
             If Not drRow("DATA_SOURCE_ERROR_MESSAGE") Is DBNull.Value Then
                 If Not (drRow("DATA_SOURCE_ERROR_MESSAGE") Is Nothing) Then
-                    dsError.dataSourceErrorMessage = drRow("DATA_SOURCE_ERROR_MESSAGE")
+                    errorRecord.dataSourceErrorMessage = drRow("DATA_SOURCE_ERROR_MESSAGE")
                 End If
             End If
             If Not drRow("CCOM_RELATED_ERROR_CODE") Is DBNull.Value Then
                 If Not (drRow("CCOM_RELATED_ERROR_CODE") Is Nothing) Then
-                    dsError.ccomRelatedErrorCode = drRow("CCOM_RELATED_ERROR_CODE")
+                    errorRecord.ccomRelatedErrorCode = drRow("CCOM_RELATED_ERROR_CODE")
                 End If
             End If
             If Not drRow("CCOM_DISPLAY_MESSAGE") Is DBNull.Value Then
                 If Not (drRow("CCOM_DISPLAY_MESSAGE") Is Nothing) Then
-                    dsError.ccomDisplayMessage = drRow("CCOM_DISPLAY_MESSAGE")
+                    errorRecord.ccomDisplayMessage = drRow("CCOM_DISPLAY_MESSAGE")
                 End If
             End If
             If Not drRow("CREATE_DATE") Is DBNull.Value Then
                 If Not (drRow("CREATE_DATE") Is Nothing) Then
-                    dsError.createDate = drRow("CREATE_DATE")
+                    errorRecord.createDate = drRow("CREATE_DATE")
                 End If
             End If
 
             ' A row with NULL name is keyed by code alone; a repeated name and code pair makes Add
             ' throw, leaving the old cache in place.
-            colErrorMapping.Add(dsError.dataSourceName & dsError.dataSourceErrorCode, dsError)
+            colErrorMapping.Add(errorRecord.dataSourceName & errorRecord.dataSourceErrorCode, errorRecord)
         Next
         ' Locking keeps other requests from seeing the key absent between Remove and Add; readers
         ' holding the old dictionary are unaffected because it is replaced, not changed.

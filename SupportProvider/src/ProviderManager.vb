@@ -158,16 +158,16 @@ Public Class ProviderManager
                 .Add(parm)
             End With
             dr = Me.DB.ExecuteReader(cmd)
-            Dim col As Integer
-            col = 0
+            Dim rowNumber As Integer
+            rowNumber = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("HTMLDOcumentID", HtmlDecode(CStr(dr("HTMLDOcumentID"))))
                 record.Add("Title", HtmlDecode(CStr(dr("Title"))))
-                ' Results is keyed by String, so the Integer col becomes "0", "1" and so on, one
+                ' Results is keyed by String, so the Integer rowNumber becomes "0", "1" and so on, one
                 ' key per row in reader order. Callers look rows up by these strings.
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -226,13 +226,13 @@ Public Class ProviderManager
             ' A NULL in either column makes CStr throw.
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_ALL_DOCUMENTS")
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("HTMLDOcumentID", HtmlDecode(CStr(dr("HTMLDOcumentID"))))
                 record.Add("Title", HtmlDecode(CStr(dr("Title"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -512,12 +512,12 @@ Public Class ProviderManager
             Results = New Dictionary(Of String, Object)
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_DISTINCT_KEYWORDS")
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("KEYWORDS", HtmlDecode(CStr(dr("KEYWORDS"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -551,7 +551,7 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             docID = Nothing
             Do While dr.Read()
                 Dim ErrorHandle As Integer
@@ -561,26 +561,18 @@ Public Class ProviderManager
                 ' call with an exception instead of skipping the row.
                 docID = HtmlDecode(CStr(dr("HTMLDOcumentID")))
                 ' If a row's HTMLDOcumentID does not convert to an Integer, CInt throws and the
-                ' row is skipped. col is not advanced, so the keys stay "0", "1", "2" with no
+                ' row is skipped. rowNumber is not advanced, so the keys stay "0", "1", "2" with no
                 ' gaps.
                 Try
                     ErrorHandle = CInt(docID)
-                    Dim mytitle As Object
-                    mytitle = dr("Title")
-
-                    Dim mytitle2 As Object = dr("Title")
-
-                    Dim mytitle3 As Object = dr("Title")
-                    Dim mytitle4 As Object = dr("Title")
-
                     ' NULL text columns become "" so that every record has all five keys.
                     record.Add("HTMLDOcumentID", HtmlDecode(CStr(IIf(dr("HTMLDOcumentID") Is DBNull.Value, -1, dr("HTMLDOcumentID")))))
                     record.Add("Title", HtmlDecode(CStr(IIf(dr("Title") Is DBNull.Value, "", dr("Title")))))
                     record.Add("Summary", HtmlDecode(CStr(IIf(dr("Summary") Is DBNull.Value, "", dr("Summary")))))
                     record.Add("HTML", HtmlDecode(CStr(IIf(dr("HTML") Is DBNull.Value, "", dr("HTML")))))
                     record.Add("KEYWORDS", HtmlDecode(CStr(IIf(dr("KEYWORDS") Is DBNull.Value, "", dr("KEYWORDS")))))
-                    Results.Add(col, record)
-                    col = col + 1
+                    Results.Add(rowNumber, record)
+                    rowNumber = rowNumber + 1
                 Catch ex As Exception
                     Console.WriteLine("message")
                 End Try
@@ -615,14 +607,14 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 ' DocumentFolderID keeps the type the database returns; only the name is decoded.
                 record.Add("DocumentFolderID", dr("DocumentFolderID"))
                 record.Add("DocumentFolderName", HtmlDecode(CStr(dr("DocumentFolderName"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -636,14 +628,12 @@ Public Class ProviderManager
     End Function
 
     Public Overrides Function GetDocument(documentID As Integer) As Dictionary(Of String, Object)
-        Dim doc As HTMLDocument
         Dim Results As Dictionary(Of String, Object)
         Dim cmd As DbCommand
         Dim parm As DbParameter
         Dim dr As IDataReader
 
         Try
-            doc = New HTMLDocument
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_DOCUMENT")
             parm = cmd.CreateParameter
             With parm
@@ -712,15 +702,9 @@ Public Class ProviderManager
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_All_FOLDERS")
             ds = DB.ExecuteDataSet(cmd)
             Using ds
-                Dim num As Integer
                 ' The first table of the result is returned, or Nothing when the call yields no
                 ' DataSet or no tables.
-                If ds Is Nothing OrElse ds.Tables.Count = 0 Then
-                    num = 0
-                Else
-                    num = 1
-                End If
-                If num <> 0 Then
+                If ds IsNot Nothing AndAlso ds.Tables.Count <> 0 Then
                     Return ds.Tables(0)
                 End If
             End Using
@@ -739,14 +723,14 @@ Public Class ProviderManager
             Results = New Dictionary(Of String, Object)
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_DOCUMENTFOLDERS")
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 ' DocumentFolderID keeps the type the database returns; only the name is decoded.
                 record.Add("DocumentFolderID", dr("DocumentFolderID"))
                 record.Add("DocumentFolderName", HtmlDecode(CStr(dr("DocumentFolderName"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -777,7 +761,7 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             Do While dr.Read()
                 Dim record As New Dictionary(Of String, Object)
                 record.Add("DocumentFolderID", dr("DocumentFolderID"))
@@ -785,8 +769,8 @@ Public Class ProviderManager
                 ' NumberOfChildren is turned into a string, so callers receive text such as "3",
                 ' not an Integer.
                 record.Add("NumberOfChildren", HtmlDecode(CStr(dr("NumberOfChildren"))))
-                Results.Add(col, record)
-                col = col + 1
+                Results.Add(rowNumber, record)
+                rowNumber = rowNumber + 1
             Loop
             dr.Close()
             Return Results
@@ -800,14 +784,12 @@ Public Class ProviderManager
     End Function
 
     Public Overrides Function GetFolder(folderID As Integer) As Dictionary(Of String, Object)
-        Dim f As DocumentFolder
         Dim Results As Dictionary(Of String, Object)
         Dim cmd As DbCommand
         Dim parm As DbParameter
         Dim dr As IDataReader
 
         Try
-            f = New DocumentFolder
             cmd = DB.GetStoredProcCommand("SUPPORT.GET_FOLDER")
             parm = cmd.CreateParameter
             With parm
@@ -860,7 +842,7 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             dr = DB.ExecuteReader(cmd)
-            Dim col As Integer = 0
+            Dim rowNumber As Integer = 0
             docID = Nothing
             Do While dr.Read()
                 Dim ErrorHandle As Integer
@@ -870,25 +852,17 @@ Public Class ProviderManager
                 ' call with an exception instead of skipping the row.
                 docID = HtmlDecode(CStr(dr("HTMLDOcumentID")))
                 ' If a row's HTMLDOcumentID does not convert to an Integer, CInt throws and the
-                ' row is skipped. col is not advanced, so the keys stay contiguous from "0".
+                ' row is skipped. rowNumber is not advanced, so the keys stay contiguous from "0".
                 Try
                     ErrorHandle = CInt(docID)
-                    Dim mytitle As Object
-                    mytitle = dr("Title")
-
-                    Dim mytitle2 As Object = dr("Title")
-
-                    Dim mytitle3 As Object = dr("Title")
-                    Dim mytitle4 As Object = dr("Title")
-
                     ' NULL text columns become "" so that every record has all five keys.
                     record.Add("HTMLDOcumentID", HtmlDecode(CStr(IIf(dr("HTMLDOcumentID") Is DBNull.Value, -1, dr("HTMLDOcumentID")))))
                     record.Add("Title", HtmlDecode(CStr(IIf(dr("Title") Is DBNull.Value, "", dr("Title")))))
                     record.Add("Summary", HtmlDecode(CStr(IIf(dr("Summary") Is DBNull.Value, "", dr("Summary")))))
                     record.Add("HTML", HtmlDecode(CStr(IIf(dr("HTML") Is DBNull.Value, "", dr("HTML")))))
                     record.Add("KEYWORDS", HtmlDecode(CStr(IIf(dr("KEYWORDS") Is DBNull.Value, "", dr("KEYWORDS")))))
-                    Results.Add(col, record)
-                    col = col + 1
+                    Results.Add(rowNumber, record)
+                    rowNumber = rowNumber + 1
                 Catch ex As Exception
                     Console.WriteLine("message")
                 End Try
@@ -1062,15 +1036,9 @@ Public Class ProviderManager
             End With
             cmd.Parameters.Add(parm)
             ds = DB.ExecuteDataSet(cmd)
-            Dim num As Integer
-            If ds Is Nothing OrElse ds.Tables.Count = 0 Then
-                num = 0
-            Else
-                num = 1
-            End If
             ' With no table or no row, the function falls through and returns the default
             ' KeyValuePair, whose Key and Value are both Nothing.
-            If num <> 0 Then
+            If ds IsNot Nothing AndAlso ds.Tables.Count <> 0 Then
                 If ds.Tables(0).Rows.Count <> 0 Then
                     ' Column 0 is read as the name and column 1 as the bytes, and only the first
                     ' row is used. A row with other column types fails the cast.
