@@ -1459,7 +1459,6 @@ Public Class BLAffliateCatalogManager
             End If
             Dim item As ISubCartItem = Nothing
             Dim cs As CartSelections
-            featureList.TryGetValue(itemID, item)
             If Not featureList.TryGetValue(itemID, item) Then
                 Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.NotificationNotApplicable)
             End If

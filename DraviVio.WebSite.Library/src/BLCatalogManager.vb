@@ -2666,7 +2666,6 @@ Public Class BLCatalogManager
 
             Dim sp As BLServicePlan = Nothing
 
-            featureList.TryGetValue(itemID, itemslist)
             If Not featureList.TryGetValue(itemID, itemslist) Then
                 Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.TvOptionsExceeded)
             End If
