@@ -2575,13 +2575,13 @@ Public Class BLCatalogManager
             If userSelections Is Nothing Then
                 userSelections = New Dictionary(Of String, CartSelections)
             End If
-            Dim itemslist As ISubCartItem
+            Dim item As ISubCartItem
             Dim selection As CartSelections
 
 
             Dim sp As BLServicePlan = Nothing
 
-            If Not featureList.TryGetValue(itemID, itemslist) Then
+            If Not featureList.TryGetValue(itemID, item) Then
                 Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.TvOptionsExceeded)
             End If
 
@@ -2591,13 +2591,13 @@ Public Class BLCatalogManager
                 If i.Type = Enumerations.ItemType.Bundle Then
                     For Each element As ISubCartItem In i.Children.Values
 
-                        If element.Category = itemslist.Category Then
+                        If element.Category = item.Category Then
                             sp = CType(element, BLServicePlan)
                             Exit For
                         End If
                     Next
                 Else
-                    If i.Category = itemslist.Category Then
+                    If i.Category = item.Category Then
                         sp = CType(i, BLServicePlan)
                         Exit For
                     End If
@@ -2660,13 +2660,13 @@ Public Class BLCatalogManager
             If userSelections Is Nothing Then
                 userSelections = New Dictionary(Of String, CartSelections)
             End If
-            Dim itemslist As ISubCartItem
+            Dim item As ISubCartItem
             Dim selection As CartSelections
 
 
             Dim sp As BLServicePlan = Nothing
 
-            If Not featureList.TryGetValue(itemID, itemslist) Then
+            If Not featureList.TryGetValue(itemID, item) Then
                 Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.TvOptionsExceeded)
             End If
 
@@ -2677,13 +2677,13 @@ Public Class BLCatalogManager
                 If i.Type = Enumerations.ItemType.Bundle Then
                     For Each element As ISubCartItem In i.Children.Values
 
-                        If element.Category = itemslist.Category Then
+                        If element.Category = item.Category Then
                             sp = CType(element, BLServicePlan)
                             Exit For
                         End If
                     Next
                 Else
-                    If i.Category = itemslist.Category Then
+                    If i.Category = item.Category Then
                         sp = CType(i, BLServicePlan)
                         Exit For
                     End If
@@ -2703,9 +2703,9 @@ Public Class BLCatalogManager
                 If objFeature Is Nothing Then
                     Return New Notification(Enumerations.NotificationAction.Add, "Item Not Found", Enumerations.NotificationCode.TvOptionsExceeded)
                 End If
-                selection.Category = itemslist.Category
-                selection.FeatureType = itemslist.FeatureType
-                _message = New Notification(Enumerations.NotificationAction.Add, itemslist.Name, Enumerations.NotificationCode.SelectedBundle)
+                selection.Category = item.Category
+                selection.FeatureType = item.FeatureType
+                _message = New Notification(Enumerations.NotificationAction.Add, item.Name, Enumerations.NotificationCode.SelectedBundle)
 
 
                 objFeature.Text = TextEntry
