@@ -1339,12 +1339,12 @@ Public Class BLCatalogManager
                                 ' inserted behind the DVR_MULTI / EQUIP_2 pair.
                                 If objFeatureTV.SelectedChoices.Contains("3" & BLCommon.GetKey(BLCommon.Receivers.HD, receivers)) Then
                                     objFeatureTV.SelectedChoices.RemoveAt(1)
-                                    objFeatureTV.SelectedChoices.Insert(0, CType(1, String) & BLCommon.GetKey(BLCommon.Receivers.DVR_MULTI, receivers))
-                                    objFeatureTV.SelectedChoices.Insert(1, CType(2, String) & BLCommon.GetKey(BLCommon.Receivers.EQUIP_2, receivers))
-                                    objFeatureTV.SelectedChoices.Insert(2, CType(3, String) & BLCommon.GetKey(BLCommon.Receivers.HD, receivers))
+                                    objFeatureTV.SelectedChoices.Insert(0, "1" & BLCommon.GetKey(BLCommon.Receivers.DVR_MULTI, receivers))
+                                    objFeatureTV.SelectedChoices.Insert(1, "2" & BLCommon.GetKey(BLCommon.Receivers.EQUIP_2, receivers))
+                                    objFeatureTV.SelectedChoices.Insert(2, "3" & BLCommon.GetKey(BLCommon.Receivers.HD, receivers))
                                 Else
-                                    objFeatureTV.SelectedChoices.Insert(0, CType(1, String) & BLCommon.GetKey(BLCommon.Receivers.DVR_MULTI, receivers))
-                                    objFeatureTV.SelectedChoices.Insert(1, CType(2, String) & BLCommon.GetKey(BLCommon.Receivers.EQUIP_2, receivers))
+                                    objFeatureTV.SelectedChoices.Insert(0, "1" & BLCommon.GetKey(BLCommon.Receivers.DVR_MULTI, receivers))
+                                    objFeatureTV.SelectedChoices.Insert(1, "2" & BLCommon.GetKey(BLCommon.Receivers.EQUIP_2, receivers))
 
                                 End If
                                 ' The EQUIP_2 key is returned so the caller also selects the
@@ -1370,17 +1370,17 @@ Public Class BLCatalogManager
                                 index = objFeatureTV.SelectedChoices.Count
                                 Select Case index
                                     Case 0, 1, 2
-                                        objFeatureTV.SelectedChoices.Insert(0, CType(1, String) & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, receivers))
-                                        objFeatureTV.SelectedChoices.Insert(1, CType(2, String) & BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, receivers))
+                                        objFeatureTV.SelectedChoices.Insert(0, "1" & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, receivers))
+                                        objFeatureTV.SelectedChoices.Insert(1, "2" & BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, receivers))
                                     Case Else
                                         If objFeatureTV.SelectedChoices.Contains("3" & BLCommon.GetKey(BLCommon.Receivers.HD_1, receivers)) Then
                                             objFeatureTV.SelectedChoices.RemoveAt(1)
-                                            objFeatureTV.SelectedChoices.Insert(0, CType(1, String) & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, receivers))
-                                            objFeatureTV.SelectedChoices.Insert(1, CType(2, String) & BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, receivers))
-                                            objFeatureTV.SelectedChoices.Insert(2, CType(3, String) & BLCommon.GetKey(BLCommon.Receivers.HD_1, receivers))
+                                            objFeatureTV.SelectedChoices.Insert(0, "1" & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, receivers))
+                                            objFeatureTV.SelectedChoices.Insert(1, "2" & BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, receivers))
+                                            objFeatureTV.SelectedChoices.Insert(2, "3" & BLCommon.GetKey(BLCommon.Receivers.HD_1, receivers))
                                         Else
-                                            objFeatureTV.SelectedChoices.Insert(0, CType(1, String) & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, receivers))
-                                            objFeatureTV.SelectedChoices.Insert(1, CType(2, String) & BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, receivers))
+                                            objFeatureTV.SelectedChoices.Insert(0, "1" & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, receivers))
+                                            objFeatureTV.SelectedChoices.Insert(1, "2" & BLCommon.GetKey(BLCommon.Receivers.HD_EQUIP_2, receivers))
 
                                         End If
                                 End Select
@@ -1707,13 +1707,13 @@ Public Class BLCatalogManager
                         ' If slots 1 and 2 hold a multi-room pair, the pair is broken up: slot
                         ' 1 takes the new choice and the partner in slot 2 is removed.
                         If selections.Count = 0 Then
-                            selections.Add(CType(1, String) & choiceID)
+                            selections.Add("1" & choiceID)
                         Else
                             If selections.Count > 1 AndAlso (selections(0) = "1" & BLCommon.GetKey(BLCommon.Receivers.DVR_MULTI, dict) Or selections(0) = "1" & BLCommon.GetKey(BLCommon.Receivers.HD_MULTI, dict)) Then
-                                selections(0) = CType(1, String) & choiceID
+                                selections(0) = "1" & choiceID
                                 selections.RemoveAt(1)
                             Else
-                                selections(0) = CType(1, String) & choiceID
+                                selections(0) = "1" & choiceID
                             End If
 
                         End If
@@ -1725,9 +1725,9 @@ Public Class BLCatalogManager
                             _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                             Return Nothing
                         ElseIf selections.Count = 1 Then
-                            selections.Add(CType(2, String) & choiceID)
+                            selections.Add("2" & choiceID)
                         Else
-                            selections(1) = CType(2, String) & choiceID
+                            selections(1) = "2" & choiceID
                         End If
 
                     Case BLCommon.Receivers.TV_3
@@ -1735,18 +1735,18 @@ Public Class BLCatalogManager
                         ' position 2 is overwritten. With fewer, nothing changes and the
                         ' notice says so. TV 4 appends with three and otherwise writes position 3.
                         If selections.Count = 2 Then
-                            selections.Add(CType(3, String) & choiceID)
+                            selections.Add("3" & choiceID)
                         ElseIf selections.Count > 2 Then
-                            selections(2) = CType(3, String) & choiceID
+                            selections(2) = "3" & choiceID
                         Else
                             _message.SetMessageResult(String.Empty, String.Empty, Enumerations.NotificationCode.TvOptionsExceeded, Enumerations.NotificationSeverity.IsError)
                             Return Nothing
                         End If
                     Case BLCommon.Receivers.TV_4
                         If selections.Count = 3 Then
-                            selections.Add(CType(4, String) & choiceID)
+                            selections.Add("4" & choiceID)
                         Else
-                            selections(3) = (CType(4, String) & choiceID)
+                            selections(3) = ("4" & choiceID)
                         End If
                 End Select
             End If
@@ -1766,11 +1766,11 @@ Public Class BLCatalogManager
                     If temp = BLCommon.GetKey(BLCommon.Receivers.RECEIVER, dict) Then
                         Dim _temp As String = BLCommon.GetKey(BLCommon.Receivers.INCLUDED, dict)
                         objTVFeature.SelectedChoices.Add(_temp)
-                        _tvRemoved.Add(CType(1, String) & _temp)
+                        _tvRemoved.Add("1" & _temp)
                         UpdateTVOptions = _temp
                     Else
                         objTVFeature.SelectedChoices.Add(Right(selections(0), selections(0).Length - 1))
-                        _tvRemoved.Add(CType(1, String) & Right(selections(0), selections(0).Length - 1))
+                        _tvRemoved.Add("1" & Right(selections(0), selections(0).Length - 1))
                     End If
                 End If
             End If
@@ -1795,11 +1795,11 @@ Public Class BLCatalogManager
                     If temp = BLCommon.GetKey(BLCommon.Receivers.INCLUDED, dict) Then
                         Dim _temp As String = BLCommon.GetKey(BLCommon.Receivers.RECEIVER, dict)
                         objTVFeature.SelectedChoices.Add(_temp)
-                        _tvRemoved.Add(CType(2, String) & _temp)
+                        _tvRemoved.Add("2" & _temp)
                         UpdateTVOptions = _temp
                     Else
                         objTVFeature.SelectedChoices.Add(temp)
-                        _tvRemoved.Add(CType(2, String) & temp)
+                        _tvRemoved.Add("2" & temp)
                     End If
                 End If
             End If
@@ -1810,7 +1810,7 @@ Public Class BLCatalogManager
                 objTVFeature.SelectedChoices.Clear()
                 If selections.Count > 2 Then
                     objTVFeature.SelectedChoices.Add(Right(selections(2), selections(2).Length - 1))
-                    _tvRemoved.Add(CType(3, String) & Right(selections(2), selections(2).Length - 1))
+                    _tvRemoved.Add("3" & Right(selections(2), selections(2).Length - 1))
                 End If
             End If
 
@@ -1820,7 +1820,7 @@ Public Class BLCatalogManager
                 objTVFeature.SelectedChoices.Clear()
                 If selections.Count > 3 Then
                     objTVFeature.SelectedChoices.Add(Right(selections(3), selections(3).Length - 1))
-                    _tvRemoved.Add(CType(4, String) & Right(selections(3), selections(3).Length - 1))
+                    _tvRemoved.Add("4" & Right(selections(3), selections(3).Length - 1))
                 End If
             End If
 
