@@ -63,7 +63,6 @@ Partial Public Class ProviderManager
     End Function
 
     Private Shared Sub FormatWELRAVIOCommonResponse(pobjResponse As DraviVio.CommonEntities.Library.ProviderResults, pstrCode As String, pstrText As String)
-        Dim objWELRAVIOResponse As New EntityWELRAVIOServices.WELRAVIOCommonResponse
         Dim objErrorMapping As New ErrorMappingProvider.ProviderManager
         Try
 
