@@ -184,10 +184,7 @@ Partial Public Class ProviderManager
     End Function
 
     Public Function GetMultipleContent(contentparams As [String]) As DataTable
-        Dim mProcName As String = Nothing
         Dim contentCmd As System.Data.Common.DbCommand = Nothing
-        mProcName &= ""
-        Dim procNameLen As Integer = mProcName.Length
         Try
             Dim contentDb As Database = DatabaseFactory.CreateDatabase("Rennotor.Website.WS.CommerceEngineConnectionString")
             contentCmd = contentDb.GetStoredProcCommand("CONTENT.GetMultipleContent")
