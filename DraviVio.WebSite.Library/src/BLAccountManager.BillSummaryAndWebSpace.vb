@@ -145,7 +145,6 @@ Partial Public Class BLAccountManager
                         ProviderEBSServices = Activator.GetObject(GetType(IEBSServicesProvider), System.Web.HttpContext.Current.Application("RemoteURL_EBSServicesProvider"))
                         Dim strACNo As String
                         Dim str3ACNo As String
-                        Dim strActNo As String
                         Dim _lstnewaccount As New List(Of IAccount.IBill)
 
                         For Each item As BLAccount.BillSummary In _lstIBills
@@ -156,7 +155,6 @@ Partial Public Class BLAccountManager
                             ' "123456789" is sent.
                             str3ACNo = Left(item.AccountNumber, 3)
                             strACNo = item.AccountNumber.Substring(3, 9)
-                            strActNo = item.AccountNumber
 
                             Select Case str3ACNo
                                 Case "100"
