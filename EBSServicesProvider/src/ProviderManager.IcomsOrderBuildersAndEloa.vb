@@ -21,7 +21,6 @@ Partial Public Class ProviderManager
     ''' messages are built only when present, so either can stay Nothing.
     ''' </summary>
     Private Function BuildResult(ByVal lResult As WSICOMS_Order.Result) As EntityEBSServices.Result
-        Dim lResultExceptionInfo As WSICOMS_Order.ResultExceptionInfo
         Dim _Result As New EntityEBSServices.Result
 
         Try
@@ -219,7 +218,6 @@ Partial Public Class ProviderManager
     ''' before any check.
     ''' </summary>
     Private Function GetResultObj(ByVal objTempResponse As WS_Location.GetLocationByPhoneResponse) As EntityEBSServices.Result
-        Dim iCSGStatusMessage As Integer
         Dim iCSGStatusMessageUpper As Integer
         Dim objTempResult As EntityEBSServices.Result
         Dim objTempResultExceptionInfo As EntityEBSServices.ResultExceptionInfo
@@ -274,7 +272,6 @@ Partial Public Class ProviderManager
     ''' is read before any check.
     ''' </summary>
     Private Function GetResultObj(ByVal objTempResponse As WSGetServiceability.GetServiceabilityResponse) As EntityEBSServices.Result
-        Dim iCSGStatusMessage As Integer
         Dim iCSGStatusMessageUpper As Integer
         Dim objTempResult As EntityEBSServices.Result
         Dim objTempResultExceptionInfo As EntityEBSServices.ResultExceptionInfo
@@ -326,7 +323,6 @@ Partial Public Class ProviderManager
     ''' because it is read before any check.
     ''' </summary>
     Private Function GetCustomerOrderCriteriaResultObj(ByVal objTempResponse As WS_CustomerOrderCriteria.GetCustomerOrderCriteriaResponse) As EntityEBSServices.Result
-        Dim iCSGStatusMessage As Integer
         Dim iCSGStatusMessageUpper As Integer
         Dim objTempResult As EntityEBSServices.Result
         Dim objTempResultExceptionInfo As EntityEBSServices.ResultExceptionInfo
@@ -378,7 +374,6 @@ Partial Public Class ProviderManager
     ''' True, so callers must check that flag rather than wrap the call in a Try.
     ''' </summary>
     Public Overrides Function GetELOA(ByVal obj As IProviderParameters) As IProviderResults
-        Dim _Return As IProviderResults
         Dim lWS_PortalRequest_ELOA As New WS_ELOA.GetTPVRequest
         Dim lWS_PortalResponse_ELOA As New WS_ELOA.GetTPVResponse
         Dim lAppObj As HttpContext
@@ -484,7 +479,6 @@ Partial Public Class ProviderManager
     ''' info are kept.
     ''' </summary>
     Private Function GetResultObj_ELOA(ByVal objTempResponse As WS_ELOA.GetTPVResponse) As EntityEBSServices.Result
-        Dim iCSGStatusMessage As Integer
         Dim iCSGStatusMessageUpper As Integer
         Dim objTempResult As EntityEBSServices.Result
         Dim objTempResultExceptionInfo As EntityEBSServices.ResultExceptionInfo

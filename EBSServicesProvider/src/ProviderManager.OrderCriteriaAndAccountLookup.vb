@@ -102,7 +102,7 @@ Partial Public Class ProviderManager
             End If
             If Not response1 Is Nothing Then
                 If Not response1.House Is Nothing Then
-                    Dim i, j, k, l, m As Integer
+                    Dim i, j, k As Integer
                     ' ReDim without Preserve replaces this empty array. It is sized from the
                     ' source, for example 3 houses give upper bound 2, so ReDim(2) makes 3 slots.
                     results.House = New Library.EntityEBSServices.GetCustomerOrderCriteriaResponseHouse() {}
