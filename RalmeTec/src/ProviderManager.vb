@@ -160,11 +160,8 @@ If System.Web.HttpContext.Current.Application(_strNumOfComputers) Is Nothing The
         Dim searchObj As DraviVio.CommonEntities.Library.EntityWELRAVIOServices.OfferOrderTypeWELRAVIOOrder
 
 
-        Dim offerOrderTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELRAVIOServices.OfferOrderTypeWELRAVIOOrder)
-Dim customizationTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELRAVIOServices.CustomizationTypeOrder)
         Dim choices() As String    ' these are choice ids
         Dim choiceIDs As List(Of String)
-        Dim discountTypesList As List(Of DraviVio.CommonEntities.Library.EntityWELRAVIOServices.DiscountTypeOrder)
 
         Dim WELRAVIO_confirmations() As WSG2B.ConfirmationType = Nothing
         Dim WELRAVIO_offerOrders() As WSG2B.OfferOrderType = Nothing
