@@ -1210,7 +1210,7 @@ Public Class BLAffliateCatalogManager
                         Case Enumerations.GwyItemType.Bundle
                             If catalog.Bundles.ContainsKey(item.ID) Then
                                 AddItemToCart(catalog.Bundles(item.ID))
-                                Dim cstj As Dictionary(Of String, CartSelections) = GetCartItemsWithcategory()
+                                Dim userSelections As Dictionary(Of String, CartSelections) = GetCartItemsWithcategory()
                                 Dim cs As CartSelections
                                 ' Each choice saved with the removed item is restored as a
                                 ' Placeholder selection in its placeholder feature. Every
@@ -1220,24 +1220,24 @@ Public Class BLAffliateCatalogManager
                                 For Each i As Items In item.SubItems.Values
                                     cs.Category = featureList(i.ID).Category
                                     cs.FeatureType = Enumerations.FeatureType.Placeholder
-                                    cstj.Add(i.ID, cs)
+                                    userSelections.Add(i.ID, cs)
                                     Dim ph As BLFeature = DirectCast(catalog.Cart, BLShoppingCart).FindPlaceholder(i.ID)
                                     ph.SelectedChoices.Add(i.ID)
-                                    catalog.RefreshFeature(ph, False, True, cstj)
+                                    catalog.RefreshFeature(ph, False, True, userSelections)
                                 Next
                             End If
                         Case Enumerations.GwyItemType.ServicePlan
                             If catalog.ServicePlans.ContainsKey(item.ID) Then
                                 AddItemToCart(catalog.ServicePlans(item.ID))
-                                Dim cstj As Dictionary(Of String, CartSelections) = GetCartItemsWithcategory()
+                                Dim userSelections As Dictionary(Of String, CartSelections) = GetCartItemsWithcategory()
                                 Dim cs As CartSelections
                                 For Each i As Items In item.SubItems.Values
                                     cs.Category = featureList(i.ID).Category
                                     cs.FeatureType = Enumerations.FeatureType.Placeholder
-                                    cstj.Add(i.ID, cs)
+                                    userSelections.Add(i.ID, cs)
                                     Dim ph As BLFeature = DirectCast(catalog.Cart, BLShoppingCart).FindPlaceholder(i.ID)
                                     ph.SelectedChoices.Add(i.ID)
-                                    catalog.RefreshFeature(ph, False, True, cstj)
+                                    catalog.RefreshFeature(ph, False, True, userSelections)
                                 Next
                             End If
                         Case Enumerations.GwyItemType.Choice
