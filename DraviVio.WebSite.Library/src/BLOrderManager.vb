@@ -1252,19 +1252,17 @@ Public Class BLOrderManager
 
     Private Shared Function ConvertToActualOfferID(ByVal offerID As String) As String
         Dim ix As Integer = CommonElementKey.Offer
-        Dim ofx As String = offerID
         ' Strips as many leading characters as the Offer key has decimal digits. With a
         ' two-digit key, "12345" becomes "345". The same length is removed whatever prefix the
         ' ID actually carries.
-        Return ofx.Substring(ix.ToString.Length)
+        Return offerID.Substring(ix.ToString.Length)
     End Function
 
     Private Shared Function ConvertToActualChoiceID(ByVal id As String) As String
         Dim ix As Integer = CommonElementKey.Feature
-        Dim chix As String = id
         ' Strips the Feature key's decimal digits plus two more characters. With a two-digit
         ' key, a seven-character ID keeps its last three characters.
-        Return chix.Substring(ix.ToString.Length + 2)
+        Return id.Substring(ix.ToString.Length + 2)
     End Function
 
 #Region "EBS - ELOA related methods"
