@@ -63,7 +63,6 @@ Partial Public Class ProviderManager
     End Function
 
     Private Shared Sub FormatWELRAVIOCommonResponse(pobjResponse As DraviVio.CommonEntities.Library.ProviderResults, pstrCode As String, pstrText As String)
-        Dim objWELRAVIOResponse As New EntityWELRAVIOServices.WELRAVIOCommonResponse
         Dim objErrorMapping As New ErrorMappingProvider.ProviderManager
         Try
 
@@ -185,10 +184,7 @@ Partial Public Class ProviderManager
     End Function
 
     Public Function GetMultipleContent(contentparams As [String]) As DataTable
-        Dim mProcName As String = Nothing
         Dim contentCmd As System.Data.Common.DbCommand = Nothing
-        mProcName &= ""
-        Dim procNameLen As Integer = mProcName.Length
         Try
             Dim contentDb As Database = DatabaseFactory.CreateDatabase("Rennotor.Website.WS.CommerceEngineConnectionString")
             contentCmd = contentDb.GetStoredProcCommand("CONTENT.GetMultipleContent")
