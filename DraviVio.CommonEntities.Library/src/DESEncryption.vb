@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Security.Cryptography
 Public Class DESEncryption
     Public Shared IV As Byte()
-  Public Shared Function Encrypt(ByVal strData As String, ByVal key As Byte()) As Byte()
+  Public Shared Function Encrypt(ByVal strData As String, ByRef key As Byte()) As Byte()
     Dim DataStream As New MemoryStream
     Dim Data() As Byte
     Dim DESEncrypt As ICryptoTransform

@@ -13,6 +13,13 @@ Public Class EncryptionTests
     End Sub
 
     <Fact>
+    Public Sub DESWithNoKeyGivesBackTheKeyItMade()
+        Dim key As Byte() = Nothing
+        Dim data As Byte() = DESEncryption.Encrypt("123-45-6789", key)
+        Assert.Equal("123-45-6789", DESEncryption.Decrypt(data, key))
+    End Sub
+
+    <Fact>
     Public Sub TripleDESGivesBackTheTextWithTheSameKeyAndTheIVItMade()
         Dim key As Byte() = Guid.NewGuid().ToByteArray()
         Dim iv As Byte() = Nothing
