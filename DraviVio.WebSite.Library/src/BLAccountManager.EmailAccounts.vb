@@ -447,6 +447,7 @@ Partial Public Class BLAccountManager
                 If account Is Nothing OrElse account.Person Is Nothing OrElse account.Person.MSPackageInfo Is Nothing Then
                 Else
                     For Each msPackage As IAccount.IMember.IMemberServicePackageInfo In account.Person.MSPackageInfo
+                        If msPackage.emailsField Is Nothing Then Continue For
                         For Each MSEmailAddress As BLAccount.BLMember.BLMSEmailInfo In msPackage.emailsField
                             If MSEmailAddress.FullEmailAddressField = eMailID Then
                                 msPackage.emailsField.Remove(MSEmailAddress)

@@ -43,6 +43,7 @@ Partial Public Class BLAccountManager
                     If account.Person IsNot Nothing Then
                         If account.Person.MSPackageInfo IsNot Nothing Then
                             For Each pkg As IAccount.IMember.IMemberServicePackageInfo In account.Person.MSPackageInfo
+                                If pkg.emailsField Is Nothing Then Continue For
 
                                 Dim bDidThisRun1 As Boolean = False
 

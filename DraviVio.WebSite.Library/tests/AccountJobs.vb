@@ -122,6 +122,15 @@ Public Module AccountJobs
         Return String.Join("|", result)
     End Function
 
+    ''' <summary>Adds a mailbox; then, signed in anew (no mailbox list loaded), makes it primary and deletes it.</summary>
+    Public Function MailboxAfterSignIn(ByVal login As String, ByVal mailbox As String) As String
+        Dim am As AccountManager = AccountManager.Instance()
+        SignedIn(login, "1001004005000101")
+        am.AddEmailAccount(mailbox, "mail1", Account().Person.MSPackageInfo(0).provisioningIdField)
+        am.SignIn(login, "secret1") ' a fresh account, as in a new session
+        Return am.ChangePrimaryEmail(mailbox) & "," & am.DeleteEmailAccount(mailbox)
+    End Function
+
     ''' <summary>Localizes a visitor by address and by phone, and works with the addresses found.</summary>
     Public Function Locate(ByVal line1 As String, ByVal zip As String) As String
         Dim am As AccountManager = AccountManager.Instance()

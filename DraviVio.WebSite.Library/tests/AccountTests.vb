@@ -70,6 +70,11 @@ Public Class AccountTests
     End Sub
 
     <Fact>
+    Public Sub MailboxIsChangedAndDeletedBeforeTheListIsLoaded()
+        Assert.Equal("True,True", CStr(Site.Run("MailboxAfterSignIn", Unique("mary"), Unique("box") & "@mail.example")))
+    End Sub
+
+    <Fact>
     Public Sub VisitorIsLocatedByAddressAndByPhone()
         MariaDb.Scalar("INSERT INTO CONTENT.AREA VALUES (9062, 1, 'Springfield') ON DUPLICATE KEY UPDATE AREA_NAME = 'Springfield';" &
             "INSERT INTO CONTENT.ZIPCODE VALUES ('62701', 9062) ON DUPLICATE KEY UPDATE AREA_ID = 9062;")
