@@ -344,9 +344,11 @@ Partial Public Class BLAccountManager
 
                             BLMemberSecurityKey.SecurityKeys = New Generic.List(Of String)
 
-                            For indx2 = 0 To response.packageArray(indx).securityKeysArray.KeysArray.GetUpperBound(0)
-                                BLMemberSecurityKey.SecurityKeys.Add(response.packageArray(indx).securityKeysArray.KeysArray(indx2))
-                            Next
+                            If Not response.packageArray(indx).securityKeysArray Is Nothing AndAlso Not response.packageArray(indx).securityKeysArray.KeysArray Is Nothing Then
+                                For indx2 = 0 To response.packageArray(indx).securityKeysArray.KeysArray.GetUpperBound(0)
+                                    BLMemberSecurityKey.SecurityKeys.Add(response.packageArray(indx).securityKeysArray.KeysArray(indx2))
+                                Next
+                            End If
 
                             Dim bSecurityKey As Boolean = False
                             If account Is Nothing Then account = New BLAccount

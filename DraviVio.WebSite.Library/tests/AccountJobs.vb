@@ -86,6 +86,12 @@ Public Module AccountJobs
         Return String.Join("|", result)
     End Function
 
+    ''' <summary>Activates a security key of a member whose account has a second package without keys: the keys the account shows after it.</summary>
+    Public Function ActivateKeyOfTwoPackages(ByVal login As String) As String
+        SignedIn(login, "8155100010005678")
+        Return AccountManager.Instance().ActivateMSSecurityKey(Account().Person.MSPackageInfo(0).provisioningIdField) & " " & Keys()
+    End Function
+
     ''' <summary>Answers the secret question wrongly, then rightly.</summary>
     Public Function SecretAnswers(ByVal login As String) As String
         Dim am As AccountManager = AccountManager.Instance()

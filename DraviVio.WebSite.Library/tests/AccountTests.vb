@@ -64,6 +64,11 @@ Public Class AccountTests
     End Sub
 
     <Fact>
+    Public Sub SecurityKeyIsActivatedBesideAPackageWithoutKeys()
+        Assert.Equal("True HSD8155100010005678-K1", CStr(Site.Run("ActivateKeyOfTwoPackages", Unique("tom"))))
+    End Sub
+
+    <Fact>
     Public Sub MailboxesAndWebSpaceOfAMember()
         Dim login As String = Unique("john"), mailbox As String = Unique("box") & "@mail.example"
         Assert.Equal({"True,True,True", mailbox & "*", "True", "True,True," & login & ",True,True"}, Run("MailboxesAndWebSpace", login, mailbox))
