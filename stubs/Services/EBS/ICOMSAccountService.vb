@@ -8,8 +8,9 @@ Imports EBSServicesProvider.WSICOMS_CustomerAccount
 ''' Stand-in for the ICOMS billing account service (AccountService) that EBSServicesProvider
 ''' calls through its WSICOMS_CustomerAccount proxy for accounts and payments, with that proxy's
 ''' types, namespace and SOAP actions. A plain stand-in: ICOMS accounts of App_Data/ebs.xml by
-''' account and site, the PIN check, the current statement from the balance, and payments
-''' authorised unless the card or bank routing number does not check out or the card has expired.
+''' account and site with their lines of business, the PIN check, the current statement from the
+''' balance, and payments authorised unless the card or bank routing number does not check out or
+''' the card has expired.
 ''' </summary>
 Namespace EBS
 
@@ -49,7 +50,11 @@ Namespace EBS
             If a Is Nothing Then Return New GetAccountDetailsResponse With {.Result = NotFound(GetAccountDetailsRequest.AccountId)}
             Return New GetAccountDetailsResponse With {.Result = EBSData.NewResult(Of Result)(ResultReturnCode.Success, a.@Id),
                 .AccountInfo = New AccountDetailsResult With {.Source = DataSource.ICOMS, .Account = New AccountInfo With {.AccountId = a.@Id, .FirstName = a.@First, .LastName = a.@Last,
-                    .AddressLine1 = a.@Line1, .City = a.@City, .State = a.@State, .ZipCode = a.@Zip, .PrimaryPhone = a.@Phone, .SiteId = a.@Site}}}
+                    .AddressLine1 = a.@Line1, .City = a.@City, .State = a.@State, .ZipCode = a.@Zip, .PrimaryPhone = a.@Phone, .SiteId = a.@Site,
+                    .AccountDetails = a.<Lob>.Select(Function(l) New AccountDetailsLineOfBusiness With {.Type = CType([Enum].Parse(GetType(LineOfBusinessType), l.@Type), LineOfBusinessType),
+                        .Equipment = l.<Equipment>.Select(Function(e) New EquipmentDetail With {.Model = e.@Model, .SerialNumber = e.@Serial}).ToArray(),
+                        .Outlets = l.<Outlet>.Select(Function(o) New LineOfBusinessOutletEquipment With {.OutletNumber = o.@Number,
+                            .Services = o.<Service>.Select(Function(v) New OutletService With {.Code = v.@Code, .Rate = v.@Rate, .Status = v.@Status}).ToArray()}).ToArray()}).ToArray()}}}
         End Function
 
         <WebMethod(), SoapDocumentMethod(Ns & ":getCPNIVerificationIn", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Bare)>
