@@ -121,50 +121,56 @@ Partial Public Class ProviderManager
                         For idx_AccountDetails As Integer = 0 To Response.AccountInfo.Account.AccountDetails.GetUpperBound(0)
                             ret.AccountInfo.Account.AccountDetails(idx_AccountDetails) = New EntityEBSServices.AccountDetailsLineOfBusiness
                             ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment = New EntityEBSServices.EquipmentDetail() {}
-                            ' The target array is sized from the source's upper bound, so both
-                            ' keep the same element count and index order.
-                            Dim e(Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment.GetUpperBound(0)) As EntityEBSServices.EquipmentDetail
-                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment = e
-                            For idx_Equipment As Integer = 0 To Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment.GetUpperBound(0)
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment) = New EntityEBSServices.EquipmentDetail
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).ComponentCode = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).ComponentCode
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).MACAddress = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).MACAddress
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).Model = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).Model
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).SerialNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).SerialNumber
-                            Next
-                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets = New EntityEBSServices.LineOfBusinessOutletEquipment() {}
-                            Dim o(Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets.GetUpperBound(0)) As EntityEBSServices.LineOfBusinessOutletEquipment
-                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets = o
-                            For idx_Outlet As Integer = 0 To Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets.GetUpperBound(0)
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet) = New EntityEBSServices.LineOfBusinessOutletEquipment
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Address = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Address
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).DateInstalled = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).DateInstalled
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ItemNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ItemNumber
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LECFreeze = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LECFreeze
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPIC = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPIC
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPICFreeze = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPICFreeze
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OccurrenceType = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OccurrenceType
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OutletNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OutletNumber
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Ownership = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Ownership
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PIC = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PIC
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PICFreeze = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PICFreeze
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PortNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PortNumber
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).SerialNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).SerialNumber
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ServiceOccurrence = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ServiceOccurrence
-
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services = New EntityEBSServices.OutletService() {}
-                                Dim outlRet(Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services.GetUpperBound(0)) As EntityEBSServices.OutletService
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services = outlRet
-
-                                For idx_Services As Integer = 0 To Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services.GetUpperBound(0)
-                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services) = New EntityEBSServices.OutletService
-                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Code = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Code
-                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Rate = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Rate
-                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Status = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Status
+                            If Not (Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment Is Nothing) Then
+                                ' The target array is sized from the source's upper bound, so both
+                                ' keep the same element count and index order.
+                                Dim e(Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment.GetUpperBound(0)) As EntityEBSServices.EquipmentDetail
+                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment = e
+                                For idx_Equipment As Integer = 0 To Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment.GetUpperBound(0)
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment) = New EntityEBSServices.EquipmentDetail
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).ComponentCode = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).ComponentCode
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).MACAddress = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).MACAddress
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).Model = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).Model
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).SerialNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Equipment(idx_Equipment).SerialNumber
                                 Next
+                            End If
+                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets = New EntityEBSServices.LineOfBusinessOutletEquipment() {}
+                            If Not (Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets Is Nothing) Then
+                                Dim o(Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets.GetUpperBound(0)) As EntityEBSServices.LineOfBusinessOutletEquipment
+                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets = o
+                                For idx_Outlet As Integer = 0 To Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets.GetUpperBound(0)
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet) = New EntityEBSServices.LineOfBusinessOutletEquipment
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Address = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Address
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).DateInstalled = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).DateInstalled
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ItemNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ItemNumber
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LECFreeze = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LECFreeze
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPIC = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPIC
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPICFreeze = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).LPICFreeze
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OccurrenceType = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OccurrenceType
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OutletNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).OutletNumber
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Ownership = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Ownership
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PIC = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PIC
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PICFreeze = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PICFreeze
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PortNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).PortNumber
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).SerialNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).SerialNumber
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ServiceOccurrence = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).ServiceOccurrence
 
-                                ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).TelephoneNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).TelephoneNumber
-                            Next
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services = New EntityEBSServices.OutletService() {}
+                                    If Not (Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services Is Nothing) Then
+                                        Dim outlRet(Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services.GetUpperBound(0)) As EntityEBSServices.OutletService
+                                        ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services = outlRet
+
+                                        For idx_Services As Integer = 0 To Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services.GetUpperBound(0)
+                                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services) = New EntityEBSServices.OutletService
+                                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Code = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Code
+                                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Rate = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Rate
+                                            ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Status = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).Services(idx_Services).Status
+                                        Next
+                                    End If
+
+                                    ret.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).TelephoneNumber = Response.AccountInfo.Account.AccountDetails(idx_AccountDetails).Outlets(idx_Outlet).TelephoneNumber
+                                Next
+                            End If
 
                         Next
 

@@ -63,6 +63,18 @@ Public Class EBSServicesProviderTests
     End Sub
 
     <Fact>
+    Public Sub AccountDetails_LinesOfBusinessWithoutEquipmentOutletsOrServices()
+        Dim details As GetAccountDetailsResponse = Provider.GetAccountDetailsFromICOMS(New GetAccountDetailsRequest With {.IcomsHeaderInfo = Site100, .Criteria = New AccountCriteriaICOMS With {.Item = "100400500", .ItemElementName = ItemChoiceTypeICOMS.AccountId}})
+        Assert.False(details.Exception, details.ExceptionMessage)
+        Dim lines As AccountDetailsLineOfBusiness() = details.AccountInfo.Account.AccountDetails
+        Assert.Equal("M4005001", Assert.Single(lines(0).Equipment).SerialNumber)
+        Assert.Empty(lines(0).Outlets)
+        Assert.Empty(lines(1).Equipment)
+        Assert.Equal("HSD50", Assert.Single(Assert.Single(lines(1).Outlets).Services).Code)
+        Assert.Empty(Assert.Single(lines(2).Outlets).Services)
+    End Sub
+
+    <Fact>
     Public Sub Accounts_UnknownAccountOrSite_IsNotFound()
         Dim csg As GetAccountsResponseCSG = Provider.GetAccountsFromCSG(New GetAccountsRequestCSG(Nothing, AccountNumber("8000999")))
         Assert.True(csg.Exception)
