@@ -6,7 +6,8 @@ Imports System.Xml
 ''' MemberServicesProvider's OSSApiClient calls: getEncryptStringRequest (the auth string of
 ''' the account tools link) and OSSRequest method getLogin by accountNumber (the account's latest
 ''' login) or username, with the login's security question and answer from MemberData. The
-''' reply's elements carry the th: prefix the client reads them by, one per line.
+''' reply's elements carry the th: prefix the client reads them by, written one after another with
+''' no whitespace between them, as a server may send them.
 ''' </summary>
 Namespace MemberServices
 
@@ -64,7 +65,7 @@ Namespace MemberServices
             context.Response.ContentType = "text/xml"
             context.Response.Write("<soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body>" & vbLf & "<th:OSSResponse xmlns:th=""" & Ns & """>" & vbLf)
             For Each field As KeyValuePair(Of String, String) In reply
-                context.Response.Write("<th:" & field.Key & ">" & System.Security.SecurityElement.Escape(field.Value) & "</th:" & field.Key & ">" & vbLf)
+                context.Response.Write("<th:" & field.Key & ">" & System.Security.SecurityElement.Escape(field.Value) & "</th:" & field.Key & ">")
             Next
             context.Response.Write("</th:OSSResponse>" & vbLf & "</soap:Body></soap:Envelope>")
         End Sub
