@@ -205,6 +205,8 @@ Partial Public Class ProviderManager
                     ' copying them is reported through the general handler as 5004.
                     For Each objOrders As EntityWELRAVIOServices.OfferOrderTypeWELRAVIOScheduleInstall In objRequest.OfferOrder
                         objOrderOffers(intOrderCtr) = New WSG2B.OfferOrderInstallType
+                        strItems = Nothing
+                        eItems = Nothing
                         If objOrders.Items Is Nothing = False Then
                             ReDim strItems(objOrders.Items.Count - 1)
                             intItemCtr = 0

@@ -15,10 +15,10 @@ Public Class RalmeTecTests
         Return CType(RalmeTec.QueryOffers(New WELRAVIOQueryOffersRequest(New Address("1 Main St", "", "New York", "NY", zip), Nothing, affiliate)), WELRAVIOQueryOffersResponse)
     End Function
 
-    Private Shared Function SubmitOrder(ByVal offers As WELRAVIOQueryOffersResponse, ByVal offerID As String) As WELRAVIOSubmitOrderResponse
+    Private Shared Function SubmitOrder(ByVal offers As WELRAVIOQueryOffersResponse, ByVal ParamArray offerIDs As String()) As WELRAVIOSubmitOrderResponse
         Dim premium As New CustomizationTypeOrder(New SelectionTypeOrder(New List(Of String) From {"101"}), "1101")
-        Dim order As New OfferOrderTypeWELRAVIOOrder(New List(Of CustomizationTypeOrder) From {premium}, offerID)
-        Return CType(RalmeTec.SubmitOrder(New WELRAVIOSubmitOrderRequest(New List(Of OfferOrderTypeWELRAVIOOrder) From {order}, "Ann", "Lee", "2125550100", "2125550100",
+        Dim orders As List(Of OfferOrderTypeWELRAVIOOrder) = offerIDs.Select(Function(id) New OfferOrderTypeWELRAVIOOrder(New List(Of CustomizationTypeOrder) From {premium}, id)).ToList()
+        Return CType(RalmeTec.SubmitOrder(New WELRAVIOSubmitOrderRequest(orders, "Ann", "Lee", "2125550100", "2125550100",
             "ann@mail.example", "", Nothing, New Address("1 Main St", "", "New York", "NY", "10001"), "", offers.TrackingID, offers.MSOID, "1", 0, False, Nothing)), WELRAVIOSubmitOrderResponse)
     End Function
 
@@ -77,6 +77,17 @@ Public Class RalmeTecTests
         Assert.False(response.Exception, response.ExceptionMessage)
         Assert.Equal(window, response.InstallWindowConfirmation.Single().InstallWindowID)
         Assert.Contains("13:00", response.InstallWindowConfirmation.Single().FollowUpMessage)
+    End Sub
+
+    <Fact>
+    Public Sub AnOfferOrderWithNoInstallWindowIsNotBookedIntoTheWindowOfTheOneBefore()
+        Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("10001")
+        Dim confirmations As List(Of ConfirmationType) = SubmitOrder(offers, "100", "200").Confirmation
+        Dim withWindow As New OfferOrderTypeWELRAVIOScheduleInstall(New List(Of String) From {confirmations(0).InstallWindow(1).InstallWindowID}, New List(Of ItemsChoiceType) From {ItemsChoiceType.InstallWindowID}, "100", confirmations(0).OrderConfirmationID)
+        Dim withoutWindow As New OfferOrderTypeWELRAVIOScheduleInstall(Nothing, Nothing, "200", confirmations(1).OrderConfirmationID)
+        Dim response = CType(RalmeTec.ScheduleInstall(New WELRAVIOScheduleInstallRequest(New List(Of OfferOrderTypeWELRAVIOScheduleInstall) From {withWindow, withoutWindow}, offers.TrackingID, offers.MSOID, "1")), WELRAVIOScheduleInstallResponse)
+        Assert.True(response.Exception)
+        Assert.Contains("is not offered for order " & confirmations(1).OrderConfirmationID, response.ExceptionMessage)
     End Sub
 
     <Fact>
