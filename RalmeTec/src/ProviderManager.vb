@@ -204,6 +204,7 @@ If System.Web.HttpContext.Current.Application(_strNumOfComputers) Is Nothing The
                         WELRAVIO_offerOrders(OfferOrderCount).AffiliateLineID = searchObj.AffiliateLineID
                         WELRAVIO_offerOrders(OfferOrderCount).AffiliateOrderID = searchObj.AffiliateOrderID
 
+                        WELRAVIO_customizationOrders = Nothing
                         If searchObj.Customization IsNot Nothing Then
 				ReDim WELRAVIO_customizationOrders(searchObj.Customization.Count - 1)
 				CustomizationOrderCount = 0
