@@ -426,6 +426,8 @@ If System.Web.HttpContext.Current.Application(_strNumOfComputers) Is Nothing The
                             For Each iw As WSG2B.InstallWindowType In confirm.InstallWindow
                                 WELRAVIO_installWindows.Add(New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.InstallWindowType(iw.InstallWindowID, iw.Date, iw.StartTime, iw.EndTime))
                             Next
+                        Else
+                            WELRAVIO_installWindows = New List(Of DraviVio.CommonEntities.Library.EntityWELRAVIOServices.InstallWindowType)
                         End If
 
                         WELRAVIO_confirmationTypes.Add(New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.ConfirmationType _
