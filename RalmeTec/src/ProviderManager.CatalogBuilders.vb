@@ -336,30 +336,30 @@ Partial Public Class ProviderManager
 
             End If
 
-            If Not item.HardwarePrice.Description Is Nothing Then
+            If Not item.HardwarePrice Is Nothing AndAlso Not item.HardwarePrice.Description Is Nothing Then
 
                 objBundle.HWPriceDescription = item.HardwarePrice.Description
 
             End If
 
-            If Not item.DepositPrice.Description Is Nothing Then
+            If Not item.DepositPrice Is Nothing AndAlso Not item.DepositPrice.Description Is Nothing Then
 
                 objBundle.DepositPriceDescription = item.DepositPrice.Description
 
             End If
 
             objBundle.InstallPriceFrequency = ConvertPriceFrequency(item.InstallPrice.Frequency)
-            objBundle.HWPriceFrequency = ConvertPriceFrequency(item.HardwarePrice.Frequency)
-            objBundle.DepositPriceFrequency = ConvertPriceFrequency(item.DepositPrice.Frequency)
 
 
             If Not item.DepositPrice Is Nothing Then
                 objBundle.DepositPrice = Convert.ToDecimal(item.DepositPrice.Value)
+                objBundle.DepositPriceFrequency = ConvertPriceFrequency(item.DepositPrice.Frequency)
             End If
 
 
             If Not item.HardwarePrice Is Nothing Then
                 objBundle.HWPrice = Convert.ToDecimal(item.HardwarePrice.Value)
+                objBundle.HWPriceFrequency = ConvertPriceFrequency(item.HardwarePrice.Frequency)
             End If
 
             objBundle.MovesOffer = item.MovesOffer
@@ -508,13 +508,17 @@ Partial Public Class ProviderManager
             enumItemFrequencyPriceMR = _
                 ConvertPriceFrequency(item.InstallPrice.Frequency)
 
-            Decimal.TryParse(item.HardwarePrice.Value, decPrice)
-            enumItemFrequencyPriceHW = _
-                ConvertPriceFrequency(item.HardwarePrice.Frequency)
+            If Not item.HardwarePrice Is Nothing Then
+                Decimal.TryParse(item.HardwarePrice.Value, decPrice)
+                enumItemFrequencyPriceHW = _
+                    ConvertPriceFrequency(item.HardwarePrice.Frequency)
+            End If
 
-            Decimal.TryParse(item.DepositPrice.Value, decDepositFeePrice)
-            enumItemFrequencyPriceDeposit = _
-                ConvertPriceFrequency(item.DepositPrice.Frequency)
+            If Not item.DepositPrice Is Nothing Then
+                Decimal.TryParse(item.DepositPrice.Value, decDepositFeePrice)
+                enumItemFrequencyPriceDeposit = _
+                    ConvertPriceFrequency(item.DepositPrice.Frequency)
+            End If
 
             ' A LengthRate other than these four leaves the rate class at 0.
             If item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Days Then
@@ -549,10 +553,10 @@ Partial Public Class ProviderManager
                                 enumItemFrequencyPriceMR, _
                                 enumItemFrequencyPriceHW, _
                                 decPrice, _
-                                item.HardwarePrice.Description, _
+                                If(item.HardwarePrice Is Nothing, Nothing, item.HardwarePrice.Description), _
                                 enumItemFrequencyPriceDeposit, _
                                 decDepositFeePrice, _
-                                item.DepositPrice.Description, _
+                                If(item.DepositPrice Is Nothing, Nothing, item.DepositPrice.Description), _
                                 item.Version, item.Contract.EarlyTermFee, item.Contract.Value, _
                                 enumContractRateClass, objHWTypeList, objIncItemList, _
                                 objMktInfo, objCustomizationList, objPromoList, _

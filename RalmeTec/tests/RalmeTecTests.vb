@@ -5,7 +5,8 @@ Imports Xunit
 ''' <summary>
 ''' The offers-and-ordering provider (IRalmeTec) through the gateway's remoting URL, against the
 ''' ordering service's stand-in (offers by zip: 10001 gets all plans and the bundle, 10002 only the
-''' video plan and the bundle, other zips nothing) and ErrorMappingProvider's error mapping.
+''' video plan and the bundle, 10003 and 10004 a bundle of their own each, other zips nothing) and
+''' ErrorMappingProvider's error mapping.
 ''' </summary>
 Public Class RalmeTecTests
 
@@ -140,6 +141,14 @@ Public Class RalmeTecTests
         Assert.True(offers.ProductCatalog.ServicePlans.ContainsKey("100"))
         Assert.Empty(offers.ProductCatalog.Bundles)
         Assert.True(MailWith("does not exist in Bundle (400) for Affiliate (118700) with TrackingID (" & offers.TrackingID & ")"))
+    End Sub
+
+    <Fact>
+    Public Sub ABundleWithNoHardwareOrDepositPriceIsOfferedWithNone()
+        Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("10004")
+        Assert.False(offers.Exception, offers.ExceptionMessage)
+        Assert.Equal(19.99D, offers.ProductCatalog.ServicePlans("310").Price)
+        Assert.Equal(0D, offers.ProductCatalog.Bundles("420").HWPrice)
     End Sub
 
 End Class
