@@ -388,6 +388,7 @@ Partial Public Class ProviderManager
                 If objIncludedItemList.Count > 0 Then
 
                     objBundle.IncludedItems = objIncludedItemList
+                    objBundle.Features = objFeatureListBundle
 
                 End If
 

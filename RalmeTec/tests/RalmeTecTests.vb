@@ -151,4 +151,10 @@ Public Class RalmeTecTests
         Assert.Equal(0D, offers.ProductCatalog.Bundles("420").HWPrice)
     End Sub
 
+    <Fact>
+    Public Sub ABundlesIncludedItemsAreAmongItsFeatures()
+        Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("10003")
+        Assert.Equal("Whole home DVR", offers.ProductCatalog.Bundles("410").Features("99411").Name)
+    End Sub
+
 End Class
