@@ -82,16 +82,18 @@ Public Class OSSApiClient
 
                     If reader.NodeType = XmlNodeType.Element Then
                         ' Names are matched with their th: prefix; unlisted elements are skipped
-                        ' and fields not found keep their defaults.
+                        ' and fields not found keep their defaults. Each value is read with
+                        ' ReadString, which stops on the end tag, so the loop's Read then reaches
+                        ' the next element even with no whitespace between them.
                         Select Case reader.Name
                             Case "th:result"
                                 response.AuthString = reader.ReadString().Trim()
                             Case "th:returnCode"
-                                response.ReturnCode = reader.ReadElementContentAsInt()
+                                response.ReturnCode = XmlConvert.ToInt32(reader.ReadString())
                             Case "th:returnString"
                                 response.Status = reader.ReadString().Trim()
                             Case "th:roundTrip"
-                                response.RoundTrip = reader.ReadElementContentAsDecimal()
+                                response.RoundTrip = XmlConvert.ToDecimal(reader.ReadString())
                         End Select
                     End If
                 End While

@@ -154,4 +154,12 @@ Public Class MemberServicesProviderTests
         Assert.Equal({user, Question, "Rex"}, {byName.UserName, byName.SecretQuestion, byName.SecretAnswer})
         Assert.Equal("Sorry, we're unable to retrieve your username at this time.", DirectCast(Provider.GetLoginIDByUserName(New GetLoginRequest With {.AccountNumber = NewName()}), GetLoginResponse).DraviVio_Friendly_Messages)
     End Sub
+
+    <Fact>
+    Public Sub OSS_AuthStringRepliesKeepTheServicesStatusText()
+        Dim user As String = Register(CsgAccount)
+        Assert.Equal("SUCCESS", DirectCast(Provider.GetOSSAuthString(New GetEncryptStringRequest With {.AccountNumber = CsgAccount, .UserName = user}), GetEncryptStringResponse).Status)
+        Dim refused As GetEncryptStringResponse = DirectCast(Provider.GetOSSAuthString(New GetEncryptStringRequest With {.AccountNumber = IcomsAccount, .UserName = user}), GetEncryptStringResponse)
+        Assert.Equal("No login " & user & " on account " & IcomsAccount, refused.ExceptionMessage)
+    End Sub
 End Class
