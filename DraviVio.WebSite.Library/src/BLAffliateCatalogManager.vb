@@ -597,7 +597,7 @@ Public Class BLAffliateCatalogManager
                 ci = ht(item.ID)
                 ci.FeatureType = Enumerations.FeatureType.Feature
                 ht(item.ID) = ci
-                If s IsNot Nothing Then
+                If s IsNot Nothing AndAlso Not ht.ContainsKey(s) Then
                     ht.Add(s, ci)
                 End If
                 ' TV_NUMBERS itself is put into the snapshot once it holds a slot, so the

@@ -1026,9 +1026,10 @@ Public Class BLCatalogManager
 
 
                 ' A companion choice returned by UpdateSelectedChoices, such as EQUIP_2 with
-                ' DVR_MULTI, is selected with the same category and type. The plan is then
-                ' added again through AddItemToCart with these selections.
-                If Not UpdatedItemChoice Is Nothing Then
+                ' DVR_MULTI, is selected with the same category and type unless it is already
+                ' selected. The plan is then added again through AddItemToCart with these
+                ' selections.
+                If Not UpdatedItemChoice Is Nothing AndAlso Not userSelections.ContainsKey(UpdatedItemChoice) Then
                     userSelections.Add(UpdatedItemChoice, sel)
                 End If
 
@@ -1085,7 +1086,7 @@ Public Class BLCatalogManager
                 Dim sel As CartSelections = userSelections(item.ID)
                 sel.FeatureType = Enumerations.FeatureType.Option
                 userSelections(item.ID) = sel
-                If Not updatedItemChoice Is Nothing Then
+                If Not updatedItemChoice Is Nothing AndAlso Not userSelections.ContainsKey(updatedItemChoice) Then
                     userSelections.Add(updatedItemChoice, sel)
                 End If
             End If
@@ -1148,7 +1149,7 @@ Public Class BLCatalogManager
                 sel.FeatureType = Enumerations.FeatureType.Option
                 userSelections(item.ID) = sel
 
-                If Not updatedItemChoice Is Nothing Then
+                If Not updatedItemChoice Is Nothing AndAlso Not userSelections.ContainsKey(updatedItemChoice) Then
                     userSelections.Add(updatedItemChoice, sel)
                 End If
 

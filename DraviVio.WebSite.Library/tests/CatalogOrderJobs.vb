@@ -87,6 +87,29 @@ Public Module CatalogOrderJobs
         Return String.Join(",", notices.Skip(1))
     End Function
 
+    ''' <summary>The cart of the site (118700) or an affiliate after the receivers (comma-separated, each
+    ''' choice@parent TV or a choice without one) are chosen for plan 2500 at zip 62702, with the site's
+    ''' receiver map naming its TVs features and their choices.</summary>
+    Public Function AddReceivers(ByVal affiliate As Integer, ByVal receivers As String) As String
+        Dim app As System.Web.HttpApplicationState = System.Web.HttpContext.Current.Application, saved As Object = app("Receivers")
+        app("Receivers") = New Dictionary(Of String, BLCommon.Receivers) From {{"41501", BLCommon.Receivers.TV_NUMBERS}, {"41502", BLCommon.Receivers.TV_1}, {"41503", BLCommon.Receivers.TV_2},
+            {"499501", BLCommon.Receivers.INCLUDED}, {"499502", BLCommon.Receivers.DVR_MULTI}, {"499503", BLCommon.Receivers.EQUIP_2}, {"499504", BLCommon.Receivers.RECEIVER}}
+        Try
+            Locate("1 Main St", "62702", affiliate)
+            Dim notice As DraviVio.CommonEntities.Library.Common.Notify = Sub(n) Return
+            If affiliate = 118700 Then CatalogManager.Instance().GetCatalog() Else AffliateCatalogManager.Instance().GetCatalog()
+            If affiliate = 118700 Then CatalogManager.Instance().AddCartItem("2500", notice) Else AffliateCatalogManager.Instance().AddCartItem("2500", notice)
+            For Each receiver As String In receivers.Split(","c)
+                Dim choice() As String = (receiver & "@").Split("@"c)
+                Dim parent As String = If(choice(1) = "", Nothing, choice(1))
+                If affiliate = 118700 Then CatalogManager.Instance().AddSubCartItemWithParent(choice(0), parent, notice) Else AffliateCatalogManager.Instance().AddSubCartItemWithParent(choice(0), parent, notice)
+            Next
+            Return Cart(If(affiliate = 118700, CatalogManager.Instance().GetCatalog(), AffliateCatalogManager.Instance().GetCatalog()).Cart)
+        Finally
+            app("Receivers") = saved
+        End Try
+    End Function
+
     Public Function OptionPages() As String
         Locate("1 Main St", "62701", 118700)
         Dim cm As CatalogManager = CatalogManager.Instance()

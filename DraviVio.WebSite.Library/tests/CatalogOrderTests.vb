@@ -36,6 +36,18 @@ Public Class CatalogOrderTests
     End Sub
 
     <Fact>
+    Public Sub ReceiverWhoseCompanionIsSelectedIsAdded()
+        ' Plan 2500 (zip 62702): TV 1 takes the included receiver (499501) or a multi-room DVR (499502) with
+        ' its second room equipment (499503) on TV 2; a receiver (499504) on TV 1 is shown as the included one.
+        Dim tv1 As String = "2500+41501+499501+41502=44.99", dvr As String = "2500+41501+499502+41502+499503+41503=59.98"
+        Assert.Equal(tv1, Site.Run("AddReceivers", 118700, "499501"))
+        Assert.Equal(dvr, Site.Run("AddReceivers", 118700, "499502,499502"))
+        Assert.Equal(dvr, Site.Run("AddReceivers", 118700, "499502@41502,499502@41502"))
+        Assert.Equal(tv1, Site.Run("AddReceivers", 118700, "499501@41502,499504@41502"))
+        Assert.Equal(tv1, Site.Run("AddReceivers", 200100, "499501@41502,499504@41502"))
+    End Sub
+
+    <Fact>
     Public Sub OptionPagesGetTheirXml()
         Assert.Equal("<ChooseOptions><Option id=""100"" /><Option id=""200"" /><Option id=""300"" /></ChooseOptions>|<BuildYourOwn><Service id=""100"" /><Service id=""200"" /><Service id=""300"" /></BuildYourOwn>|100,200,300", Site.Run("OptionPages"))
     End Sub
