@@ -562,10 +562,9 @@ Public Class BLAffiliateOrderManager
 
                     'Load confirmNumber and Type into the order object
                     scheduleWinDict = New Dictionary(Of String, IAffiliateOrder.IAffiliateScheduleWindow)
+                    schedule = Nothing
 
-                    ' The schedule variable lives outside the loop. A confirmation with no install
-                    ' windows therefore reuses the schedule of the previous one, or Nothing if it
-                    ' is the first.
+                    ' A confirmation with no install windows gets no schedule (Nothing).
                     If Not confirm.InstallWindow Is Nothing Then
 
                         For Each installWin As InstallWindowType In confirm.InstallWindow

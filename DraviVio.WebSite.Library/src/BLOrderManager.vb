@@ -577,6 +577,7 @@ Public Class BLOrderManager
                     'We have now got scheduletype
                     'Now lets Populate SchduleWindow dictionary and create ScheduleType based on the 
                     appScheduleWindowDict = New Dictionary(Of String, IOrder.IScheduleWindow)
+                    appSchedule = Nothing
                     ' Dictionary.Add throws on a repeated window ID within one confirmation.
                     ' Each category can hold only one confirmation, so a second confirmation
                     ' with the same category makes oc.Add throw. Both surface as "Cannot build
