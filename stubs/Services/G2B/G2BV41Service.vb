@@ -49,7 +49,7 @@ Namespace G2B
             Return New Result With {.Code = code, .Value = value}
         End Function
 
-        ''' <summary>The offers the zip code gets (Nothing when it gets none), with the MSO's discounts and verification fields.</summary>
+        ''' <summary>The offers the zip code gets (Nothing when it gets none), with the MSO's discounts and verification fields; the area's MSO, when given, names the MSO.</summary>
         Private Shared Function OffersFor(ByVal zip As String) As MSOOffersResponseType
             Dim catalog As XElement = Data()
             Dim area As XElement = catalog.Elements(XName.Get("Area", Ns)).FirstOrDefault(Function(a) a.@Zip = zip)
@@ -57,6 +57,7 @@ Namespace G2B
             Dim all As MSOOffersResponseType = CType(CatalogReader.Deserialize(catalog.CreateReader()), MSOOffersResponseType)
             Dim ids As String() = area.@Offers.Split(" "c)
             all.Items = all.Items.Where(Function(o) ids.Contains(o.OfferID)).ToArray()
+            all.Name = If(area.@MSO, all.Name)
             Return all
         End Function
 
