@@ -263,8 +263,7 @@ Partial Public Class ProviderManager
                     ' No Valid WELRAVIO Response Received so Build our own response
                     If objWELRAVIOServicesResponse Is Nothing Then
                         ' Only the first MSO entry's result code is checked. When it is 0, or the
-                        ' array is empty, no response is built here and the method can reach its
-                        ' final Return with Nothing.
+                        ' array is empty, the response carries the no-result code (5001).
                         If (objQueryOffersResponse.MSOOffersResponse.Length > 0) Then
                             If objQueryOffersResponse.MSOOffersResponse(0).MSOOffersResult.Code <> 0 Then
                                 objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResponse()
@@ -274,6 +273,9 @@ Partial Public Class ProviderManager
                                 Return objWELRAVIOServicesResponse
                             End If
                         End If
+                        objWELRAVIOServicesResponse = New DraviVio.CommonEntities.Library.EntityWELRAVIOServices.WELRAVIOQueryOffersResponse
+                        FormatWELRAVIOCommonResponse(objWELRAVIOServicesResponse, Constant.EXCEPTION_NO_RESULT_QUERYOFFERS_CODE, "No Response Received from QueryOffers call")
+                        Return objWELRAVIOServicesResponse
                     End If
                     ' Modify SP and Bundles for generating Data when WELRAVIO4_1_DUMMY_DATA is enabled.
                     If (Not System.Web.HttpContext.Current.Application("G2BV41_DummyData") Is Nothing AndAlso System.Web.HttpContext.Current.Application("G2BV41_DummyData").Equals("T")) Then

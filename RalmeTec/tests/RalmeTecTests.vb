@@ -5,7 +5,8 @@ Imports Xunit
 ''' <summary>
 ''' The offers-and-ordering provider (IRalmeTec) through the gateway's remoting URL, against the
 ''' ordering service's stand-in (offers by zip: 10001 gets all plans and the bundle, 10002 only the
-''' video plan and the bundle, 10003 and 10004 a bundle of their own each, other zips nothing) and
+''' video plan and the bundle, 10003 and 10004 a bundle of their own each, 10005 only another MSO's
+''' offers, other zips nothing) and
 ''' ErrorMappingProvider's error mapping.
 ''' </summary>
 Public Class RalmeTecTests
@@ -155,6 +156,14 @@ Public Class RalmeTecTests
     Public Sub ABundlesIncludedItemsAreAmongItsFeatures()
         Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("10003")
         Assert.Equal("Whole home DVR", offers.ProductCatalog.Bundles("410").Features("99411").Name)
+    End Sub
+
+    <Fact>
+    Public Sub AnAddressServedOnlyByAnotherMsoGivesTheNoResultCode()
+        Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("10005")
+        Assert.NotNull(offers)
+        Assert.True(offers.Exception)
+        Assert.Equal("No Response Received from QueryOffers call", offers.ExceptionMessage)
     End Sub
 
 End Class
