@@ -521,15 +521,17 @@ Partial Public Class ProviderManager
                     ConvertPriceFrequency(item.DepositPrice.Frequency)
             End If
 
-            ' A LengthRate other than these four leaves the rate class at 0.
-            If item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Days Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Days
-            ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Months Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Months
-            ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Weeks Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Weeks
-            ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Years Then
-                enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Years
+            ' A LengthRate other than these four, or no contract, leaves the rate class at 0.
+            If Not item.Contract Is Nothing Then
+                If item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Days Then
+                    enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Days
+                ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Months Then
+                    enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Months
+                ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Weeks Then
+                    enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Weeks
+                ElseIf item.Contract.LengthRate = WSG2B.ContractLengthRateEnum.Years Then
+                    enumContractRateClass = EntityWELRAVIOServices.ContractLengthRateEnum.m_Years
+                End If
             End If
 
 
@@ -558,10 +560,10 @@ Partial Public Class ProviderManager
                                 enumItemFrequencyPriceDeposit, _
                                 decDepositFeePrice, _
                                 If(item.DepositPrice Is Nothing, Nothing, item.DepositPrice.Description), _
-                                item.Version, item.Contract.EarlyTermFee, item.Contract.Value, _
+                                item.Version, If(item.Contract Is Nothing, Nothing, item.Contract.EarlyTermFee), If(item.Contract Is Nothing, Nothing, item.Contract.Value), _
                                 enumContractRateClass, objHWTypeList, objIncItemList, _
                                 objMktInfo, objCustomizationList, objPromoList, _
-                                item.Contract.Description, item.TermsAndConditions, _
+                                If(item.Contract Is Nothing, Nothing, item.Contract.Description), item.TermsAndConditions, _
                                 item.MovesOffer)
 
             ' TryCast returns Nothing when the offer isn't the subtype that matches its

@@ -6,7 +6,7 @@ Imports Xunit
 ''' The offers-and-ordering provider (IRalmeTec) through the gateway's remoting URL, against the
 ''' ordering service's stand-in (offers by zip: 10001 gets all plans and the bundle, 10002 only the
 ''' video plan and the bundle, 10003 and 10004 a bundle of their own each, 10005 only another MSO's
-''' offers, other zips nothing) and
+''' offers, 10006 a plan without a contract, other zips nothing) and
 ''' ErrorMappingProvider's error mapping.
 ''' </summary>
 Public Class RalmeTecTests
@@ -164,6 +164,13 @@ Public Class RalmeTecTests
         Assert.NotNull(offers)
         Assert.True(offers.Exception)
         Assert.Equal("No Response Received from QueryOffers call", offers.ExceptionMessage)
+    End Sub
+
+    <Fact>
+    Public Sub APlanWithoutAContractIsInTheCatalog()
+        Dim offers As WELRAVIOQueryOffersResponse = QueryOffers("10006")
+        Assert.False(offers.Exception, offers.ExceptionMessage)
+        Assert.Equal(14.99D, offers.ProductCatalog.ServicePlans("320").Price)
     End Sub
 
 End Class
