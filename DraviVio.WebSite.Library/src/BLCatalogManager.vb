@@ -211,7 +211,7 @@ Public Class BLCatalogManager
                             Dim bnlLst = GetCatalogList("BUNDLE-SERVICEPLAN", bu.ID)
                             For Each sp As OWNERDATA In bnlLst.m_OWNERDATA
 
-                                If Not servicePlanList(sp.ID) Is Nothing Then
+                                If servicePlanList.ContainsKey(sp.ID) Then
                                     spList.Add(sp.ID, servicePlanList(sp.ID))
                                 End If
                             Next

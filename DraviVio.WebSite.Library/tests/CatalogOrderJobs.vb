@@ -35,6 +35,15 @@ Public Module CatalogOrderJobs
         Return String.Join("|", c.ServicePlans.Values.Concat(c.Bundles.Values).Select(Function(i) i.ID & " " & i.Name & ": " & String.Join(",", i.Children.Keys)))
     End Function
 
+    ''' <summary>The plans of the bundle in a national account's catalog, built from the content lists.</summary>
+    Public Function NationalBundle(ByVal bundle As String) As String
+        Locate("1 Main St", "62701", 118700)
+        Dim account As BLAccount = CType(AccountManager.Instance().GetAccount(), BLAccount)
+        account.UserType = Enumerations.UserType.NationalAccount
+        AccountManager.Instance().UpdateAccountObj(account)
+        Return String.Join(",", CatalogManager.Instance().GetCatalog().Bundles(bundle).Children.Keys)
+    End Function
+
     ''' <summary>The cart after each step of a visitor's editing.</summary>
     Public Function EditCart(ByVal street As String) As String
         Locate(street, "62701", 118700)

@@ -14,6 +14,14 @@ Public Class CatalogOrderTests
     End Sub
 
     <Fact>
+    Public Sub NationalCatalogLeavesOutABundlePlanNotInThePlanList()
+        Dim id As Integer = New Random().Next(500000, 600000)
+        MariaDb.Scalar("INSERT INTO CONTENT.OWNER VALUES (1, @p0, 'National', 'A bundle'), (2, @p1, 'Plan', 'A plan');" &
+                       "INSERT INTO CONTENT.BUNDLE_SERVICEPLAN VALUES (@p0, @p1), (@p0, @p2)", id, id + 1, id + 2)
+        Assert.Equal("2" & (id + 1), Site.Run("NationalBundle", "1" & id))
+    End Sub
+
+    <Fact>
     Public Sub CartIsEditedByTheRulesAndPersisted()
         Dim street As String = Guid.NewGuid.ToString("N").Substring(0, 8) & " Oak St"
         Dim steps() As String = CStr(Site.Run("EditCart", street)).Split("|"c)
