@@ -3162,9 +3162,10 @@ Public Class BLCatalogManager
 
                 For Each c As BLFeature In f.Children.Values
                     ' For each feature, only the first of its choices found in the rule
-                    ' defaults is selected.
+                    ' defaults is selected; one already selected is left as it is.
                     If listOfDefaultChoices.Contains(c.ID) Then
 
+                        If userSelections.ContainsKey(c.ID) Then Exit For
                         f.SelectedChoices.Add(c.ID)
                         selection.Category = c.Category
                         selection.FeatureType = Enumerations.FeatureType.Placeholder
