@@ -7,7 +7,8 @@ Imports System.Xml
 ''' the account tools link) and OSSRequest method getLogin by accountNumber (the account's latest
 ''' login) or username, with the login's security question and answer from MemberData. The
 ''' reply's elements carry the th: prefix the client reads them by, written one after another with
-''' no whitespace between them, as a server may send them.
+''' no whitespace between them, as a server may send them. With OSSAPI.USER set in Web.config, a
+''' request without that user's Basic credentials (OSSAPI.PASSWORD) gets a 401 challenge.
 ''' </summary>
 Namespace MemberServices
 
@@ -23,6 +24,12 @@ Namespace MemberServices
         End Property
 
         Public Sub ProcessRequest(ByVal context As HttpContext) Implements IHttpHandler.ProcessRequest
+            Dim user As String = Configuration.WebConfigurationManager.AppSettings("OSSAPI.USER")
+            If Not String.IsNullOrEmpty(user) AndAlso context.Request.Headers("Authorization") <> "Basic " & Convert.ToBase64String(Text.Encoding.UTF8.GetBytes(user & ":" & Configuration.WebConfigurationManager.AppSettings("OSSAPI.PASSWORD"))) Then
+                context.Response.StatusCode = 401
+                context.Response.AddHeader("WWW-Authenticate", "Basic realm=""OSSApi""")
+                Return
+            End If
             Dim started As Date = Date.Now
             Dim doc As New XmlDocument
             doc.Load(context.Request.InputStream)
