@@ -63,6 +63,7 @@ Public Class OSSApiClient
         httpRequest.ContentType = "text/xml;charset=""utf-8"""
         httpRequest.Accept = "text/xml"
         httpRequest.Method = "POST"
+        httpRequest.Credentials = Credentials
 
         httpRequest.Headers.Add("SOAPAction", "OSSRequest")
 
@@ -122,6 +123,7 @@ Public Class OSSApiClient
         httpRequest.ContentType = "text/xml;charset=""utf-8"""
         httpRequest.Accept = "text/xml"
         httpRequest.Method = "POST"
+        httpRequest.Credentials = Credentials
         ' The request header must be set so that the HttpWebRequest 
         ' knows to use the SOAP action supplied in the Web reference.
         httpRequest.Headers.Add("SOAPAction", "OSSRequest")
@@ -152,6 +154,7 @@ Public Class OSSApiClient
         httpRequest.ContentType = "text/xml;charset=""utf-8"""
         httpRequest.Accept = "text/xml"
         httpRequest.Method = "POST"
+        httpRequest.Credentials = Credentials
         ' The request header must be set so that the HttpWebRequest 
         ' knows to use the SOAP action supplied in the Web reference.
         httpRequest.Headers.Add("SOAPAction", "OSSRequest")
