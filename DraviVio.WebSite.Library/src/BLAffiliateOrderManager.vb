@@ -515,6 +515,7 @@ Public Class BLAffiliateOrderManager
 
                     'if cartItems are ServicePlan in WELRAVIO we will only get one confirm for one ScheduleType
                     'Determine schedule window for sp
+                    confirmCategory = Nothing
                     Select Case cartItemsCatg
                         ' Cable, HSD and Telephoney plans get the Television, Internet and Phone
                         ' schedule types; the bundle loop below reads the categories the same way.
@@ -546,9 +547,8 @@ Public Class BLAffiliateOrderManager
                             Next
 
                             ' With fewer than two of the three service kinds in the bundle, no
-                            ' branch matches. In that case confirmCategory keeps the previous
-                            ' confirmation's value, or zero on the first pass, because it is
-                            ' declared outside the loop.
+                            ' branch matches and confirmCategory stays zero, as reset for each
+                            ' confirmation; IdentifyConfirmations maps that to the bundle's.
                             If isInternetSelected = True And isTVSelected = True And isPhoneSelected = True Then
                                 confirmCategory = Enumerations.ScheduleType.All
                             ElseIf isInternetSelected = True And isTVSelected = True Then

@@ -533,6 +533,7 @@ Public Class BLOrderManager
 
                     'Based on schedules returned set the schedule type to allow for validation in schedule classes and also in operations performed 
                     'against the schedule type. 
+                    appScheduleType = Nothing
                     Select Case appCategory
                         Case CommonEntities.Library.Enumerations.Category.BasicCable
                             appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type1
@@ -542,7 +543,8 @@ Public Class BLOrderManager
                             appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type3
                         ' A bundle's schedule type comes from the categories of its service
                         ' plans: all three give Type7, basic and premium give Type4, basic and
-                        ' equipment give Type5, and premium and equipment give Type6.
+                        ' equipment give Type5, and premium and equipment give Type6. Any other
+                        ' keeps the default, which IdentifyConfirmations maps to NoAppointment.
                         Case Else
                             'let us check if this offer is a bundle or service plan
                             'create an object of the bundle

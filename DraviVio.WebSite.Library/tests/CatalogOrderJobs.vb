@@ -125,10 +125,10 @@ Public Module CatalogOrderJobs
         Return cm.GetChooseOptionsXml() & "|" & cm.GetBuildYourOwnXml() & "|" & String.Join(",", cm.GetShowPriceList())
     End Function
 
-    ''' <summary>Checkout of the items (comma-separated): the order, its install schedule, the
+    ''' <summary>Checkout of the items (comma-separated) at the zip: the order, its install schedules, the
     ''' confirmations, the confirmation mail and the third-party verification of the phone order.</summary>
-    Public Function Order(ByVal items As String, ByVal firstName As String, ByVal email As String) As String
-        Locate("1 Main St", "62701", 118700)
+    Public Function Order(ByVal items As String, ByVal firstName As String, ByVal email As String, ByVal zip As String) As String
+        Locate("1 Main St", zip, 118700)
         Customer(firstName, email)
         CatalogManager.Instance().GetCatalog()
         For Each item As String In items.Split(","c)
@@ -140,7 +140,7 @@ Public Module CatalogOrderJobs
         steps.Add(String.Join(",", om.GetOrderConfirmations().Select(Function(c) c.Key.ToString() & "=" & c.Value.Confirmation.Number)))
         Dim schedule1 As IOrder.ISchedule = Nothing, schedule2 As IOrder.ISchedule = Nothing
         om.GetSchedule(schedule1, schedule2)
-        steps.Add(schedule1.Type.ToString() & " " & schedule1.ScheduleWindow.Count)
+        steps.Add(schedule1.Type.ToString() & " " & schedule1.ScheduleWindow.Count & If(schedule2 Is Nothing, "", "," & schedule2.Type.ToString() & " " & schedule2.ScheduleWindow.Count))
         steps.Add(CStr(om.SubmitSchedules(schedule1.Type.ToString(), New List(Of String) From {schedule1.ScheduleWindow.Keys.First()}, Nothing, Nothing)))
         Dim appointments As Dictionary(Of Enumerations.ScheduleType, IOrder.IAppointment) = Nothing
         om.GetAppointments(appointments)
@@ -156,8 +156,8 @@ Public Module CatalogOrderJobs
     End Function
 
     ''' <summary>An affiliate's checkout of the items (comma-separated), as Order.</summary>
-    Public Function AffiliateOrder(ByVal items As String, ByVal affiliate As Integer, ByVal email As String) As String
-        Locate("1 Main St", "62701", affiliate)
+    Public Function AffiliateOrder(ByVal items As String, ByVal affiliate As Integer, ByVal email As String, ByVal zip As String) As String
+        Locate("1 Main St", zip, affiliate)
         Customer("Bob", email)
         Dim catalog As ICatalog = AffliateCatalogManager.Instance().GetCatalog()
         Dim steps As New List(Of String) From {String.Join(",", catalog.ServicePlans.Keys.Concat(catalog.Bundles.Keys))}

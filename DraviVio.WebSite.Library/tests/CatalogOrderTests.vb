@@ -63,7 +63,7 @@ Public Class CatalogOrderTests
     <Fact>
     Public Sub OrderIsSubmittedScheduledConfirmedAndMailed()
         Dim email As String = Guid.NewGuid.ToString("N").Substring(0, 8) & "@mail.example"
-        Dim steps() As String = CStr(Site.Run("Order", "1400", "Ann", email)).Split("|"c)
+        Dim steps() As String = CStr(Site.Run("Order", "1400", "Ann", email, "62701")).Split("|"c)
         Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
         Assert.Equal({"True", "Type7 6", "True", "Type7=" & tomorrow & " 08:00", "Triple Play", "True", "=0.00"}, steps.Take(1).Concat(steps.Skip(2)))
         Dim number As String = steps(1).Split("="c)(1)
@@ -75,7 +75,7 @@ Public Class CatalogOrderTests
 
     <Fact>
     Public Sub PlanOrderedAloneIsScheduledByItsCategory()
-        Dim steps() As String = CStr(Site.Run("Order", "2200", "Ann", "plan@mail.example")).Split("|"c)
+        Dim steps() As String = CStr(Site.Run("Order", "2200", "Ann", "plan@mail.example", "62701")).Split("|"c)
         Assert.StartsWith(Category.HSD.ToString() & "=", steps(1))
         Assert.Equal("Internet=" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 08:00", steps(4))
     End Sub
@@ -83,22 +83,32 @@ Public Class CatalogOrderTests
     <Fact>
     Public Sub TvAndInternetOrderedTogetherAreScheduledInTheWindowsBothOffer()
         ' Their confirmations share one schedule (Type4): the install windows both plans are offered.
-        Dim steps() As String = CStr(Site.Run("Order", "2100,2200", "Ann", "tvnet@mail.example")).Split("|"c)
+        Dim steps() As String = CStr(Site.Run("Order", "2100,2200", "Ann", "tvnet@mail.example", "62701")).Split("|"c)
         Dim both As String = ScheduleType.Type4.ToString()
         Assert.Equal({both & " 6", "True", both & "=" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & " 08:00"}, steps.Skip(2).Take(3))
     End Sub
 
     <Fact>
+    Public Sub BundleOfOneCategoryAfterAPlanIsScheduledOnItsOwn()
+        ' Bundle 1450 (zip 62702) is the Internet plan alone, so no combined type fits it: after the TV plan's
+        ' confirmation its schedule has the default type (0), which books the bundle's own confirmation.
+        Dim order() As String = CStr(Site.Run("Order", "2500,1450", "Ann", "saver@mail.example", "62702")).Split("|"c)
+        Assert.Equal(ScheduleType.Type1.ToString() & " 6,0 6", order(2))
+        Dim affiliate() As String = CStr(Site.Run("AffiliateOrder", "2500,1450", 200100, "saver@mail.example", "62702")).Split("|"c)
+        Assert.Equal(Category.Cable.ToString() & " " & ScheduleType.Television.ToString() & ",Bundle 0", affiliate(2))
+    End Sub
+
+    <Fact>
     Public Sub OrderTheServiceRefusesIsNotConfirmed()
         ' The offers service refuses an order without the customer's name.
-        Assert.Equal("False", Site.Run("Order", "1400", "", "x@mail.example"))
+        Assert.Equal("False", Site.Run("Order", "1400", "", "x@mail.example", "62701"))
     End Sub
 
     <Fact>
     Public Sub AffiliateOrdersFromItsOwnCatalog()
         Dim tomorrow As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd")
         Dim email As String = Guid.NewGuid.ToString("N").Substring(0, 8) & "@mail.example"
-        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7|Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100, email))
+        Assert.Equal("2100,2200,2300,1400|True|Bundle Type7|Type7 6|True|Type7=" & tomorrow & " 08:00|Triple Play|=0.00", Site.Run("AffiliateOrder", "1400", 200100, email, "62701"))
         Dim body As String = MailTo(email)
         Assert.Contains("Dear Bob Doe", body)
         Assert.Contains("Installation: " & tomorrow & " 08:00", body)
@@ -111,10 +121,10 @@ Public Class CatalogOrderTests
         Dim tv As String = ScheduleType.Television.ToString(), internet As String = ScheduleType.Internet.ToString(), both As String = ScheduleType.InternetAndTelevision.ToString()
         ' A cable plan alone: a TV install of its own.
         Assert.Equal(String.Join("|", "2100,2200,2300,1400", "True", Category.Cable.ToString() & " " & tv, tv & " 6", "True", tv & install, "Digital Cable", "=0.00"),
-                     Site.Run("AffiliateOrder", "2100", 200100, "tv" & email))
+                     Site.Run("AffiliateOrder", "2100", 200100, "tv" & email, "62701"))
         ' TV and Internet: one schedule of the windows both are offered, an install for each, each in the mail.
         Assert.Equal(String.Join("|", "2100,2200,2300,1400", "True", Category.Cable.ToString() & " " & tv & "," & Category.HSD.ToString() & " " & internet, both & " 6", "True",
-                                 tv & install & "," & internet & install, "Digital Cable,Internet", "=0.00"), Site.Run("AffiliateOrder", "2100,2200", 200100, email))
+                                 tv & install & "," & internet & install, "Digital Cable,Internet", "=0.00"), Site.Run("AffiliateOrder", "2100,2200", 200100, email, "62701"))
         Dim body As String = MailTo(email)
         Assert.Contains("<td align=right>Digital Cable</td>", body)
         Assert.Contains("<td align=right>Internet</td>", body)
