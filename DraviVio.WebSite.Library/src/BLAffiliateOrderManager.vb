@@ -532,23 +532,26 @@ Public Class BLAffiliateOrderManager
                             isTVSelected = False
                             isPhoneSelected = False
 
-                            bundleServices = catalogManagerObj.ProductCatalog.Bundles(itmID)
-                            For Each itm As BLServicePlan In bundleServices.Children.Values
-                                Select Case itm.Category
-                                    Case Enumerations.Category.HSD
-                                        isInternetSelected = True
-                                    Case Enumerations.Category.Telephoney
-                                        isPhoneSelected = True
-                                    Case Enumerations.Category.Cable
-                                        isTVSelected = True
+                            If catalogManagerObj.ProductCatalog.Bundles.ContainsKey(itmID) Then
+                                bundleServices = catalogManagerObj.ProductCatalog.Bundles(itmID)
+                                For Each itm As BLServicePlan In bundleServices.Children.Values
+                                    Select Case itm.Category
+                                        Case Enumerations.Category.HSD
+                                            isInternetSelected = True
+                                        Case Enumerations.Category.Telephoney
+                                            isPhoneSelected = True
+                                        Case Enumerations.Category.Cable
+                                            isTVSelected = True
 
-                                End Select
+                                    End Select
 
-                            Next
+                                Next
+                            End If
 
-                            ' With fewer than two of the three service kinds in the bundle, no
-                            ' branch matches and confirmCategory stays zero, as reset for each
-                            ' confirmation; IdentifyConfirmations maps that to the bundle's.
+                            ' With fewer than two of the three service kinds in the bundle, or for
+                            ' an offer that is no bundle of the catalog, no branch matches and
+                            ' confirmCategory stays zero, as reset for each confirmation;
+                            ' IdentifyConfirmations maps that to the bundle's.
                             If isInternetSelected = True And isTVSelected = True And isPhoneSelected = True Then
                                 confirmCategory = Enumerations.ScheduleType.All
                             ElseIf isInternetSelected = True And isTVSelected = True Then

@@ -543,36 +543,39 @@ Public Class BLOrderManager
                             appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type3
                         ' A bundle's schedule type comes from the categories of its service
                         ' plans: all three give Type7, basic and premium give Type4, basic and
-                        ' equipment give Type5, and premium and equipment give Type6. Any other
-                        ' keeps the default, which IdentifyConfirmations maps to NoAppointment.
+                        ' equipment give Type5, and premium and equipment give Type6. Any other,
+                        ' or an offer that is no bundle of the catalog, keeps the default, which
+                        ' IdentifyConfirmations maps to NoAppointment.
                         Case Else
                             'let us check if this offer is a bundle or service plan
                             'create an object of the bundle
-                            Dim bdl = DirectCast(pm.Bundles(offerID), BLBundle)
-                            Dim basic = False
-                            Dim premium = False
-                            Dim equipment = False
-                            'iterate through the bundle and collect the categories of its service plans to pick the combined schedule type
-                            For Each bspl As BLServicePlan In bdl.Children.Values
-                                Select Case bspl.Category
-                                    Case CommonEntities.Library.Enumerations.Category.BasicCable
-                                        basic = True
-                                    Case CommonEntities.Library.Enumerations.Category.PremiumCable
-                                        premium = True
-                                    Case CommonEntities.Library.Enumerations.Category.Equipment
-                                        equipment = True
-                                End Select
+                            If pm.Bundles.ContainsKey(offerID) Then
+                                Dim bdl = DirectCast(pm.Bundles(offerID), BLBundle)
+                                Dim basic = False
+                                Dim premium = False
+                                Dim equipment = False
+                                'iterate through the bundle and collect the categories of its service plans to pick the combined schedule type
+                                For Each bspl As BLServicePlan In bdl.Children.Values
+                                    Select Case bspl.Category
+                                        Case CommonEntities.Library.Enumerations.Category.BasicCable
+                                            basic = True
+                                        Case CommonEntities.Library.Enumerations.Category.PremiumCable
+                                            premium = True
+                                        Case CommonEntities.Library.Enumerations.Category.Equipment
+                                            equipment = True
+                                    End Select
 
-                            Next
+                                Next
 
-                            If basic = True And premium = True And equipment = True Then
-                                appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type7
-                            ElseIf basic = True And premium = True Then
-                                appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type4
-                            ElseIf basic = True And equipment = True Then
-                                appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type5
-                            ElseIf premium = True And equipment = True Then
-                                appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type6
+                                If basic = True And premium = True And equipment = True Then
+                                    appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type7
+                                ElseIf basic = True And premium = True Then
+                                    appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type4
+                                ElseIf basic = True And equipment = True Then
+                                    appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type5
+                                ElseIf premium = True And equipment = True Then
+                                    appScheduleType = CommonEntities.Library.Enumerations.ScheduleType.Type6
+                                End If
                             End If
                     End Select
 
