@@ -915,11 +915,13 @@ Public Class BLAffiliateOrderManager
                         category = CType(catalogManagerObj.ProductCatalog.Cart, BLShoppingCart).GetCartItemCategory(String.Concat(CStr(Enumerations.ItemType.ServicePlan), .OfferID))
                     ElseIf catalogManagerObj.ProductCatalog.Cart.CartItems.ContainsKey(String.Concat(CStr(Enumerations.ItemType.Bundle), .OfferID)) Then
                         category = Enumerations.Category.Bundle
+                    Else
+                        category = Enumerations.Category.Bundle
                     End If
 
                     ' The confirmation is the one carrying the offer's category, as in
-                    ' IdentifyConfirmations. When the offer ID matches neither a service plan key
-                    ' nor a bundle key, category keeps the value from the previous confirmation.
+                    ' IdentifyConfirmations. An offer ID that matches neither a service plan key
+                    ' nor a bundle key was filed as Bundle, as the order was built.
                     Dim confirm As BLAffiliateOrderConfirmation = CType(order.Confirmations.Find(Function(c) c.ConfirmationCategory = category), BLAffiliateOrderConfirmation)
                     appointment = confirm.Appointment
 

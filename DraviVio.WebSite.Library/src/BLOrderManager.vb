@@ -952,10 +952,13 @@ Public Class BLOrderManager
                 'Get the Category from cart, categeorty dictionary make sure to use bundle or servicelan key format
                 If cart.CartItems.ContainsKey(CInt(CommonEntities.Library.Enumerations.CommonElementKey.Offer) & op.OfferID) Then
                     ' The Offer prefix is tried first and then the ServicePlan prefix,
-                    ' matching the two key formats used when confirmations were built.
+                    ' matching the two key formats used when confirmations were built; an
+                    ' offer under neither was filed as NoAppointment.
                     Category = DirectCast(cart, BLShoppingCart).GetCartItemCategory(CInt(CommonEntities.Library.Enumerations.CommonElementKey.Offer) & op.OfferID)
                 ElseIf cart.CartItems.ContainsKey(CInt(CommonEntities.Library.Enumerations.CommonElementKey.ServicePlan) & op.OfferID) Then
                     Category = DirectCast(cart, BLShoppingCart).GetCartItemCategory(CInt(CommonEntities.Library.Enumerations.CommonElementKey.ServicePlan) & op.OfferID)
+                Else
+                    Category = CommonEntities.Library.Enumerations.Category.NoAppointment
                 End If
 
                 'Check for both windowid and just as precaution when Ok2Transact mapped to 0 like that for facility2 service
